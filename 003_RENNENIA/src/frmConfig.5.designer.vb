@@ -1,0 +1,50 @@
+Partial Class frmConfig
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents Line4 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Public WithEvents Line1 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Public WithEvents Label39 As System.Windows.Forms.Label
+    Public WithEvents lblRev As System.Windows.Forms.Label
+    Public WithEvents _Label_27 As System.Windows.Forms.Label
+    Public WithEvents Label43 As System.Windows.Forms.Label
+    Public WithEvents Line5 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Public WithEvents Line3 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Public WithEvents Line2 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Public WithEvents Label42 As System.Windows.Forms.Label
+    Public WithEvents Label41 As System.Windows.Forms.Label
+    Public WithEvents _Label_26 As System.Windows.Forms.Label
+    Public WithEvents _Label_3 As System.Windows.Forms.Label
+    Public WithEvents _Label_2 As System.Windows.Forms.Label
+    Public WithEvents Label40 As System.Windows.Forms.Label
+    Public WithEvents cmdDelBDef As System.Windows.Forms.CheckBox
+    Public WithEvents cmdNewBDef As System.Windows.Forms.CheckBox
+    Public WithEvents cmdDelADef As System.Windows.Forms.CheckBox
+    Public WithEvents cmdNewADef As System.Windows.Forms.CheckBox
+    Public WithEvents cmdBut As System.Windows.Forms.CheckBox
+    Public WithEvents chkB10 As System.Windows.Forms.CheckBox
+    Public WithEvents lstButtons As System.Windows.Forms.ListBox
+    Public WithEvents cmbDocType As System.Windows.Forms.ComboBox
+    Public WithEvents cmbBDocDir As System.Windows.Forms.ComboBox
+    Public WithEvents cmbADocDir As System.Windows.Forms.ComboBox
+    Public WithEvents chkB9 As System.Windows.Forms.CheckBox
+    Public WithEvents chkA9 As System.Windows.Forms.CheckBox
+    Public WithEvents chkAllEdit As System.Windows.Forms.CheckBox
+    Public WithEvents chkbyRefB As System.Windows.Forms.CheckBox
+    Public WithEvents chkbyRefA As System.Windows.Forms.CheckBox
+    Public WithEvents txtBCopy As System.Windows.Forms.TextBox
+    Public WithEvents txtACopy As System.Windows.Forms.TextBox
+    Public WithEvents Command4 As System.Windows.Forms.Button
+    Public WithEvents txtBView As System.Windows.Forms.TextBox
+    Public WithEvents txtBExt3 As System.Windows.Forms.TextBox
+    Public WithEvents txtBExt2 As System.Windows.Forms.TextBox
+    Public WithEvents txtBExt1 As System.Windows.Forms.TextBox
+    Public WithEvents txtBExec As System.Windows.Forms.TextBox
+    Public WithEvents txtBPath As System.Windows.Forms.TextBox
+    Public WithEvents txtBButLbl As System.Windows.Forms.TextBox
+    Public WithEvents txtAView As System.Windows.Forms.TextBox
+    Public WithEvents txtAExt3 As System.Windows.Forms.TextBox
+    Public WithEvents txtAExt2 As System.Windows.Forms.TextBox
+    Public WithEvents txtAExt1 As System.Windows.Forms.TextBox
+    Public WithEvents txtAExec As System.Windows.Forms.TextBox
+    Public WithEvents txtAPath As System.Windows.Forms.TextBox
+End Class

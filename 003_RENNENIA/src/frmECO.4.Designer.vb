@@ -1,0 +1,4 @@
+Partial Class frmECO
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,53 @@
+Partial Class frmECO
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents Check3D11 As System.Windows.Forms.CheckBox
+    Public WithEvents Frame3 As System.Windows.Forms.GroupBox
+    Public WithEvents txtImpRef As System.Windows.Forms.TextBox
+    Public WithEvents txtImpDate As System.Windows.Forms.TextBox
+    Public WithEvents lblImpRef As System.Windows.Forms.Label
+    Public WithEvents lblDate As System.Windows.Forms.Label
+    Public WithEvents lblOpenBy As System.Windows.Forms.Label
+    Public WithEvents lblCloseDate As System.Windows.Forms.Label
+    Public WithEvents lblClose As System.Windows.Forms.Label
+    Public WithEvents lblImpDate As System.Windows.Forms.Label
+    Public WithEvents Label22 As System.Windows.Forms.Label
+    Public WithEvents Label2 As System.Windows.Forms.Label
+    Public WithEvents Label9 As System.Windows.Forms.Label
+    Public WithEvents Label16 As System.Windows.Forms.Label
+    Public WithEvents Label7 As System.Windows.Forms.Label
+    Public WithEvents Label13 As System.Windows.Forms.Label
+    Public WithEvents Frame5 As System.Windows.Forms.GroupBox
+    Public WithEvents cmdDocDone As System.Windows.Forms.Button
+    Public WithEvents lstUndo As System.Windows.Forms.ListBox
+    Public WithEvents Picture2 As System.Windows.Forms.PictureBox
+    Public WithEvents cmdPrevECO As System.Windows.Forms.Button
+    Public WithEvents cmdNextECO As System.Windows.Forms.Button
+    Public WithEvents lstChgAfctsB As System.Windows.Forms.ListBox
+    Public WithEvents Timer1 As System.Windows.Forms.Timer
+    Public WithEvents lstAss As System.Windows.Forms.ListBox
+    Public WithEvents lstSuffix As System.Windows.Forms.ListBox
+    Public WithEvents lstPrefix As System.Windows.Forms.ListBox
+    Public WithEvents lstCurECOchain As System.Windows.Forms.ListBox
+    Public WithEvents lstECOchain As System.Windows.Forms.ListBox
+    Public WithEvents lstExpBOM As System.Windows.Forms.ListBox
+    Public WithEvents lstFile As System.Windows.Forms.ListBox
+    Public WithEvents lstUser As System.Windows.Forms.ListBox
+    Public WithEvents lstPrint As System.Windows.Forms.ListBox
+    Public WithEvents lstAprFile As System.Windows.Forms.ListBox
+    Public WithEvents lstApprovals As System.Windows.Forms.ListBox
+    Public WithEvents TextBOMItem As System.Windows.Forms.TextBox
+    Public WithEvents ListBOM As System.Windows.Forms.ListBox
+    Public WithEvents ListClose As System.Windows.Forms.ListBox
+    Public WithEvents ListNewPart As System.Windows.Forms.ListBox
+    Public WithEvents lstAllECO As System.Windows.Forms.ListBox
+    Public WithEvents lstSorted As System.Windows.Forms.ListBox
+    Public WithEvents lstOpenECO As System.Windows.Forms.ListBox
+    Public WithEvents lstChgAfcts As System.Windows.Forms.ListBox
+    Public WithEvents Text1 As System.Windows.Forms.TextBox
+    Public WithEvents txtNewDesc As System.Windows.Forms.TextBox
+    Public WithEvents cmdTransferDocs As System.Windows.Forms.Button
+    Public WithEvents Label14 As System.Windows.Forms.Label
+    Public WithEvents Label12 As System.Windows.Forms.Label
+    Public WithEvents Label11 As System.Windows.Forms.Label
+End Class

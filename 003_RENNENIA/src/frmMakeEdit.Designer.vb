@@ -1,0 +1,54 @@
+Partial Class frmMakeEdit
+	Inherits System.Windows.Forms.Form
+
+    Public WithEvents mnuCustomFilter As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuFiltBOM As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuReportPickList As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnudash1 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuReport As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuImportBOMs As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnudash3 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuEXPCurrentBOM As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuExpIndent As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuEXPCurrent As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuExpAllBOMsTDF As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuExpAll As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuExport As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuAbout As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuSearch As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuHelp As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MainMenu1 As System.Windows.Forms.MenuStrip
+    Public WithEvents txtRefs As System.Windows.Forms.TextBox
+    Public WithEvents txtQty As System.Windows.Forms.TextBox
+    Public WithEvents cmbRevs As System.Windows.Forms.ComboBox
+    Public WithEvents txtPN As System.Windows.Forms.TextBox
+    Public WithEvents Label6 As System.Windows.Forms.Label
+    Public WithEvents lblUOM As System.Windows.Forms.Label
+    Public WithEvents Label4 As System.Windows.Forms.Label
+    Public WithEvents lblRev As System.Windows.Forms.Label
+    Public WithEvents lblRevs As System.Windows.Forms.Label
+    Public WithEvents Label2 As System.Windows.Forms.Label
+    Public WithEvents Frame2 As System.Windows.Forms.Panel
+    Public WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Public WithEvents cmdDel As System.Windows.Forms.CheckBox
+    Public WithEvents cmdUpdate As System.Windows.Forms.CheckBox
+    Public WithEvents cmdAdd As System.Windows.Forms.CheckBox
+    Public WithEvents lstnew As System.Windows.Forms.ListBox
+    Public WithEvents lstprev As System.Windows.Forms.ListBox
+    Public WithEvents Frame1 As System.Windows.Forms.GroupBox
+    Public WithEvents List4 As System.Windows.Forms.ListBox
+    Public WithEvents Timer2 As System.Windows.Forms.Timer
+    Public WithEvents lstImpBOM As System.Windows.Forms.ListBox
+    Public WithEvents lstSortBOM As System.Windows.Forms.ListBox
+    Public WithEvents lstCondBOM As System.Windows.Forms.ListBox
+    Public WithEvents lstPrint As System.Windows.Forms.ListBox
+    Public WithEvents lstNote As System.Windows.Forms.ListBox
+    Public WithEvents lstExport As System.Windows.Forms.ListBox
+    Public WithEvents lstBOMs As System.Windows.Forms.ListBox
+    Public WithEvents Text4 As System.Windows.Forms.TextBox
+    Public WithEvents cmdLoadBOM As System.Windows.Forms.CheckBox
+    Public WithEvents Toolbar1 As System.Windows.Forms.ToolStrip
+    Public WithEvents Label1 As System.Windows.Forms.Label
+    Public WithEvents Label5 As System.Windows.Forms.Label
+    Public WithEvents lblPrefixes As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,54 @@
+Partial Class frmOrderEntry
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents txtFOB As System.Windows.Forms.TextBox
+    Public WithEvents txtTel As System.Windows.Forms.TextBox
+    Public WithEvents txtBuyer As System.Windows.Forms.TextBox
+    Public WithEvents txtQuote As System.Windows.Forms.TextBox
+    Public WithEvents txtPO As System.Windows.Forms.TextBox
+    Public WithEvents txtShip As System.Windows.Forms.TextBox
+    Public WithEvents txtBill As System.Windows.Forms.TextBox
+    Public WithEvents txtNotes As System.Windows.Forms.TextBox
+    Public WithEvents txtOrdNum As System.Windows.Forms.TextBox
+    Public WithEvents txtTakenBy As System.Windows.Forms.TextBox
+    Public WithEvents lblDate As System.Windows.Forms.Label
+    Public WithEvents lblModDate As System.Windows.Forms.Label
+    Public WithEvents Label13 As System.Windows.Forms.Label
+    Public WithEvents Shape8 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+    Public WithEvents Shape7 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+    Public WithEvents Shape6 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+    Public WithEvents Shape5 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+    Public WithEvents Shape4 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+    Public WithEvents Shape3 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+    Public WithEvents Shape2 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+    Public WithEvents Label26 As System.Windows.Forms.Label
+    Public WithEvents Label29 As System.Windows.Forms.Label
+    Public WithEvents Label28 As System.Windows.Forms.Label
+    Public WithEvents Label27 As System.Windows.Forms.Label
+    Public WithEvents Label25 As System.Windows.Forms.Label
+    Public WithEvents Label24 As System.Windows.Forms.Label
+    Public WithEvents Label23 As System.Windows.Forms.Label
+    Public WithEvents Label22 As System.Windows.Forms.Label
+    Public WithEvents Label21 As System.Windows.Forms.Label
+    Public WithEvents Label20 As System.Windows.Forms.Label
+    Public WithEvents lblTotal As System.Windows.Forms.Label
+    Public WithEvents Label18 As System.Windows.Forms.Label
+    Public WithEvents Label17 As System.Windows.Forms.Label
+    Public WithEvents Label16 As System.Windows.Forms.Label
+    Public WithEvents lblTaken As System.Windows.Forms.Label
+    Public WithEvents Label14 As System.Windows.Forms.Label
+    Public WithEvents Label12 As System.Windows.Forms.Label
+    Public WithEvents Label11 As System.Windows.Forms.Label
+    Public WithEvents Label10 As System.Windows.Forms.Label
+    Public WithEvents Label9 As System.Windows.Forms.Label
+    Public WithEvents Label8 As System.Windows.Forms.Label
+    Public WithEvents Label7 As System.Windows.Forms.Label
+    Public WithEvents Label6 As System.Windows.Forms.Label
+    Public WithEvents Label5 As System.Windows.Forms.Label
+    Public WithEvents Label4 As System.Windows.Forms.Label
+    Public WithEvents Label3 As System.Windows.Forms.Label
+    Public WithEvents Label2 As System.Windows.Forms.Label
+    Public WithEvents Label1 As System.Windows.Forms.Label
+    Public WithEvents Shape1 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+    Public WithEvents ShapeContainer1 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+End Class
