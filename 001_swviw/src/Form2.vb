@@ -135,8 +135,8 @@ Public Class Form2
         ' happens when no viewer started.
         Dim ri As Boolean = launchswviewer(sfilename)
         If ri = False Then
-            networkdrive = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "NetworkDrive")
-            username = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "CurrentUser")
+            networkdrive = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "NetworkDrive")
+            username = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "CurrentUser")
             ' NetworkDrive must end with a backslash for this to form a valid folder path.
             temppath = networkdrive & "nvtemp\"
             Dim sourcefile As String
@@ -148,7 +148,6 @@ Public Class Form2
                 MsgBox("Could not find an installed program for SolidWorks documents.")
                 EndItAll()
             End If
-            sw = My.Computer.FileSystem.GetParentPath(sw)
 
             Dim info As New System.Diagnostics.ProcessStartInfo(sw)
             info.Arguments = ""

@@ -168,7 +168,6 @@ Private Sub Form2_Load(ByVal sender As System.Object, ByVal e As System.EventArg
                 ' EndItAll always ends the process, so no code after this call runs.
                 EndItAll()
             End If
-            processName = My.Computer.FileSystem.GetParentPath(processName)
 
             ProcessStartInfo = New ProcessStartInfo(processName)
             ProcessStartInfo.Arguments = ""

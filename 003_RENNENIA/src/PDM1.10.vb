@@ -19,11 +19,6 @@ Partial Module PDM1
     ''' = 2048, 2 ^ 12 = 4096), none equal to ADMINISTER = 16; keep any new flag a distinct power of
     ''' two.
     ''' </summary>
-    Public Const ECO1_SIGNOFF As Integer = 2 ^ 8       'Sign-off member for ECO1
-    Public Const ECO2_SIGNOFF As Integer = 2 ^ 9       'Sign-off member for ECO2
-    Public Const ECO3_SIGNOFF As Integer = 2 ^ 10       'Sign-off member for ECO3
-    Public Const ECO4_SIGNOFF As Integer = 2 ^ 11       'Sign-off member for ECO4
-    Public Const ENG_MGR As Integer = 2 ^ 12       'is a gtoup of Sign-off members
     'GLOBAL VARIABLES
     '*****************************************************************************************************
     ' Used for Function SystemParameter to locate documents

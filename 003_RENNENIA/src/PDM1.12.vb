@@ -8,8 +8,6 @@ Partial Module PDM1
 	
     Public Const InitCode As String = "903592744315"
 
-    Public Const VIEW_BACKLOG As Integer = 32
-    Public Const RED As Integer = 255
 
     Public prfxsepform As String
     Public prfxcharlen As Integer

@@ -5,7 +5,6 @@ Imports Microsoft.VisualBasic.Compatibility
 
 Imports VB = Microsoft.VisualBasic
 Partial Module PDM1
-    Public Const ECO_NOTIFS As Integer = 64
 
     Public revrel As String
     Public oldkey As String

@@ -8,7 +8,6 @@ Imports System.Net.NetworkInformation
 Partial Module PDM1
 
 
-    Public Const EDIT_ECOS As Integer = 8192
 
     Public Const BOMPath As String = "boms\"
     Public Const BOMPattern As String = ".BOM"

@@ -449,12 +449,12 @@ refreshLasterr:
             If frmt = "TEXT" Then
                 ' The same fileno writes to the same temp file name, replacing the earlier report.
                 outfil = LocalDataPath & "TEMPBOM-" & Trim(Str(fileno)) & ".TXT"
-                outok = WriteFileList(outfil, inlist, False)
+                outok = WriteFileListVerbose(outfil, inlist, False)
                 outfil = LocalDataPath & "TEMPBOM-" & Trim(Str(fileno)) & ".TXT"
                 ViewFile(outfil, "")
             Else
                 outfil = LocalDataPath & "TEMPBOM-" & Trim(Str(fileno)) & ".TDF"
-                outok = WriteFileList(outfil, inlist, False)
+                outok = WriteFileListVerbose(outfil, inlist, False)
                 outfil = LocalDataPath & "TEMPBOM-" & Trim(Str(fileno)) & ".TDF"
                 ' Tab-delimited reports open in the program associated with .TDF; text reports go
                 ' to ViewFile.

@@ -12,7 +12,6 @@ Partial Module PDM1
     ''' <summary>
     ''' Value 16. GetDaysSinceInstall uses it as the radix for the hex day count.
     ''' </summary>
-    Public Const ADMINISTER As Integer = &H10
 
     'Document correction type switch:
     'Part state type switches:

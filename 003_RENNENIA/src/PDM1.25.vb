@@ -355,12 +355,12 @@ Partial Module PDM1
                 ' handle and title instead of adding a duplicate. The field order here sets the
                 ' positions read elsewhere: 1 part number, 2 user, 3 time, 4 index, 5 app id, 6
                 ' computer, 7 window handle, 8 mode, 9 process name, 10 window title.
-                frmNull.lstInUse.Items(i) = tpn & TB & UserName & TB & Now & TB & Trim(Str(tIndex)) & TB & Trim(Str(tappid)) & TB & computername & TB & curprochandle & TB & ttype & TB & curprocname & TB & curprocwintitle
+                frmNull.lstInUse.Items(i) = tpn & TB & UserName & TB & Now & TB & Trim(Str(tIndex)) & TB & Trim(Str(tappid)) & TB & computername & TB & curprochandle.ToString & TB & ttype & TB & curprocname & TB & curprocwintitle
                 Call WriteFileList(NetworkDrive & "CONFIG\docinuse.dat", frmNull.lstInUse, False)
                 Exit Sub
             End If
         Next i
-        frmNull.lstInUse.Items.Add((tpn & TB & UserName & TB & Now & TB & Trim(Str(tIndex)) & TB & Trim(Str(tappid)) & TB & computername & TB & curprochandle & TB & ttype & TB & curprocname & TB & curprocwintitle))
+        frmNull.lstInUse.Items.Add((tpn & TB & UserName & TB & Now & TB & Trim(Str(tIndex)) & TB & Trim(Str(tappid)) & TB & computername & TB & curprochandle.ToString & TB & ttype & TB & curprocname & TB & curprocwintitle))
         Call WriteFileList(NetworkDrive & "CONFIG\docinuse.dat", frmNull.lstInUse, False)
 
     End Sub

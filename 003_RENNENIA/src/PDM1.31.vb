@@ -97,7 +97,7 @@ Partial Module PDM1
 						s = frmNull.lstImpBOM.Items(k2).ToString
 						' each item from the BOM is processed
 
-						t = GetLineArg(s)
+						t = GetLineArg(s, 1)
 						part = GetPartAttribs(t)
 
 						frmNull.lstTemp4.Items.Clear()
@@ -161,7 +161,7 @@ Partial Module PDM1
 						s = Right(s, Len(s) - 1)
 					End If
 					'UPGRADE_WARNING: Couldn't resolve default property of object xlsheet.Range.Value. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-					xlsheet.Range("A" & Trim(Str(i2 + 8))).Value = GetLineArg(s)
+					xlsheet.Range("A" & Trim(Str(i2 + 8))).Value = GetLineArg(s, 1)
 					' Output columns put qty and uom before desc, which differs from the stored
 					' field order. With separate revisions, parent and item each split into root
 					' and rev, making 9 columns instead of 7.
@@ -252,7 +252,7 @@ Partial Module PDM1
 						tparent = DisplayPN(tparent)
 						symbol = DisplayPN(symbol)
 					End If
-					s = GetLineArg(s) & TB & tparent & TB & symbol & TB & FormatBOMqty(GetLineArg(s, 5)) & TB & GetLineArg(s, 6) & TB & GetLineArg(s, 4) & TB & GetLineArg(s, 7)
+					s = GetLineArg(s, 1) & TB & tparent & TB & symbol & TB & FormatBOMqty(GetLineArg(s, 5)) & TB & GetLineArg(s, 6) & TB & GetLineArg(s, 4) & TB & GetLineArg(s, 7)
 					' Any tab already in a field value is also turned into delim.
 					VB6.SetItemString(frmNull.lstExport, i2, ReplaceChars(s, TB, delim))
 

@@ -11,7 +11,6 @@ Imports Microsoft.Win32
 
 Partial Module PDM1
 
-    Public Const RED = &HFF ' Define some constants
     Public NumberOfDocuments As Short 'number of documents entered
     Public level As Integer 'user's level - multifield
     'DOCUMENTS ARRAY

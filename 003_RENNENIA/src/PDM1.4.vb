@@ -12,7 +12,6 @@ Imports System.Management
 
 Partial Module PDM1
 
-    Public Const ADMINISTER As Integer = 16
     Public Const NotifPath As String = "CONFIG\notifs\"
     Public EXTDATA As Boolean
     Public WORK_MGR As Boolean

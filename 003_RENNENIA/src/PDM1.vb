@@ -22,12 +22,6 @@ Partial Module PDM1
     ''' Each sign-off role is a single bit, so one user value in field 3 of lstPass can carry
     ''' several roles at once.
     ''' </summary>
-    Public Const ECO1_SIGNOFF As Integer = 256
-    Public Const ECO2_SIGNOFF As Integer = 512
-    Public Const ECO3_SIGNOFF As Integer = 1024
-    Public Const ECO4_SIGNOFF As Integer = 2048
-    Public Const ENG_MGR As Integer = 4096
-    Public Const RMA_INVOICES As Integer = 16384
     ''' <summary>
     ''' ECO files are found at NetworkDrive &amp; ECOPath &amp; document number &amp; ECOPattern, so
     ''' NetworkDrive must end with a backslash.

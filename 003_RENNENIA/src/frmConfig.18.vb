@@ -477,11 +477,6 @@ Partial Friend Class frmConfig
         cmdECOApply.Enabled = True
     End Sub
 
-    Private Sub txtECOrefname_KeyUp1(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles txtECOrefname.KeyUp
-        On Error Resume Next
-        cmdECOApply.Enabled = True
-    End Sub
-
     Private Sub chkShowLatest_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkShowLatest.CheckedChanged
         On Error Resume Next
         cmdECOApply.Enabled = True

@@ -206,7 +206,7 @@ Partial Friend Class frmMakeEdit
         If mnuTextfrmt.Checked = True Then
             BOMPrint(OptPrefixA, "TEXT")
         Else
-            BOMPrint(OptPrefixA)
+            BOMPrint(OptPrefixA, "EXCEL")
         End If
 
     End Sub
@@ -235,7 +235,7 @@ Partial Friend Class frmMakeEdit
         If mnuTextfrmt.Checked = True Then
             BOMPrint(OptPrefixB, "TEXT")
         Else
-            BOMPrint(OptPrefixB)
+            BOMPrint(OptPrefixB, "EXCEL")
         End If
 
     End Sub

@@ -3,7 +3,7 @@ Option Strict On
 
 Imports System.IO
 
-Partial Public Class frmPDM
+Partial Friend Class frmPDM
     Inherits System.Windows.Forms.Form
 
     Private Sub GridNotif_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles GridNotif.DoubleClick
