@@ -107,18 +107,18 @@ Public Class FRMDBSEL
                     NetworkDrive = sOriginalNetworkDrive
                     If NetworkDrive <> "" Then
                         ' The path is stored in upper case, under both the user and machine keys.
-                        RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "NetworkDrive", NetworkDrive)
-                        RegSetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Softricity\rennenia", "NetworkDrive", NetworkDrive)
+                        RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "NetworkDrive", NetworkDrive)
+                        RegSetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Belvofen\rennenia", "NetworkDrive", NetworkDrive)
                     End If
                 End If
                 ' The flag is saved even when the current database is kept.
                 If chkDoNotShow.Checked = True Then
-                    RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "ShowDBChoices", "NO")
+                    RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "ShowDBChoices", "NO")
                 Else
-                    RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "ShowDBChoices", "YES")
+                    RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "ShowDBChoices", "YES")
                 End If
                 DBName = Trim(gridDB.Rows(lRowIndex).Cells(0).Value.ToString)
-                RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "DBName", DBName)
+                RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "DBName", DBName)
                 Exit For
             End If
         Next lRowIndex

@@ -21,11 +21,11 @@ Partial Module PDM1
         ' Both the search text and each file line are uppercased, so the filter is
         ' case-insensitive. The extract shows lines in uppercase.
         tsrch = Trim(UCase(insrch))
-        viewerprog = ADVAPI32.RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "Viewer")
+        viewerprog = ADVAPI32.RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "Viewer")
         ' A missing viewer setting is stored as notepad.exe, so later calls read it back from the
         ' registry.
         If viewerprog = "" Then
-            ADVAPI32.RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "Viewer", DEFAULTVIEWER)
+            ADVAPI32.RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "Viewer", DEFAULTVIEWER)
             viewerprog = DEFAULTVIEWER
         End If
 
@@ -380,7 +380,7 @@ RestartScan:
         ' is cleared. A changed date discards both local cache files and both in-memory lists
         ' before any lookup uses them.
         If MPLOK = False Then
-            CurMPLdate = Trim(ADVAPI32.RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "MPLdate"))
+            CurMPLdate = Trim(ADVAPI32.RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "MPLdate"))
             tmplfiledate = getmpldate()
             If CurMPLdate <> tmplfiledate Then
                 DeleteFile(LocalDataPath & TMPLFILE, False)
@@ -388,7 +388,7 @@ RestartScan:
                 frmNull.lstMPL.Items.Clear()
                 frmNull.lstPRF.Items.Clear()
                 CurMPLdate = tmplfiledate
-                ADVAPI32.RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "MPLdate", CurMPLdate)
+                ADVAPI32.RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "MPLdate", CurMPLdate)
             End If
             MPLOK = True
             frmNull.MPLtimer.Enabled = True

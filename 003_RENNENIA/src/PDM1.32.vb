@@ -442,7 +442,7 @@ NetworkDrive & CategoryPath & incat & ".TXT")
                 If UCase(GetLineArg(tstr, 2)) = UCase(NetworkDrive) Then
                     'found it
                     DBName = UCase(GetLineArg(frmNull.lstDBs.Items.Item(i).ToString, 1))
-                    ADVAPI32.RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "DBName", DBName)
+                    ADVAPI32.RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "DBName", DBName)
                     Exit For
                 End If
             Next i

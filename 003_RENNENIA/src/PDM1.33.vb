@@ -47,7 +47,7 @@ Module PDM1
                         Debug.Print("Collapse and reopen category: " & frmNull.lstFileSorted.Items(i).ToString)
                         ' The list date is reset before the collapse and expand so that the reload
                         ' does not rely on the cached date.
-                        ADVAPI32.RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "MPLdate", "0")
+                        ADVAPI32.RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "MPLdate", "0")
                         n(0).Collapse()
                         n(0).Expand()
                         n = frmDocs.TreeView1.Nodes.Find(CurrentCategory, True)

@@ -245,7 +245,7 @@ Partial Module PDM1
         ' so each Windows user has their own.
         CurrentKey = Trim(inkey)
 
-        ADVAPI32.RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "CurrentKey", CurrentKey)
+        ADVAPI32.RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "CurrentKey", CurrentKey)
 
     End Sub
 
@@ -260,7 +260,7 @@ Partial Module PDM1
         CurrentDescription = indesc
 
         'DESCRIPTIONS MUST NOT BE TRIMMED !!
-        ADVAPI32.RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "CurrentDesc", CurrentDescription)
+        ADVAPI32.RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "CurrentDesc", CurrentDescription)
 
     End Sub
 

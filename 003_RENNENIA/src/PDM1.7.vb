@@ -61,14 +61,14 @@ Partial Module PDM1
             MsgBox("Can't run PDMLynx from network.  Install program on Workstation.")
             End
         End If
-        LocalDrive = Left(LocalDataPath, 3)
-        If Mid(LocalDrive, 2, 1) <> ":" Then
+        LocalDrive = Path.GetPathRoot(LocalDataPath)
+        If LocalDrive = "" Then
             MsgBox("Can't resolve local drive letter.  Install program on Workstation.")
             End
         End If
 
 
-        SetLanguage = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "Language")
+        SetLanguage = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "Language")
         If SetLanguage = "" Then
             SetLanguage = "en"
         ElseIf SetLanguage <> "en" Then
@@ -83,11 +83,11 @@ Partial Module PDM1
         macident = GetMACs_AdaptInfo()
         CompAuth = GetAuth(computername, macident, False)
         CustCfg.PreNetworkDriveID()
-        If RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "NetworkDrive") = "" Then
-            If RegGetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Softricity\rennenia", "NetworkDrive") <> "" Then RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "NetworkDrive", RegGetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Softricity\rennenia", "NetworkDrive"))
+        If RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "NetworkDrive") = "" Then
+            If RegGetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Belvofen\rennenia", "NetworkDrive") <> "" Then RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "NetworkDrive", RegGetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Belvofen\rennenia", "NetworkDrive"))
         End If
-        If RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "NetworkDrive") = "" Then
-            If My.Computer.Registry.GetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "NetworkDrive", "-").ToString = "-" Or My.Computer.Registry.GetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "NetworkDrive", "-") Is Nothing Then
+        If RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "NetworkDrive") = "" Then
+            If My.Computer.Registry.GetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "NetworkDrive", "-").ToString = "-" Or My.Computer.Registry.GetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "NetworkDrive", "-") Is Nothing Then
                 If MsgBox("Is this a first-time installation of PDMLynx for your entire organization?", vbYesNo) = MsgBoxResult.Yes Then
                     frmStartup.Check3.CheckState = CheckState.Checked
                 Else
@@ -108,11 +108,11 @@ Partial Module PDM1
             frmStartup.ShowDialog()
         End If
 
-        NetworkDrive = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "NetworkDrive")
-        If RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "ShowDBChoices") = "YES" Then
+        NetworkDrive = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "NetworkDrive")
+        If RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "ShowDBChoices") = "YES" Then
             FRMDBSEL.ShowDialog()
         End If
-        DBName = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "DBName")
+        DBName = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "DBName")
 
         If Not System.IO.Directory.Exists(NetworkDrive & "CONFIG\") Then
             MsgBox("Cannot find the PDMLynx configuration directory within this database.  Starting setup window...")
@@ -181,81 +181,81 @@ Partial Module PDM1
             System.Windows.Forms.Application.DoEvents()
             If newlocdrive <> UCase(NetworkDrive) Then
                 MsgBox("PDMLynx data folder has been moved.")
-                RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "NetworkDrive", newlocdrive)
-                RegSetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Softricity\rennenia", "NetworkDrive", newlocdrive)
+                RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "NetworkDrive", newlocdrive)
+                RegSetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Belvofen\rennenia", "NetworkDrive", newlocdrive)
                 NetworkDrive = newlocdrive
             End If
         End If
         OldNetDrive = NetworkDrive
-        RegSetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Softricity\rennenia", "NetworkDrive", NetworkDrive)
+        RegSetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Belvofen\rennenia", "NetworkDrive", NetworkDrive)
         CustCfg.UpdateDBConfigFiles()
         CustCfg.EstablishMinConfigs()
 
-        PDMHeight = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "PDMFormHeight")
-        PDMWidth = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "PDMFormWidth")
-        PDMTop = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "PDMFormTop")
-        PDMLeft = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "PDMFormLeft")
-        InUseTop = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "InUseFormTop")
-        InUseLeft = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "InUseFormLeft")
-        DOCHeight = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "DOCFormHeight")
-        DOCWidth = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "DOCFormWidth")
-        DOCTop = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "DOCFormTop")
-        DOCLeft = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "DOCFormLeft")
-        DOCCenter = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "DOCFormCenter")
-        DOCPNCenter = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "DOCFormPNCenter")
-        DOCcol0 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "DOCcol0")
-        DOCcol1 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "DOCcol1")
-        DOCcol2 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "DOCcol2")
-        DOCcol3 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "DOCcol3")
-        DOCPcol0 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "DOCPcol0")
-        DOCXcol0 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "DOCXcol0")
-        PartPcol0 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "PartPcol0")
-        PartXcol0 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "PartXcol0")
-        BOMHeight = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "BOMFormHeight")
-        BOMWidth = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "BOMFormWidth")
-        BOMTop = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "BOMFormTop")
-        BOMLeft = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "BOMFormLeft")
-        BOMCenter = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "BOMFormCenter")
-        BOMcol0 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "BOMcol0")
-        BOMcol1 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "BOMcol1")
-        BOMcol2 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "BOMcol2")
-        BOMcol3 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "BOMcol3")
-        BOMPcol0 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "BOMPcol0")
-        BOMXcol0 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "BOMXcol0")
-        ECRcol0 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "ECRcol0")
-        ECRcol1 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "ECRcol1")
-        ECRcol2 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "ECRcol2")
-        WHRcol0 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "WHRcol0")
-        PFXcol0 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "PFXcol0")
-        PDMNcol0 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "PDMNcol0")
-        PDMNcol1 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "PDMNcol1")
-        PDMNcol2 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "PDMNcol2")
-        PDMNcol3 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "PDMNcol3")
-        PDMNcol4 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "PDMNcol4")
-        PARTHeight = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "PARTFormHeight")
-        PARTWidth = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "PARTFormWidth")
-        PARTTop = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "PARTFormTop")
-        PARTLeft = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "PARTFormLeft")
-        PARTFrame = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "PARTFormFrame")
-        WRKHeight = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "WRKFormHeight")
-        WRKWidth = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "WRKFormWidth")
-        WRKTop = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "WRKFormTop")
-        WRKLeft = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "WRKFormLeft")
-        MyECOHeight = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "MyECOFormHeight")
-        MyECOWidth = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "MyECOFormWidth")
-        MyECOTop = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "MyECOFormTop")
-        MyECOLeft = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "MyECOFormLeft")
-        ECRHeight = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "ECRFormHeight")
-        ECRWidth = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "ECRFormWidth")
-        ECRTop = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "ECRFormTop")
-        ECRLeft = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "ECRFormLeft")
-        ECOrespHeight = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "ECOrespFormHeight")
-        ECOrespWidth = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "ECOrespFormWidth")
-        ECOrespTop = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "ECOrespFormTop")
-        ECOrespLeft = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia\forms", "ECOrespFormLeft")
-        LastExportPath = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "LastExportPath")
-        LastImportPath = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "LastImportPath")
-        NotifSortVal = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "NotifSort")
+        PDMHeight = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "PDMFormHeight")
+        PDMWidth = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "PDMFormWidth")
+        PDMTop = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "PDMFormTop")
+        PDMLeft = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "PDMFormLeft")
+        InUseTop = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "InUseFormTop")
+        InUseLeft = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "InUseFormLeft")
+        DOCHeight = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "DOCFormHeight")
+        DOCWidth = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "DOCFormWidth")
+        DOCTop = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "DOCFormTop")
+        DOCLeft = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "DOCFormLeft")
+        DOCCenter = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "DOCFormCenter")
+        DOCPNCenter = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "DOCFormPNCenter")
+        DOCcol0 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "DOCcol0")
+        DOCcol1 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "DOCcol1")
+        DOCcol2 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "DOCcol2")
+        DOCcol3 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "DOCcol3")
+        DOCPcol0 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "DOCPcol0")
+        DOCXcol0 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "DOCXcol0")
+        PartPcol0 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "PartPcol0")
+        PartXcol0 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "PartXcol0")
+        BOMHeight = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "BOMFormHeight")
+        BOMWidth = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "BOMFormWidth")
+        BOMTop = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "BOMFormTop")
+        BOMLeft = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "BOMFormLeft")
+        BOMCenter = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "BOMFormCenter")
+        BOMcol0 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "BOMcol0")
+        BOMcol1 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "BOMcol1")
+        BOMcol2 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "BOMcol2")
+        BOMcol3 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "BOMcol3")
+        BOMPcol0 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "BOMPcol0")
+        BOMXcol0 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "BOMXcol0")
+        ECRcol0 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "ECRcol0")
+        ECRcol1 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "ECRcol1")
+        ECRcol2 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "ECRcol2")
+        WHRcol0 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "WHRcol0")
+        PFXcol0 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "PFXcol0")
+        PDMNcol0 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "PDMNcol0")
+        PDMNcol1 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "PDMNcol1")
+        PDMNcol2 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "PDMNcol2")
+        PDMNcol3 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "PDMNcol3")
+        PDMNcol4 = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "PDMNcol4")
+        PARTHeight = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "PARTFormHeight")
+        PARTWidth = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "PARTFormWidth")
+        PARTTop = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "PARTFormTop")
+        PARTLeft = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "PARTFormLeft")
+        PARTFrame = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "PARTFormFrame")
+        WRKHeight = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "WRKFormHeight")
+        WRKWidth = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "WRKFormWidth")
+        WRKTop = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "WRKFormTop")
+        WRKLeft = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "WRKFormLeft")
+        MyECOHeight = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "MyECOFormHeight")
+        MyECOWidth = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "MyECOFormWidth")
+        MyECOTop = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "MyECOFormTop")
+        MyECOLeft = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "MyECOFormLeft")
+        ECRHeight = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "ECRFormHeight")
+        ECRWidth = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "ECRFormWidth")
+        ECRTop = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "ECRFormTop")
+        ECRLeft = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "ECRFormLeft")
+        ECOrespHeight = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "ECOrespFormHeight")
+        ECOrespWidth = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "ECOrespFormWidth")
+        ECOrespTop = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "ECOrespFormTop")
+        ECOrespLeft = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia\forms", "ECOrespFormLeft")
+        LastExportPath = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "LastExportPath")
+        LastImportPath = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "LastImportPath")
+        NotifSortVal = RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "NotifSort")
         If DOCcol0 < 100 Then DOCcol0 = 100
         If DOCcol1 < 100 Then DOCcol1 = 100
         If DOCcol2 < 100 Then DOCcol2 = 100

@@ -52,7 +52,7 @@ Partial Friend Class frmConfig
         ' The chosen folder is saved under HKEY_CURRENT_USER so the next import dialog opens
         ' there.
         LastImportPath = getpathfromfile(fandm)
-        setcast = "HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia"
+        setcast = "HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia"
         scnd = "LastImportPath"
         Call RegSetValue(setcast, scnd, LastImportPath)
         ' Exit stays disabled until every target folder is updated. DoEvents lets the wait cursor

@@ -529,7 +529,7 @@ Partial Friend Class frmConfig
                 ' Any row with a by-reference value on either side sets CheckbyRef to YES for the
                 ' current user. This routine never writes any other value, so clearing every flag
                 ' leaves the earlier setting in place.
-                RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "CheckbyRef", "YES")
+                RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "CheckbyRef", "YES")
             End If
             If doc(r, 1, 2) <> "" Then
                 lstFile.Items.Insert(1, num & "secondary label=" & doc(r, 1, 2))
@@ -566,7 +566,7 @@ Partial Friend Class frmConfig
             End If
             If doc(r, 1, 19) <> "" Then
                 lstFile.Items.Insert(1, num & "sec doc by ref=" & doc(r, 1, 19))
-                RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "CheckbyRef", "YES")
+                RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "CheckbyRef", "YES")
             End If
             r = r + 1
         Loop Until r > 20

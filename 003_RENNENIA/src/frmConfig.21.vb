@@ -321,8 +321,8 @@ Partial Friend Class frmConfig
         WriteFileLine(OldNetDrive & "CONFIG\REROUTE.INI", UCase(txtNetDrv.Text), False)
         System.Windows.Forms.Application.DoEvents()
         If File.Exists(txtNetDrv.Text & "CONFIG\REROUTE.INI") = True Then DeleteFile(txtNetDrv.Text & "CONFIG\REROUTE.INI", False)
-        ADVAPI32.RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "NetworkDrive", UCase(txtNetDrv.Text))
-        ADVAPI32.RegSetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Softricity\rennenia", "NetworkDrive", UCase(txtNetDrv.Text))
+        ADVAPI32.RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "NetworkDrive", UCase(txtNetDrv.Text))
+        ADVAPI32.RegSetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Belvofen\rennenia", "NetworkDrive", UCase(txtNetDrv.Text))
         MsgBox("Restarting " & Me.ProductName & " to access new data folder.")
         If File.Exists(LocalAppPath & "pdmlynx.exe") Then Shell(LocalAppPath & "pdmlynx.exe")
         End

@@ -100,9 +100,9 @@
 		Me.TreeView1.Anchor = CType(System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left, System.Windows.Forms.AnchorStyles)
 		Me.TreeView1.HideSelection = False
 		Me.TreeView1.ImageList = Me.ImageList1
-		Me.TreeView1.Location = New System.Drawing.Point(0, 26)
+		Me.TreeView1.Location = New System.Drawing.Point(0, 28)
 		Me.TreeView1.Name = "TreeView1"
-		Me.TreeView1.Size = New System.Drawing.Size(260, 434)
+		Me.TreeView1.Size = New System.Drawing.Size(260, 432)
 		Me.TreeView1.TabIndex = 0
 		'
 		'TreeView: the selected P/N and its BOM
@@ -110,9 +110,9 @@
 		Me.TreeView.Anchor = CType(System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
 		Me.TreeView.HideSelection = False
 		Me.TreeView.ImageList = Me.ImageList1
-		Me.TreeView.Location = New System.Drawing.Point(262, 26)
+		Me.TreeView.Location = New System.Drawing.Point(262, 28)
 		Me.TreeView.Name = "TreeView"
-		Me.TreeView.Size = New System.Drawing.Size(210, 434)
+		Me.TreeView.Size = New System.Drawing.Size(210, 432)
 		Me.TreeView.TabIndex = 1
 		'
 		'lblDocFrm and the document buttons

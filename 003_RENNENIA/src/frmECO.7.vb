@@ -153,7 +153,7 @@ Partial Friend Class frmECO
                             ' MPLdate is reset to "0" before each refresh. Collapsing and then
                             ' expanding a node that was already open fires the tree's expand
                             ' handlers again.
-                            ADVAPI32.RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "MPLdate", "0")
+                            ADVAPI32.RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "MPLdate", "0")
                             ExpandedParent(0).Collapse()
                             ExpandedParent(0).Expand()
                             expandedsomething = True
@@ -176,7 +176,7 @@ Partial Friend Class frmECO
                             ' places. Only a node whose parent's text is the current category is
                             ' refreshed.
                             If ExpandedParent(Row).Parent.Text = upperlist Then
-                                ADVAPI32.RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "MPLdate", "0")
+                                ADVAPI32.RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "MPLdate", "0")
                                 ' The click and mouse-up handlers are called directly, as if the
                                 ' user had selected this node again.
                                 frmDocs.TreeView1_NodeClick(frmDocs.TreeView1, New System.Windows.Forms.TreeNodeMouseClickEventArgs(ExpandedParent(Row), Windows.Forms.MouseButtons.None, 0, 0, 0))

@@ -746,7 +746,7 @@ Friend Class frmECreq
         lstPrint.Items.Clear()
 
         LastExportPath = getpathfromfile(tFile)
-        Dim path As String = "HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia"
+        Dim path As String = "HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia"
         ' Remembered in the current user's registry for the next export.
         ADVAPI32.RegSetValue(path, "LastExportPath", LastExportPath)
 

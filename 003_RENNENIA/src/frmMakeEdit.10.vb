@@ -45,7 +45,7 @@ Partial Friend Class frmMakeEdit
         Else
             tfile = diaImportSave.FileName
             LastExportPath = getpathfromfile(tfile)
-            sKeyName = "HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia"
+            sKeyName = "HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia"
             sValueName = "LastExportPath"
             ' The folder is stored before the write check, so it is remembered even when the
             ' export is refused.
@@ -245,7 +245,7 @@ Partial Friend Class frmMakeEdit
         Else
             tfile = diaImportSave.FileName
             LastExportPath = getpathfromfile(tfile)
-            sKeyName = "HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia"
+            sKeyName = "HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia"
             sValueName = "LastExportPath"
             RegSetValue(sKeyName, sValueName, LastExportPath)
 

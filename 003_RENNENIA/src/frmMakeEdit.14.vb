@@ -53,7 +53,7 @@ Partial Friend Class frmMakeEdit
 
             LastExportPath = getpathfromfile(pn)
 
-            RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "LastExportPath", LastExportPath)
+            RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "LastExportPath", LastExportPath)
 
             If System.IO.File.Exists(pn) Then
                 DeleteFile(pn, False)

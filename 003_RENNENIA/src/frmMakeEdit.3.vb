@@ -37,7 +37,7 @@ Partial Friend Class frmMakeEdit
             tmppn = diaImportOpen.FileName
             LastImportPath = getpathfromfile(tmppn)
             ' Stored so the next import dialog opens in the same folder.
-            RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "LastImportPath", LastImportPath)
+            RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "LastImportPath", LastImportPath)
             Cursor.Current = Cursors.WaitCursor
             If InStr(UCase(GetFileExtension(tmppn)), "XLS") > 0 Then
                 frmNull.lstFile.Items.Clear()

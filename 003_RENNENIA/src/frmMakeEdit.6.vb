@@ -37,7 +37,7 @@ Partial Friend Class frmMakeEdit
             ExportNm = diaImportSave.FileName
             LastExportPath = getpathfromfile(ExportNm)
             ' The chosen folder is kept in the registry so the next export starts there.
-            ADVAPI32.RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "LastExportPath", LastExportPath)
+            ADVAPI32.RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "LastExportPath", LastExportPath)
             Cursor.Current = Cursors.WaitCursor
             If chkLatRev.CheckState = System.Windows.Forms.CheckState.Checked Then
                 Criteria1 = "Purpose: Current Revision BOMs"

@@ -69,7 +69,7 @@ Partial Friend Class frmMakeEdit
             ' registry.
             PDM1.LastExportPath = PDM1.getpathfromfile(actualcommand)
             'user selection
-            ADVAPI32.RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "LastExportPath", PDM1.LastExportPath)
+            ADVAPI32.RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "LastExportPath", PDM1.LastExportPath)
 
             If File.Exists(actualcommand) Then
                 PDM1.DeleteFile(actualcommand, False)

@@ -213,7 +213,7 @@ Friend Class frmMyECOs
         LastExportPath = getpathfromfile(LogFileName)
         Dim rRegKey As String, rRegVal As String
 
-        rRegKey = "HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia"
+        rRegKey = "HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia"
         rRegVal = "LastExportPath"
         Call ADVAPI32.RegSetValue(rRegKey, rRegVal, LastExportPath)
 

@@ -198,7 +198,7 @@ Friend Class frmNewChoice
 
         ' Any value other than exactly "NO", including a missing or empty one, leaves the box
         ' checked, so auto-open defaults to on.
-        If RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "LaunchAtImport") = "NO" Then
+        If RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "LaunchAtImport") = "NO" Then
             chkAutoOpen.Checked = False
         Else
             chkAutoOpen.Checked = True
@@ -211,7 +211,7 @@ Friend Class frmNewChoice
             chkByRef.Visible = True
             chkByRef.Enabled = False
             ' Same rule as LaunchAtImport: anything but "NO" checks the box.
-            If RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "CheckbyRef") = "NO" Then
+            If RegGetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "CheckbyRef") = "NO" Then
                 chkByRef.Checked = False
             Else
                 chkByRef.Checked = True
@@ -520,14 +520,14 @@ Friend Class frmNewChoice
     ''' </summary>
     Private Sub cmdProceed_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdProceed.Click
         If chkAutoOpen.Checked Then
-            RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "LaunchAtImport", "YES")
+            RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "LaunchAtImport", "YES")
         Else
-            RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "LaunchAtImport", "NO")
+            RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "LaunchAtImport", "NO")
         End If
         If chkByRef.Checked Then
-            RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "CheckbyRef", "YES")
+            RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "CheckbyRef", "YES")
         Else
-            RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "CheckbyRef", "NO")
+            RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "CheckbyRef", "NO")
         End If
         Me.Close()
     End Sub

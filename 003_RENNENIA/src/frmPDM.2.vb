@@ -202,8 +202,8 @@ Partial Friend Class frmPDM
 			' User name and level are written under HKEY_CURRENT_USER before Shell, so they are in
 			' place when the companion program starts. They are written even when no matching
 			' program is found.
-			RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "CurrentUser", UserName)
-			RegSetValueNum("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "CurrentLevel", level)
+			RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "CurrentUser", UserName)
+			RegSetValueNum("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "CurrentLevel", level)
 			' The wildcard lets any file name with this prefix match. An empty result means none
 			' was found and leads to the message below.
 			tmpexename = fdir(LocalAppPath & "NVqsp*.exe")
@@ -306,8 +306,8 @@ Partial Friend Class frmPDM
 		If cmdService.CheckState = System.Windows.Forms.CheckState.Checked Then
 			cmdService.CheckState = System.Windows.Forms.CheckState.Unchecked
 		Else
-			RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "CurrentUser", UserName)
-			RegSetValueNum("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "CurrentLevel", level)
+			RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "CurrentUser", UserName)
+			RegSetValueNum("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "CurrentLevel", level)
 			tmpexename = fdir(LocalAppPath & "NVtrk*.exe")
 			If tmpexename <> "" Then
 				FlattenButton(cmdService)
@@ -407,8 +407,8 @@ Partial Friend Class frmPDM
 			cmdOrders.CheckState = System.Windows.Forms.CheckState.Unchecked
 		Else
 			
-			RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "CurrentUser", UserName)
-			RegSetValueNum("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "CurrentLevel", level)
+			RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "CurrentUser", UserName)
+			RegSetValueNum("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "CurrentLevel", level)
 			' The registry values above are written before this permission check, so they change
 			' even for a user who is then refused.
 			If IsUserAllowed(1) Then
@@ -528,8 +528,8 @@ Partial Friend Class frmPDM
 		If cmdShip.CheckState = System.Windows.Forms.CheckState.Checked Then
 			cmdShip.CheckState = System.Windows.Forms.CheckState.Unchecked
 		Else
-			RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "CurrentUser", UserName)
-			RegSetValueNum("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "CurrentLevel", level)
+			RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "CurrentUser", UserName)
+			RegSetValueNum("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "CurrentLevel", level)
 			tmpexename = fdir(LocalAppPath & "NVcpk*.exe")
 			If tmpexename <> "" Then
 				FlattenButton(cmdShip)
@@ -558,8 +558,8 @@ Partial Friend Class frmPDM
 			' matching file is found.
 			ScheduleLockout = False
 			FlattenButton(cmdSched)
-			RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "CurrentUser", UserName)
-			RegSetValueNum("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "CurrentLevel", level)
+			RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "CurrentUser", UserName)
+			RegSetValueNum("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "CurrentLevel", level)
 			tmpexename = fdir(LocalAppPath & "NVprj*.exe")
 			If tmpexename <> "" Then
 				FlattenButton(cmdShip)

@@ -104,10 +104,10 @@ Partial Friend Class frmPDM
 			End If
 		End If
 		' These values are cleared again when the form closes.
-		Call RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "CurrentUser", UserName)
-		Call RegSetValueNum("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "CurrentLevel", level)
-		Call RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "CompanyName", CmpnyNm)
-		Call RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "LocalDataPath", LocalDataPath)
+		Call RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "CurrentUser", UserName)
+		Call RegSetValueNum("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "CurrentLevel", level)
+		Call RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "CompanyName", CmpnyNm)
+		Call RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "LocalDataPath", LocalDataPath)
 
 
 		' Counting starts at 1 for cmdDocs, which is always shown; cmdOrg and cmdOrg2 are not
@@ -379,10 +379,10 @@ Partial Friend Class frmPDM
         If frmDocs.Visible Then frmDocs.Close()
         If frmECOresp.Visible Then frmECOresp.Close()
 
-        RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "CurrentUser", "")
-        RegSetValueNum("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "CurrentLevel", 0)
-        RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "CurrentKey", "")
-        RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "CurrentDesc", "")
+        RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "CurrentUser", "")
+        RegSetValueNum("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "CurrentLevel", 0)
+        RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "CurrentKey", "")
+        RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "CurrentDesc", "")
 
         ' The list files are written last, because the End below stops the process at once.
         WriteFileList(LocalDataPath & "tmpl.dat", frmNull.lstMPL, False)

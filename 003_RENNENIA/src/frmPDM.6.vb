@@ -192,7 +192,7 @@ Partial Friend Class frmPDM
 
         On Error Resume Next
         PDM1.NotifSortVal = Trim(Str(GridNotif.SortedColumn.Index * 10 + GridNotif.SortOrder))
-        ADVAPI32.RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "NotifSort", PDM1.NotifSortVal)
+        ADVAPI32.RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "NotifSort", PDM1.NotifSortVal)
         For Each el As DataGridViewRow In GridNotif.SelectedRows
             el.Selected = False
         Next

@@ -274,8 +274,8 @@ Partial Friend Class frmPDM
         End If
         ' The current user and access level are written to the registry before Shell. They are in
         ' place by the time the configuration tool starts.
-        Call ADVAPI32.RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "CurrentUser", UserName)
-        Call ADVAPI32.RegSetValueNum("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "CurrentLevel", level)
+        Call ADVAPI32.RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "CurrentUser", UserName)
+        Call ADVAPI32.RegSetValueNum("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "CurrentLevel", level)
 
         ' The tool is found by wildcard in LocalAppPath. An empty result means no file matched,
         ' and then nothing is launched.

@@ -94,7 +94,7 @@ Partial Friend Class frmParts
 
 		impfilex = diaImportOpen.FileName
 		LastImportPath = getpathfromfile(impfilex)
-        Dim regkey As String = "HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia"
+        Dim regkey As String = "HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia"
         Dim keyname As String = "LastImportPath"
 		Call RegSetValue(regkey, keyname, LastImportPath)
 

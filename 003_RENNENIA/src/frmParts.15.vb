@@ -65,7 +65,7 @@ Partial Friend Class frmParts
             LastImportPath = getpathfromfile(str3)
 
             'update registry
-            ADVAPI32.RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "LastImportPath", LastImportPath)
+            ADVAPI32.RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "LastImportPath", LastImportPath)
 
             If InStr(UCase(GetFileExtension(str3)), "XLS") > 0 Then
 

@@ -130,7 +130,7 @@ Partial Friend Class frmParts
 		' The chosen folder is saved to the registry so the next browse opens there, including in
 		' later sessions.
 		LastImportPath = getpathfromfile(browsefordoc)
-        ADVAPI32.RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Softricity\rennenia", "LastImportPath", LastImportPath)
+        ADVAPI32.RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "LastImportPath", LastImportPath)
 
 
 	End Function

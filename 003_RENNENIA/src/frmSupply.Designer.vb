@@ -188,7 +188,7 @@
 		Me.cmbSal2.Name = "cmbSal2"
 		For Each c As System.Windows.Forms.ComboBox In New System.Windows.Forms.ComboBox() {Me.cmbSal1, Me.cmbSal2}
 			c.Items.AddRange(New Object() {"Mr.", "Mrs.", "Ms.", "Dr."})
-			c.Size = New System.Drawing.Size(135, 21)
+			c.Size = New System.Drawing.Size(130, 21)
 		Next
 		Me.txtNotes.Location = New System.Drawing.Point(285, 488)
 		Me.txtNotes.Multiline = True
@@ -232,7 +232,7 @@
 			If layout(n) = 24 Then fld = Me.cmbSal2
 			If layout(n) <= 21 Then
 				fld = Me.Text_Renamed(layout(n))
-				fld.Size = New System.Drawing.Size(If(n < 8, 350, 135), 20)
+				fld.Size = New System.Drawing.Size(If(n < 8, 350, 130), 20)
 			End If
 			fld.Location = New System.Drawing.Point(x + 85, y)
 		Next
