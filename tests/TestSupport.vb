@@ -7,7 +7,8 @@ Imports Microsoft.Win32
 ''' own folder, and runs them under Mono as a user would start them.
 ''' </summary>
 Public Module TestSupport
-    Public Const AppDir As String = "/RENNENIATEST/"
+    ' An all-upper-case folder; RENNENIATEST may name another one.
+    Public ReadOnly AppDir As String = If(Environment.GetEnvironmentVariable("RENNENIATEST"), "/RENNENIATEST/")
     Private installed As Boolean
 
     Public Sub Install()
