@@ -58,7 +58,7 @@ Module CustCfg
 
         key = My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\" & newprodname, True)
 
-        If key IsNot Nothing Then
+        If key Is Nothing Then
             parentkey = My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\", True)
             key = My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\" & oldprodname, True)
             If key IsNot Nothing Then
@@ -500,7 +500,7 @@ Module CustCfg
         End If
 
         If Not File.Exists(NetworkDrive & "CONFIG\BOM.CFG") Then
-            WriteFileLine(NetworkDrive & "CONFIG\BOM.CFG", "Allow All BMg=N", False)
+            WriteFileLine(NetworkDrive & "CONFIG\BOM.CFG", "Allow All BMgr=N", False)
             WriteFileLine(NetworkDrive & "CONFIG\BOM.CFG", "AllowAllBOMExports=N", True)
             WriteFileLine(NetworkDrive & "CONFIG\BOM.CFG", "AlwaysOpenWithExcel=Y", True)
             WriteFileLine(NetworkDrive & "CONFIG\BOM.CFG", "EnableChkDupRefs=Y", True)

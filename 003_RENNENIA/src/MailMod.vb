@@ -36,11 +36,6 @@ Module MailMod
                     mail.UseDefaultCredentials = False
                     mail.Credentials = New System.Net.NetworkCredential(EmailUser, EmailPass)
                 End If
-                ' One connection, released after 100 ms idle, so it does not stay open between
-                ' notifications.
-                mail.ServicePoint.MaxIdleTime = 100
-                mail.ServicePoint.ConnectionLimit = 1
-                mail.ServicePoint.UseNagleAlgorithm = True
                 mail.Send(ThisMessage)
             End If
         Catch Err As Exception

@@ -280,8 +280,9 @@ Partial Module PDM1
         Dim psi As System.Diagnostics.ProcessStartInfo
         Try
             ' targetfile is ByRef, so the caller's string comes back wrapped in QT. Wrapping
-            ' happens only when systype is above 4 and the path contains a space.
-            If systype > 4 And Not (InStr(targetfile, " ") = 0) Then targetfile = QT & targetfile & QT   '; temp fix to handle multiword filepaths when using sw.exe
+            ' happens when systype is above 4, so that the path stays one argument, its
+            ' backslashes kept, under Mono too.
+            If systype > 4 Then targetfile = QT & targetfile & QT
 
             If exec = "" Then
                 MsgBox("Launchexec error:  No executable specified.")
@@ -300,8 +301,8 @@ Partial Module PDM1
             ' For scripting, the must be false for power shell command. Otherwise, no dir name for script execution will be recognized by the OS
             psi.UseShellExecute = False
             ' With UseShellExecute False, FileName must name an executable. A document path is not
-            ' opened through its file association.
-            System.Diagnostics.Process.Start(psi)
+            ' opened through its file association. The process is kept for the caller.
+            curprocess = System.Diagnostics.Process.Start(psi)
         Catch ex As Exception
             ' Returns False when exec is empty or the start throws. It returns True only after
             ' Process.Start returns.

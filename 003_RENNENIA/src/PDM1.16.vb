@@ -4,9 +4,8 @@ Partial Module PDM1
     Public LoadingRevs As Boolean
     Public CurMPLdate As String
 
-    Public Function filenamechars(ByRef inasc As Integer) As String
+    Public Function filenamechars(ByRef inasc As Integer) As Boolean
         On Error Resume Next
-        ' The Boolean is returned as the text "True" or "False" because the return type is String.
         filenamechars = False
         If inasc >= 48 And inasc <= 57 Then filenamechars = True    '0-9
         If inasc >= 65 And inasc <= 90 Then filenamechars = True    'A-Z
@@ -25,7 +24,7 @@ Partial Module PDM1
     End Function
 	
 	
-    Public Function dirnamechars(ByRef inasc As Integer) As String
+    Public Function dirnamechars(ByRef inasc As Integer) As Boolean
         On Error Resume Next
         ' Unlike file names, colon, period, $ and _ are rejected.
         dirnamechars = False

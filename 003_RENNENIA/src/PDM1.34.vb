@@ -73,16 +73,17 @@ Partial Module PDM1
 
     ''' <summary>
     ''' Opens document Index, application appid, of part number key (a missing one by its new path,
-    ''' so the application creates it there) in the executable of column 8, or in the viewer of
-    ''' column 9 when viewonly and one is set. A "*" in the name is looked up in LocalAppPath, as
-    ''' launchcopyapp does; no name at all means the program associated with the file. gethwnd is
-    ''' handed to launchexec.
+    ''' so the application creates it there) in the executable of column 8; when viewonly, a copy of
+    ''' it in nvtemp (copydoctotemp), in the viewer of column 9 when one is set. A "*" in the name is
+    ''' looked up in LocalAppPath, as launchcopyapp does; no name at all means the program
+    ''' associated with the file. gethwnd is handed to launchexec.
     ''' </summary>
     Sub launchapp(ByVal Index As Integer, ByVal key As String, ByVal appid As Integer, ByVal viewonly As Boolean, ByVal gethwnd As Boolean)
         On Error Resume Next
         Dim exec, target As String
         target = getanytarget(Index, appid, key)
         If target = "" Then target = makenewtarget(Index, appid, key, doc(Index, appid, 5))
+        If viewonly Then target = copydoctotemp(Index, appid, target)
         exec = doc(Index, appid, 8)
         If viewonly And doc(Index, appid, 9) <> "" Then exec = doc(Index, appid, 9)
         If InStr(exec, "*") > 0 Then exec = LocalAppPath & fdir(LocalAppPath & exec)

@@ -342,7 +342,7 @@ Partial Module PDM1
         End If
 
         If LoadfiletoList(NetworkDrive & "CONFIG\" & "BOM.CFG", frmNull.lstFile) Then
-            AllowAllBMgr = LoadBoolParam("Allow All BMg=", frmNull.lstFile, False)
+            AllowAllBMgr = LoadBoolParam("Allow All BMgr=", frmNull.lstFile, False)
             AllowAllBOMExports = LoadBoolParam("AllowAllBOMExports=", frmNull.lstFile, False)
             AlwaysOpenWithExcel = LoadBoolParam("AlwaysOpenWithExcel=", frmNull.lstFile, False)
             ChkDupRefs = LoadBoolParam("EnableChkDupRefs=", frmNull.lstFile, False)

@@ -302,7 +302,8 @@ errorfound:
         path = UCase(inpath)
 
         Dim i As Integer
-        i = InStrRev(path, "\")
+        ' Mono gives paths with "/", which Windows also accepts as a separator.
+        i = InStrRev(Replace(path, "/", "\"), "\")
         ' The name comes back upper-cased: "C:\a\b.txt" gives "B.TXT".
         If i = 0 Then getfilefrompath = path : Exit Function
 

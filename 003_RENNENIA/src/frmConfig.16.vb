@@ -71,7 +71,7 @@ Partial Friend Class frmConfig
 	Private Sub TabStrip1_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TabStrip1.KeyUp
 		On Error Resume Next
 		If e.KeyCode = System.Windows.Forms.Keys.F1 Then
-			' Help topics follow the 1-based tab position. Tabs 14 and 15 set nothing, so HelpID
+			' Help topics follow the 1-based tab position. Tabs 11 and 15 set nothing, so HelpID
 			' keeps its previous value.
 			If TabStrip1.SelectedIndex + 1 = 1 Then
 				HelpID = "ConfigDataFolder"
@@ -93,11 +93,11 @@ Partial Friend Class frmConfig
 				HelpID = "ControlVersions"
 			ElseIf TabStrip1.SelectedIndex + 1 = 10 Then
 				HelpID = "ConfigECOs"
-			ElseIf TabStrip1.SelectedIndex + 1 = 11 Then
-				HelpID = "ConfigProdCats"
 			ElseIf TabStrip1.SelectedIndex + 1 = 12 Then
-				HelpID = "AccessLogs"
+				HelpID = "ConfigProdCats"
 			ElseIf TabStrip1.SelectedIndex + 1 = 13 Then
+				HelpID = "AccessLogs"
+			ElseIf TabStrip1.SelectedIndex + 1 = 14 Then
 				HelpID = "SetupEmail"
 			End If
 			LaunchAdminHelp()

@@ -226,8 +226,8 @@ Partial Friend Class frmConfig
     End Sub
     Private Sub cmdHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdHelp.Click
         On Error Resume Next
-        ' Tab index 0 maps to frame 1. The order of this chain must follow the tab order, and tabs
-        ' beyond 14 get an empty HelpID.
+        ' Tab index 0 maps to frame 1. The order of this chain must follow the tab order; the ECO
+        ' Attribs tab (11) and tabs beyond 15 get an empty HelpID.
         setconfigframe = TabStrip1.SelectedIndex + 1
 
         If setconfigframe = 1 Then
@@ -250,13 +250,13 @@ Partial Friend Class frmConfig
             HelpID = "ControlVersions"
         ElseIf setconfigframe = 10 Then
             HelpID = "ConfigECOs"
-        ElseIf setconfigframe = 11 Then
-            HelpID = "ConfigProdCats"
         ElseIf setconfigframe = 12 Then
-            HelpID = "AccessLogs"
+            HelpID = "ConfigProdCats"
         ElseIf setconfigframe = 13 Then
-            HelpID = "config_email"
+            HelpID = "AccessLogs"
         ElseIf setconfigframe = 14 Then
+            HelpID = "config_email"
+        ElseIf setconfigframe = 15 Then
             HelpID = "ConfigBOMs"
         Else
             HelpID = ""

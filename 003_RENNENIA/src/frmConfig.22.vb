@@ -13,4 +13,10 @@ Partial Friend Class frmConfig
         ID = 4
         Time = 5
     End Enum
+
+    ' Either assignment option changes _optNoAssEdit_0, so one handler marks the tab changed.
+    Private Sub optNoAssEdit_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _optNoAssEdit_0.CheckedChanged
+        On Error Resume Next
+        cmdStatApply.Enabled = True
+    End Sub
 End Class

@@ -293,6 +293,8 @@ Partial Friend Class frmConfig
             lstfile2.Items.Add("SSL=N")
             Pdm1.EmailSSL = False
         End If
+        ' WritePassFileList only rewrites an existing file, so the first save creates it.
+        If Not IO.File.Exists(Pdm1.NetworkDrive & "CONFIG\EMAIL2.CFG") Then Pdm1.WritePassFileLine(Pdm1.NetworkDrive & "CONFIG\EMAIL2.CFG", "", False)
         Pdm1.WritePassFileList((Pdm1.NetworkDrive & "CONFIG\EMAIL2.CFG"), lstfile2, False)
         ' The file keeps the text as typed, but the in-memory values are trimmed.
         Pdm1.EmailServer = Trim(txtServer.Text)

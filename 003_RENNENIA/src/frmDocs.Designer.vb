@@ -20,12 +20,15 @@
 	Public WithEvents MainMenu1 As System.Windows.Forms.MenuStrip
 	Public WithEvents mnuFile As System.Windows.Forms.ToolStripMenuItem
 	Public WithEvents mnuNewDoc As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnuNewECO As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnuECR As System.Windows.Forms.ToolStripMenuItem
 	Public WithEvents mnudash3 As System.Windows.Forms.ToolStripSeparator
 	''' <summary>Recent documents 1 to 8 (RefreshLastDocsMenu); index 0 is not used.</summary>
 	Public mnuLast(8) As System.Windows.Forms.ToolStripMenuItem
 	Public WithEvents mnuView As System.Windows.Forms.ToolStripMenuItem
 	Public WithEvents mnuBOMTree As System.Windows.Forms.ToolStripMenuItem
 	Public WithEvents mnuMyECOs As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnuInUse As System.Windows.Forms.ToolStripMenuItem
 	Public WithEvents TreeView1 As System.Windows.Forms.TreeView
 	Public WithEvents TreeView As System.Windows.Forms.TreeView
 	Public WithEvents ImageList1 As System.Windows.Forms.ImageList
@@ -43,10 +46,13 @@
 		Me.MainMenu1 = New System.Windows.Forms.MenuStrip()
 		Me.mnuFile = New System.Windows.Forms.ToolStripMenuItem()
 		Me.mnuNewDoc = New System.Windows.Forms.ToolStripMenuItem()
+		Me.mnuNewECO = New System.Windows.Forms.ToolStripMenuItem()
+		Me.mnuECR = New System.Windows.Forms.ToolStripMenuItem()
 		Me.mnudash3 = New System.Windows.Forms.ToolStripSeparator()
 		Me.mnuView = New System.Windows.Forms.ToolStripMenuItem()
 		Me.mnuBOMTree = New System.Windows.Forms.ToolStripMenuItem()
 		Me.mnuMyECOs = New System.Windows.Forms.ToolStripMenuItem()
+		Me.mnuInUse = New System.Windows.Forms.ToolStripMenuItem()
 		Me.TreeView1 = New System.Windows.Forms.TreeView()
 		Me.TreeView = New System.Windows.Forms.TreeView()
 		Me.ImageList1 = New System.Windows.Forms.ImageList(Me.components)
@@ -62,11 +68,18 @@
 		'
 		Me.MainMenu1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFile, Me.mnuView})
 		Me.MainMenu1.Name = "MainMenu1"
-		Me.mnuFile.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuNewDoc, Me.mnudash3})
+		Me.mnuFile.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuNewDoc, Me.mnuNewECO, Me.mnuECR, Me.mnudash3})
 		Me.mnuFile.Name = "mnuFile"
 		Me.mnuFile.Text = "&File"
 		Me.mnuNewDoc.Name = "mnuNewDoc"
 		Me.mnuNewDoc.Text = "&New Document"
+		Me.mnuNewDoc.Enabled = False
+		Me.mnuNewECO.Name = "mnuNewECO"
+		Me.mnuNewECO.Text = "New &ECO"
+		Me.mnuNewECO.Enabled = False
+		Me.mnuECR.Name = "mnuECR"
+		Me.mnuECR.Text = "New Eng. Change &Request"
+		Me.mnuECR.Enabled = False
 		Me.mnudash3.Name = "mnudash3"
 		Me.mnudash3.Visible = False
 		For i = 1 To 8
@@ -74,8 +87,9 @@
 			Me.mnuLast(i).Name = "_mnuLast_" & i
 			Me.mnuLast(i).Visible = False
 			Me.mnuFile.DropDownItems.Add(Me.mnuLast(i))
+			AddHandler Me.mnuLast(i).Click, AddressOf mnuLast_Click
 		Next
-		Me.mnuView.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuBOMTree, Me.mnuMyECOs})
+		Me.mnuView.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuBOMTree, Me.mnuMyECOs, Me.mnuInUse})
 		Me.mnuView.Name = "mnuView"
 		Me.mnuView.Text = "&View"
 		Me.mnuBOMTree.CheckOnClick = True
@@ -83,6 +97,8 @@
 		Me.mnuBOMTree.Text = "&BOM Tree"
 		Me.mnuMyECOs.Name = "mnuMyECOs"
 		Me.mnuMyECOs.Text = "&My ECOs"
+		Me.mnuInUse.Name = "mnuInUse"
+		Me.mnuInUse.Text = "All &Reserved Documents"
 		'
 		'ImageList1 (part icons, 37) and ImageList3 (16): blank placeholders
 		'
@@ -136,6 +152,7 @@
 			Me.cmdDoc(i).Size = New System.Drawing.Size(140, 24)
 			Me.cmdDoc(i).TextAlign = System.Drawing.ContentAlignment.MiddleCenter
 			Me.pnlDocs.Controls.Add(Me.cmdDoc(i))
+			AddHandler Me.cmdDoc(i).CheckStateChanged, AddressOf cmdDoc_CheckStateChanged
 		Next
 		Me.lstTemp.Name = "lstTemp"
 		Me.lstTemp.Visible = False

@@ -80,11 +80,11 @@ Partial Friend Class frmECO
 
         cmdPrevECO.Focus()
 
-        ' An OLE colour with the high bit set names a system colour; &H8000000F is the button-face
-        ' colour, which makes the boxes look read-only.
-        txtNewDesc.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
-        Text1.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
-        lstChgAfcts.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+        ' The button-face colour (OLE &H8000000F, which Mono's FromOle reads as near black) makes
+        ' the boxes look read-only.
+        txtNewDesc.BackColor = System.Drawing.SystemColors.Control
+        Text1.BackColor = System.Drawing.SystemColors.Control
+        lstChgAfcts.BackColor = System.Drawing.SystemColors.Control
 
         ' In view mode the menu item only closes the form, so it stays enabled with new text.
         mnuSave.Text = "Exit"

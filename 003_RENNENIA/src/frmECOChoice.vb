@@ -649,11 +649,11 @@ Friend Class frmECOChoice
                 Check1.Focus()
                 Exit Sub
             End If
-            ' For design changes only, this form is also disabled while frmECO takes over.
+            ' For design changes only, the main forms stay disabled while frmECO takes over.
+            ' (This form is not disabled: it closes below, and Mono leaves a disabled form open.)
             ECOType = 1
             frmPDM.Enabled = False
             frmDocs.Enabled = False
-            Me.Enabled = False
         ElseIf chkCorrection.CheckState = CheckState.Checked Then
             ECOType = 2
         ElseIf chkPNsub.CheckState = CheckState.Checked Then

@@ -177,7 +177,7 @@ Public Class frmInUse
                 If tempicon Is Nothing Then
                     rowdata(1) = frmDocs.ImageList3.Images(15)
                 Else
-                    rowdata(1) = tempicon
+                    rowdata(1) = tempicon.ToBitmap
                 End If
 
                 rowdata(2) = PDM1.doc(Val(PDM1.GetLineArg(tempstring, 4)), Val(PDM1.GetLineArg(tempstring, 5)), 2)

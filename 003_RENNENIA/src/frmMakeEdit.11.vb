@@ -209,7 +209,7 @@ Partial Friend Class frmMakeEdit
                             StartLine = lstExport.Items.Count - 1
                         Else
                             For ff = StartLine To StartLine + jj - 1
-                                If UCase(MfgName) = UCase(GetLineArg(lstExport.Items.Item(ff).ToString, 4)) And UCase(MfgPN) = UCase(GetLineArg(lstExport.Items.Item(ff).ToString, 5)) Then Exit For
+                                If UCase(MfgName) = UCase(GetLineArg(lstExport.Items.Item(ff).ToString, 5)) And UCase(MfgPN) = UCase(GetLineArg(lstExport.Items.Item(ff).ToString, 6)) Then Exit For
                             Next
                             ' When no match ends the loop early, ff finishes one past the end
                             ' value, which is StartLine + jj. Only then is the manufacturer and

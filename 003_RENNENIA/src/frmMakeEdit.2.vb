@@ -194,7 +194,7 @@ Partial Friend Class frmMakeEdit
             End If
         Else 'Include Revision
             'handle rev if formatted P/Ns were used
-            CurSelKey = LoadRevs(CurSelKey, cmbRevs, False)
+            CurSelKey = LoadRevs(GetPNRoot(CurSelKey), cmbRevs, False)
             ' An empty Label5 means no BOM is loaded yet, so a revision can still be picked. With
             ' a BOM open, the revision is only shown.
             If Label5.Text = "" Then 'New BOM load

@@ -84,8 +84,8 @@ Friend Class frmMyECOs
     Private Sub Grid_CellContentDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.CellContentDoubleClick
         On Error Resume Next
 
-        'if it's the open ECO list do nothing
-        If Me.Text = "Open ECOs" Or Me.Text = "ECOs" Then Exit Sub
+        'if it's the open ECO list do nothing (the title is shown after InitializeForm's prefix)
+        If Replace(Me.Text, TitleText & " - ", "") = "Open ECOs" Or Replace(Me.Text, TitleText & " - ", "") = "ECOs" Then Exit Sub
 
         If frmECO.Visible = True Then
             frmECO.Close()
@@ -126,6 +126,7 @@ Friend Class frmMyECOs
         End If
         ' This uses the selected part, because currentkey was set to it above.
         GetDescription(CurrentKey)
+        NewECO = False
         frmECO.Show()
         frmECO.WindowState = System.Windows.Forms.FormWindowState.Normal
         frmECO.Focus()

@@ -252,6 +252,7 @@ Partial Friend Class frmPDM
 		Call LoadDocArray()
 
 		TimerNotifs.Enabled = True
+		TimerDocRes.Enabled = True
 
 		GridNotif.Top = 20
 		GridNotif.Left = 2

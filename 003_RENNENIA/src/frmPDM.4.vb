@@ -38,11 +38,11 @@ Partial Friend Class frmPDM
             Dim msg As String
             For Each fline In My.Computer.FileSystem.GetFiles(NetworkDrive & "CONFIG\NVCURRENT\", FileIO.SearchOption.SearchTopLevelOnly, "RENNENIA*.EXE")
                 Dim fname As String = GETFILEFROMPATH(fline)
-                ' The revision is read from characters 6 to 8 of the file name. Names of 7
-                ' characters or fewer count as 0. Only a value above 799 posts the notice, and
-                ' only once per tick.
+                ' The revision is read from characters 9 to 11 of the file name, after "RENNENIA".
+                ' Names of 7 characters or fewer count as 0. Only a value above 799 posts the
+                ' notice, and only once per tick.
                 If Len(fname) > 7 Then
-                    revNo = Val(Mid(fname, 6, 3))
+                    revNo = Val(Mid(fname, 9, 3))
                 Else
                     revNo = 0
                 End If

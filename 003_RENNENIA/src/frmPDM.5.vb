@@ -43,7 +43,7 @@ Partial Friend Class frmPDM
                 If icx Is Nothing Then
                     dline(1) = frmDocs.ImageList3.Images(15)
                 Else
-                    dline(1) = icx
+                    dline(1) = icx.ToBitmap
                 End If
 
                 dline(2) = doc(Val(GetLineArg(tstr, 4)), Val(GetLineArg(tstr, 5)), 2)

@@ -70,7 +70,7 @@ Partial Friend Class frmParts
         For Each foundfile As String In My.Computer.FileSystem.GetFiles _
                 (NetworkDrive & "boms\", FileIO.SearchOption.SearchTopLevelOnly, "*.BOM")
 
-            Bfile = UCase(foundfile)
+            Bfile = foundfile
             PN = ConverDocToPN(getfilefrompath(GetFileWithoutExtension(Bfile)))
 
             ' If searchinprogress is cleared while DoEvents runs, the scan stops before any file

@@ -10,7 +10,7 @@ Partial Friend Class frmSupply
     ''' in the same order as the heading, so a field added or moved must change the heading text in
     ''' both branches, the record line and both GetLineArg lists.
     ''' </summary>
-    Public Sub mnuExpSuppliers_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuExpSuppliers.Click
+    Public Sub mnuExpSuppliers_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuExpSuppliers.Click, mnuTextExport.Click
 		
         Dim i As Integer
         Dim Answ As Microsoft.VisualBasic.MsgBoxResult
@@ -90,7 +90,6 @@ Partial Friend Class frmSupply
             ' Only top-level .DAT files in the Suppliers folder are read. If there are none, the
             ' output holds the heading alone.
             For Each fileNamea As String In My.Computer.FileSystem.GetFiles(PDM1.NetworkDrive & "Suppliers\", FileIO.SearchOption.SearchTopLevelOnly, "*.DAT")
-                fileNamea = UCase(fileNamea)
                 PDM1.LoadfiletoList(fileNamea, lstFile)
                 ' Fields are joined with PDM1.TB whatever the output type. The Excel loop and the
                 ' text loop both split on that separator.

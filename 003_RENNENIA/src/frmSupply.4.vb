@@ -7,7 +7,7 @@ Partial Friend Class frmSupply
 
     Public WithEvents lstPrint As System.Windows.Forms.ListBox
 
-    Public Sub mnuImpSup_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuImpSup.Click
+    Public Sub mnuImpSup_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuImpSup.Click, mnuTextImport.Click
         Dim A As Integer
         Dim I As Integer
         Dim R As Integer

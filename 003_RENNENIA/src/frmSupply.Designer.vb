@@ -94,12 +94,10 @@
 		Me.mnuAddDoc.Text = "&Attach Document"
 		Me.mnuSearch.Name = "mnuSearch"
 		Me.mnuSearch.Text = "&Where Used"
-		Me.mnuTextImport.Enabled = False
 		Me.mnuTextImport.Name = "mnuTextImport"
 		Me.mnuTextImport.Text = "IMPORT"
 		Me.mnuImpSup.Name = "mnuImpSup"
 		Me.mnuImpSup.Text = "      &Suppliers"
-		Me.mnuTextExport.Enabled = False
 		Me.mnuTextExport.Name = "mnuTextExport"
 		Me.mnuTextExport.Text = "EXPORT"
 		Me.mnuExpSuppliers.Name = "mnuExpSuppliers"
@@ -138,6 +136,7 @@
 		Me.lstSuppliers.IntegralHeight = False
 		Me.lstSuppliers.Location = New System.Drawing.Point(8, 78)
 		Me.lstSuppliers.Name = "lstSuppliers"
+		Me.lstSuppliers.Sorted = True
 		Me.lstSuppliers.Size = New System.Drawing.Size(180, 340)
 		Me.lstSuppliers.TabIndex = 2
 		Me.Label2.Location = New System.Drawing.Point(8, 427)

@@ -21,7 +21,7 @@ Partial Class frmWhere
 	Public WithEvents Check12 As System.Windows.Forms.CheckBox
 #End Region
 
-	Private Sub Check10_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+	Private Sub Check10_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Check10.MouseUp
 		' With Resume Next, a failure while loading the list still lets the later steps run, so
 		' the other boxes are cleared and search is re-evaluated.
 		On Error Resume Next
@@ -59,7 +59,7 @@ Partial Class frmWhere
 		lblSearch.Text = ""
 	End Sub
 
-	Private Sub Check11_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+	Private Sub Check11_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Check11.MouseUp
 
 		Dim OneLine As String
 
@@ -110,7 +110,7 @@ Partial Class frmWhere
 		lblSearch.Text = ""
 	End Sub
 
-	Private Sub Check12_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+	Private Sub Check12_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Check12.MouseUp
 		On Error Resume Next
 		' Text2 and Check5, Check6, Check7, Check12 and Check13 form a separate rule from the
 		' cmbList filters. Any number of these boxes may be set, and at least one plus non-empty
@@ -119,13 +119,13 @@ Partial Class frmWhere
 		lblSearch.Text = ""
 	End Sub
 
-	Private Sub Check13_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+	Private Sub Check13_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Check13.MouseUp
 		On Error Resume Next
 		If (Text2.Text <> "") And (Check5.CheckState + Check6.CheckState + Check7.CheckState + Check12.CheckState + Check13.CheckState) > 0 Then cmdSearch.Enabled = True Else cmdSearch.Enabled = False
 		lblSearch.Text = ""
 	End Sub
 
-	Private Sub Check2_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub Check2_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Check2.CheckStateChanged
 		On Error Resume Next
 		If Check2.CheckState = System.Windows.Forms.CheckState.Checked Then
 			' The scope boxes are exclusive, so checking one clears the other three.
@@ -138,7 +138,7 @@ Partial Class frmWhere
 		lblSearch.Text = ""
 	End Sub
 
-	Private Sub Check2_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs)
+	Private Sub Check2_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles Check2.KeyUp
 		Dim KeyCode As Integer = eventArgs.KeyCode
 		On Error Resume Next
 		If KeyCode = System.Windows.Forms.Keys.F1 Then
@@ -146,20 +146,20 @@ Partial Class frmWhere
 		End If
 	End Sub
 
-	Private Sub Check2_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+	Private Sub Check2_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Check2.MouseMove
 		On Error Resume Next
 		' Hovering sets HelpID, and F1 help uses that topic for these boxes.
 		HelpID = "WhereUsedUtility"
 	End Sub
 
-	Private Sub Check2_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+	Private Sub Check2_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Check2.MouseUp
 		On Error Resume Next
 		' By MouseUp the click has already toggled the box. A sum of 0 means the only checked
 		' scope was just cleared, so it is set again and one scope always stays selected.
 		If (chkAllBOMs.CheckState + Check2.CheckState + Check3.CheckState + Check4.CheckState) = 0 Then Check2.CheckState = System.Windows.Forms.CheckState.Checked
 	End Sub
 
-	Private Sub Check3_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub Check3_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Check3.CheckStateChanged
 		On Error Resume Next
 		If Check3.CheckState = System.Windows.Forms.CheckState.Checked Then
 			Check2.CheckState = System.Windows.Forms.CheckState.Unchecked
@@ -170,7 +170,7 @@ Partial Class frmWhere
 		lblSearch.Text = ""
 	End Sub
 
-	Private Sub Check3_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs)
+	Private Sub Check3_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles Check3.KeyUp
 		Dim KeyCode As Integer = eventArgs.KeyCode
 		On Error Resume Next
 		If KeyCode = System.Windows.Forms.Keys.F1 Then
@@ -178,17 +178,17 @@ Partial Class frmWhere
 		End If
 	End Sub
 
-	Private Sub Check3_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+	Private Sub Check3_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Check3.MouseMove
 		On Error Resume Next
 		HelpID = "WhereUsedUtility"
 	End Sub
 
-	Private Sub Check3_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+	Private Sub Check3_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Check3.MouseUp
 		On Error Resume Next
 		If (chkAllBOMs.CheckState + Check2.CheckState + Check3.CheckState + Check4.CheckState) = 0 Then Check3.CheckState = System.Windows.Forms.CheckState.Checked
 	End Sub
 
-	Private Sub Check4_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub Check4_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Check4.CheckStateChanged
 		On Error Resume Next
 		If Check4.CheckState = System.Windows.Forms.CheckState.Checked Then
 			Check2.CheckState = System.Windows.Forms.CheckState.Unchecked
@@ -199,7 +199,7 @@ Partial Class frmWhere
 		lblSearch.Text = ""
 	End Sub
 
-	Private Sub Check4_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs)
+	Private Sub Check4_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles Check4.KeyUp
 		Dim KeyCode As Integer = eventArgs.KeyCode
 		On Error Resume Next
 		If KeyCode = System.Windows.Forms.Keys.F1 Then
@@ -207,12 +207,12 @@ Partial Class frmWhere
 		End If
 	End Sub
 
-	Private Sub Check4_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+	Private Sub Check4_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Check4.MouseMove
 		On Error Resume Next
 		HelpID = "WhereUsedUtility"
 	End Sub
 
-	Private Sub Check4_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+	Private Sub Check4_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Check4.MouseUp
 		On Error Resume Next
 		If (chkAllBOMs.CheckState + Check2.CheckState + Check3.CheckState + Check4.CheckState) = 0 Then Check4.CheckState = System.Windows.Forms.CheckState.Checked
 	End Sub
@@ -235,7 +235,7 @@ Partial Class frmWhere
 		lblSearch.Text = ""
 	End Sub
 
-	Private Sub Check8_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+	Private Sub Check8_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Check8.MouseUp
 		On Error Resume Next
 		cmbList.Text = ""
 		If Check8.CheckState = System.Windows.Forms.CheckState.Checked Then
@@ -260,7 +260,7 @@ Partial Class frmWhere
 		lblSearch.Text = ""
 	End Sub
 
-	Private Sub Check9_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+	Private Sub Check9_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Check9.MouseUp
 		On Error Resume Next
 		cmbList.Text = ""
 		If Check9.CheckState = System.Windows.Forms.CheckState.Checked Then
@@ -285,14 +285,14 @@ Partial Class frmWhere
 		lblSearch.Text = ""
 	End Sub
 
-	Private Sub cmbList_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub cmbList_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmbList.TextChanged
 		On Error Resume Next
 		' Typing re-runs the same enable rule on each keystroke. Unlike SelectedIndexChanged, it
 		' leaves lblSearch untouched.
 		If cmbList.Text <> "" And (Check8.CheckState + Check9.CheckState + Check10.CheckState + Check11.CheckState + ChkUOM.CheckState + chkECO.CheckState) > 0 Then cmdSearch.Enabled = True Else cmdSearch.Enabled = False
 	End Sub
 
-	Private Sub cmbList_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub cmbList_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmbList.SelectedIndexChanged
 		On Error Resume Next
 		If cmbList.Text <> "" And (Check8.CheckState + Check9.CheckState + Check10.CheckState + Check11.CheckState + ChkUOM.CheckState + chkECO.CheckState) > 0 Then cmdSearch.Enabled = True Else cmdSearch.Enabled = False
 		lblSearch.Text = ""

@@ -3,7 +3,7 @@ Option Explicit On
 Imports VB = Microsoft.VisualBasic
 Partial Friend Class frmWhere
     Inherits System.Windows.Forms.Form
-    Private Sub cmdSearch_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cmdSearch_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSearch.CheckStateChanged
         Dim p, A, indent, indent2, pos, J As Integer
         Dim ky, Fln, l As String
         ' Reused row buffer indexed by grid column: 0 icon, 1 P/N text, 4 description, 5 full P/N.
@@ -574,7 +574,7 @@ Partial Friend Class frmWhere
                         lblSearch.Text = "Searching P/N " & DisplayPN(attrib.pn) & "..."
                         If Check12.CheckState = 1 Then
                             If num = 0 Then 'LOOKING ON DESCRIPTION
-                                If InStr(attrib.desc, Fln) > 0 Then
+                                If InStr(UCase(attrib.desc), Fln) > 0 Then
                                     If ShowPartsIcons = True Then
                                         vaData(0) = GetGridItemIcon(attrib.pn)
                                     End If
@@ -586,7 +586,7 @@ Partial Friend Class frmWhere
                                 End If
 
                             ElseIf num = 1 Then 'AND
-                                If InStr(attrib.desc, Fln) > 0 And InStr(attrib.desc, Fln2) > 0 Then
+                                If InStr(UCase(attrib.desc), Fln) > 0 And InStr(UCase(attrib.desc), Fln2) > 0 Then
                                     If ShowPartsIcons = True Then
                                         vaData(0) = GetGridItemIcon(attrib.pn)
                                     End If
@@ -598,7 +598,7 @@ Partial Friend Class frmWhere
                                 End If
 
                             ElseIf num = 2 Then 'OR
-                                If InStr(attrib.desc, Fln) > 0 Or InStr(attrib.desc, Fln2) > 0 Then
+                                If InStr(UCase(attrib.desc), Fln) > 0 Or InStr(UCase(attrib.desc), Fln2) > 0 Then
                                     If ShowPartsIcons = True Then
                                         vaData(0) = GetGridItemIcon(attrib.pn)
                                     End If
@@ -614,7 +614,7 @@ Partial Friend Class frmWhere
                         ' two rows.
                         If Check13.CheckState = 1 Then
                             If num = 0 Then 'LOOKING ON NOTES
-                                If InStr(attrib.note, Fln) > 0 Then
+                                If InStr(UCase(attrib.note), Fln) > 0 Then
                                     If ShowPartsIcons = True Then
                                         vaData(0) = GetGridItemIcon(attrib.pn)
                                     End If
@@ -626,7 +626,7 @@ Partial Friend Class frmWhere
                                 End If
 
                             ElseIf num = 1 Then 'AND
-                                If InStr(attrib.note, Fln) > 0 And InStr(attrib.note, Fln2) > 0 Then
+                                If InStr(UCase(attrib.note), Fln) > 0 And InStr(UCase(attrib.note), Fln2) > 0 Then
                                     If ShowPartsIcons = True Then
                                         vaData(0) = GetGridItemIcon(attrib.pn)
                                     End If
@@ -638,7 +638,7 @@ Partial Friend Class frmWhere
                                 End If
 
                             ElseIf num = 2 Then 'OR
-                                If InStr(attrib.note, Fln) > 0 Or InStr(attrib.note, Fln2) > 0 Then
+                                If InStr(UCase(attrib.note), Fln) > 0 Or InStr(UCase(attrib.note), Fln2) > 0 Then
                                     If ShowPartsIcons = True Then
                                         vaData(0) = GetGridItemIcon(attrib.pn)
                                     End If
@@ -747,7 +747,7 @@ Partial Friend Class frmWhere
                     ProgBar.Maximum = File1.Items.Count
                     For I = 0 To lstPrefixes.Items.Count - 1
                         stp = GetPNPrfx(lstPrefixes.Items(I).ToString)
-                        LoadPrefixtoList(stp, lstParts, True)
+                        LoadPrefixtoList(stp, lstParts, False)
                         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
                         For In_Renamed = 0 To lstParts.Items.Count - 1
                             If IncludeRev = False Then
@@ -865,7 +865,7 @@ Partial Friend Class frmWhere
 
                             stp = GetPNPrfx(lstPrefixes.Items(I).ToString)
 
-                            LoadPrefixtoList(stp, lstParts, True)
+                            LoadPrefixtoList(stp, lstParts, False)
                             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
                             For In_Renamed = 0 To lstParts.Items.Count - 1

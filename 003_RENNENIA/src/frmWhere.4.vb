@@ -5,7 +5,7 @@ Imports Microsoft.VisualBasic.Compatibility
 Partial Friend Class frmWhere
     Inherits System.Windows.Forms.Form
 
-    Private Sub cmdSearch_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs)
+    Private Sub cmdSearch_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles cmdSearch.KeyUp
         Dim KeyCode As Short = eventArgs.KeyCode
         Dim Shift As Short = eventArgs.KeyData \ &H10000
         On Error Resume Next
@@ -13,7 +13,7 @@ Partial Friend Class frmWhere
         If KeyCode <> System.Windows.Forms.Keys.F1 Then Exit Sub
         Call PDM1.LaunchUserHelp()
     End Sub
-    Private Sub cmdSearch_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+    Private Sub cmdSearch_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdSearch.MouseMove
         Dim Button As Short = eventArgs.Button \ &H100000
         Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
         Dim X As Single = VB6.PixelsToTwipsX(eventArgs.X)
@@ -23,7 +23,7 @@ Partial Friend Class frmWhere
         PDM1.HelpID = "WhereUsedUtility"
     End Sub
     'set flags to stop all search operations, then close this form
-    Private Sub cmdCancel_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cmdCancel_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCancel.CheckStateChanged
 
         On Error Resume Next
         ' Once the form is closing, this stops the handler from acting again, including the call
@@ -119,7 +119,7 @@ Partial Friend Class frmWhere
         PDM1.searchinprogress = False
     End Sub
 
-    Private Sub cmdCancel_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs)
+    Private Sub cmdCancel_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles cmdCancel.KeyUp
         Dim KeyCode As Short = eventArgs.KeyCode
         Dim Shift As Short = eventArgs.KeyData \ &H10000
         On Error Resume Next
@@ -127,7 +127,7 @@ Partial Friend Class frmWhere
         Call PDM1.LaunchUserHelp()
     End Sub
 
-    Private Sub frmWhere_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub frmWhere_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         Dim NewWhrus(4) As Object
         On Error Resume Next
         closeflag = False
@@ -212,7 +212,7 @@ Partial Friend Class frmWhere
         GWdesc.Width = Me.Width
     End Sub
 
-    Private Sub frmWhere_Resize(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs)
+    Private Sub frmWhere_Resize(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Resize
         On Error Resume Next
         ' The layout follows the form height. At 471 the grid is 167 high, the buttons are at 363,
         ' the progress bar at 387 and the status label at 407.
@@ -236,7 +236,7 @@ Partial Friend Class frmWhere
 
     End Sub
 
-    Private Sub frmWhere_FormClosed(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub frmWhere_FormClosed(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         On Error Resume Next
         ' Runs the Cancel logic on close, so a search still running gets cancelflag and its loop
         ' stops at the next job file.
@@ -246,7 +246,7 @@ Partial Friend Class frmWhere
         Cursor.Current = System.Windows.Forms.Cursors.Default
     End Sub
 
-    Private Sub Label1_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+    Private Sub Label1_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Label1.MouseMove
         Dim Button As Short = eventArgs.Button \ &H100000
         Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
         Dim X As Single = VB6.PixelsToTwipsX(eventArgs.X)
@@ -273,7 +273,7 @@ Partial Friend Class frmWhere
         PDM1.HelpID = "WhereUsedUtility"
     End Sub
 
-    Public Sub mnuClip_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Public Sub mnuClip_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuClip.Click
 
         Dim tempstr As String
         Dim I As Integer
@@ -297,7 +297,7 @@ Partial Friend Class frmWhere
         System.Windows.Forms.Application.DoEvents()
     End Sub
 
-    Public Sub mnuPrint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Public Sub mnuPrint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuPrint.Click
 
         Dim liststr As String
         Dim I As Integer
@@ -390,7 +390,7 @@ Partial Friend Class frmWhere
 
     End Sub
 
-    Private Sub cmdCancel_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+    Private Sub cmdCancel_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdCancel.MouseMove
         Dim Button As Short = eventArgs.Button \ &H100000
         Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
         Dim X As Single = eventArgs.X
@@ -453,7 +453,7 @@ Partial Friend Class frmWhere
     End Sub
 
 
-    Private Sub Text1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Text1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text1.DoubleClick
         On Error Resume Next
         Text1.SelectionStart = 0
         Text1.SelectionLength = Len(Text1.Text)

@@ -16,7 +16,7 @@ Partial Friend Class frmWhere
     ''' Each typed character is uppercased unless a search is running, when the key passes through
     ''' unchanged. A character code of 0 is marked handled so it is dropped rather than inserted.
     ''' </summary>
-    Private Sub Text1_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub Text1_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles Text1.KeyPress
         Dim KeyAscii As Integer = Asc(eventArgs.KeyChar)
         ' Any error in this handler is skipped and execution resumes at the next statement.
         On Error Resume Next
@@ -34,7 +34,7 @@ Partial Friend Class frmWhere
     ''' enabling Search is checked again. F1 opens help and skips the rest, and nothing changes
     ''' while a search is running.
     ''' </summary>
-    Private Sub Text1_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs)
+    Private Sub Text1_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles Text1.KeyUp
         Dim KeyCode As Integer = eventArgs.KeyCode
         On Error Resume Next
         If KeyCode = System.Windows.Forms.Keys.F1 Then
@@ -81,7 +81,7 @@ Partial Friend Class frmWhere
         lblSearch.text = ""
     End Sub
 
-    Private Sub Text1_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+    Private Sub Text1_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Text1.MouseMove
         On Error Resume Next
         HelpID = "WhereUsedUtility"
     End Sub
@@ -101,7 +101,7 @@ Partial Friend Class frmWhere
     End Sub
 
 
-    Private Sub txtRev_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtRev_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtRev.KeyPress
         Dim KeyAscii As Integer = Asc(e.KeyChar)
         On Error Resume Next
         If searchinprogress = False Then
@@ -117,7 +117,7 @@ Partial Friend Class frmWhere
     ''' The key is rebuilt the same way as in the part box. Here the grid is left as it is, and
     ''' there is no quantity branch.
     ''' </summary>
-    Private Sub txtRev_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtRev_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles txtRev.KeyUp
         Dim KeyCode As Integer = eventArgs.KeyCode
         On Error Resume Next
         If KeyCode = System.Windows.Forms.Keys.F1 Then
@@ -381,7 +381,7 @@ Partial Friend Class frmWhere
 
     End Sub
 
-    Private Sub Text1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Text1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text1.TextChanged
 
     End Sub
 
@@ -520,13 +520,13 @@ Partial Friend Class frmWhere
 
     End Sub
 
-    Private Sub cmdSearch_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmdSearch_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdSearch.CheckedChanged
     End Sub
 
-    Private Sub txtRev_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtRev_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtRev.TextChanged
 
     End Sub
 
-    Private Sub cmdCancel_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmdCancel_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdCancel.CheckedChanged
     End Sub
 End Class

@@ -5,6 +5,9 @@
 		MyBase.New()
 		'This call is required by the Windows Form Designer.
 		InitializeComponent()
+		' ImageList1's pictures can't be had (the designer reads no image stream); index 2, the job and
+		' supplier icon, is a blank placeholder like the part icons of frmDocs.ImageList1.
+		For i As Integer = 0 To 2 : ImageList1.Images.Add(New System.Drawing.Bitmap(16, 16)) : Next
 	End Sub
 	'Form overrides dispose to clean up the component list.
 	<System.Diagnostics.DebuggerNonUserCode()> Protected Overloads Overrides Sub Dispose(ByVal Disposing As Boolean)

@@ -81,9 +81,6 @@ Partial Friend Class frmWhere
             (NetworkDrive & "boms\", _
             Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly, "*.BOM")
 
-            ' The path is upper-cased before the parent part number is derived from the file name.
-            ' The latest-revision test compares that number with "=", which is case-sensitive.
-            file1a = UCase(file1a)
             ' Cancel is seen only between files. A file already being read is finished first.
             ' inserted = True marks the run as cancelled for the closing message.
             If cancelflag = True Then
@@ -411,7 +408,7 @@ Partial Friend Class frmWhere
         searchinprogress = False
     End Sub
 
-    Private Sub Check1_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Check1_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkAllBOMs.CheckStateChanged
         On Error Resume Next
         ' All BOMs excludes Check2 to Check4, and the latest-revision option is offered with it.
         If Me.chkAllBOMs.CheckState = CheckState.Checked Then
@@ -424,20 +421,20 @@ Partial Friend Class frmWhere
         lblSearch.Text = ""
     End Sub
 
-    Private Sub Check1_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs)
+    Private Sub Check1_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles chkAllBOMs.KeyUp
         Dim KeyCode As Short = eventArgs.KeyCode
         On Error Resume Next
         ' F1 opens user help from this control.
         If KeyCode = System.Windows.Forms.Keys.F1 Then LaunchUserHelp()
     End Sub
 
-    Private Sub Check1_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+    Private Sub Check1_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles chkAllBOMs.MouseMove
         On Error Resume Next
         ' Set while the pointer is over the control, so F1 help there uses this topic.
         HelpID = "WhereUsedUtility"
     End Sub
 
-    Private Sub Check1_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+    Private Sub Check1_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles chkAllBOMs.MouseUp
         On Error Resume Next
         ' CheckState values are 0 for Unchecked, 1 for Checked and 2 for Indeterminate. The sum is
         ' 0 only when all four boxes are off. chkAllBOMs is then turned back on, so one option

@@ -62,8 +62,16 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
             Return Nothing
         End Function
 
+        ''' <summary>
+        ''' The item keeps its place, as in VB6, even in a sorted list (Mono would sort the list again):
+        ''' the list's sorted flag is set aside, without sorting, while the item changes.
+        ''' </summary>
         Public Sub SetItemString(List As ListBox, Index As Integer, Text As String)
+            Dim Flag As Global.System.Reflection.FieldInfo = GetType(ListBox).GetField("sorted", Global.System.Reflection.BindingFlags.NonPublic Or Global.System.Reflection.BindingFlags.Instance)
+            Dim Sorted As Boolean = List.Sorted
+            If Flag IsNot Nothing Then Flag.SetValue(List, False)
             List.Items(Index) = Text
+            If Flag IsNot Nothing Then Flag.SetValue(List, Sorted)
         End Sub
 
         Private Function ScreenDpi(Horizontal As Boolean) As Single
