@@ -415,14 +415,14 @@ L0:
         If Right(destdir, 1) <> "\" Then destdir = destdir & "\"
 
         For Each tn In My.Computer.FileSystem.GetFiles(srcdir)
-            tdn = destdir & getfilefrompath(tn)
+            tdn = destdir & IO.Path.GetFileName(tn)
             If Not My.Computer.FileSystem.FileExists(tdn) Then
                 My.Computer.FileSystem.CopyFile(tn, tdn)
             End If
         Next
 
         For Each d In My.Computer.FileSystem.GetDirectories(srcdir)
-            tdn = destdir & getfilefrompath(d)
+            tdn = destdir & IO.Path.GetFileName(d)
             If Not My.Computer.FileSystem.DirectoryExists(tdn) Then
                 My.Computer.FileSystem.CreateDirectory(tdn)
             End If

@@ -143,7 +143,7 @@ Partial Module PDM1
             FileCopy(kPath, datapath & HelpPath & getfilefrompath(kPath))
         Next kPath
 
-        For Each plist In My.Computer.FileSystem.GetFiles(NetworkDrive & "CONFIG\", FileIO.SearchOption.SearchTopLevelOnly, "*.psw")
+        For Each plist In My.Computer.FileSystem.GetFiles(NetworkDrive & "CONFIG\", FileIO.SearchOption.SearchTopLevelOnly, "*.PSW")
             ' Upper-casing the whole path changes nothing on a case-insensitive Windows file
             ' system. It only makes the copied file name upper case.
             plist = VB.UCase(plist)

@@ -376,12 +376,12 @@ Partial Module PDM1
         inctl.Items.Clear()
 
         For Each tstr In My.Computer.FileSystem.GetFiles( _
-                    inpath, FileIO.SearchOption.SearchTopLevelOnly, "*.exe")
+                    inpath, FileIO.SearchOption.SearchTopLevelOnly, "*.EXE")
             inctl.Items.Add(getfilefrompath(tstr))
         Next
 
         For Each tstr In My.Computer.FileSystem.GetFiles( _
-                    inpath, FileIO.SearchOption.SearchTopLevelOnly, "*.htm")
+                    inpath, FileIO.SearchOption.SearchTopLevelOnly, "*.HTM")
             inctl.Items.Add(getfilefrompath(tstr))
         Next
 

@@ -226,7 +226,7 @@ Partial Friend Class frmConfig
             ' Both sides are uppercase, so the exclusion ignores case.
             If file <> UCase("log.DAT") And file <> UCase("xfr.DAT") And file <> UCase("usr.DAT") Then
                 ' Each entry is the file name, a tab, then its modified date.
-                lstLog.Items.Add(file & TB & GetFileDateModified(NetworkDrive & "CONFIG\logs\" & file))
+                lstLog.Items.Add(IO.Path.GetFileName(logfile) & TB & GetFileDateModified(logfile))
 
             End If
         Next

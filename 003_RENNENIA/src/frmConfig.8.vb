@@ -68,7 +68,7 @@ Partial Friend Class frmConfig
 					
 					If GetFileDateModified(dbpath & "CONFIG\PCHECK2.PSW") <> GetFileDateModified(NetworkDrive & "CONFIG\PCHECK2.PSW") Then
 						LoadPassfile(dbpath & "CONFIG\PCHECK2.PSW", frmNull.lstPass)
-						j = StringInList(frmNull.lstPass, lblUsername.Text & TB, True, 0)
+						j = StringInList(frmNull.lstPass, GetLineArg(pass, 1) & TB, True, 0)
 						If j > -1 Then
 							resp = MsgBox("The username exists in another database, named '" & GetLineArg(frmNull.lstDBs.Items(i).ToString, 1) & "'.  Update User-access file in this database as well?", MsgBoxStyle.YesNo)
 							If resp = MsgBoxResult.Yes Then
@@ -101,15 +101,15 @@ Partial Friend Class frmConfig
 			cmdViewArchive.CheckState = System.Windows.Forms.CheckState.Unchecked
 			Exit Sub
 		End If
-		archivetype = UCase(GetLineArg(lstLog.Items(lstLog.SelectedIndex).ToString, 1))
+		archivetype = GetLineArg(lstLog.Items(lstLog.SelectedIndex).ToString, 1)
 		
-		If InStr(archivetype, "LOG") > 0 Then
+		If InStr(UCase(archivetype), "LOG") > 0 Then
 			MakeLogList(NetworkDrive & "CONFIG\logs\" & archivetype, "ACTIVITY")
 			
-		ElseIf InStr(archivetype, "XFR") > 0 Then 
+		ElseIf InStr(UCase(archivetype), "XFR") > 0 Then 
 			MakeLogList(NetworkDrive & "CONFIG\logs\" & archivetype, "IMPORT")
 			
-		ElseIf InStr(archivetype, "USR") > 0 Then 
+		ElseIf InStr(UCase(archivetype), "USR") > 0 Then 
 			MakeLogList(NetworkDrive & "CONFIG\logs\" & archivetype, "SIGNIN")
 		End If
 	End Sub

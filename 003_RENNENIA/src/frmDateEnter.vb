@@ -19,12 +19,12 @@ Friend Class frmDateEnter
 		Next I
 		If frmOrderEntry.Label26.Text = "" Then
 			Me.Text = "Due Date"
-			Text1.SelectedText = Mid(frmOrderEntry.lstViewDates.Items.Item(I).ToString, 4, 10)
+			Text1.SelectedText = Mid(frmOrderEntry.lstViewDates.Items.Item(I).ToString, 5, 10)
 		Else ' Actual Ship Date is displayed.
 			Me.Text = "Actual Ship Date"
 			' Lines of 14 characters or less have no ship date, so ten spaces fill the box.
 			If Len(frmOrderEntry.lstViewDates.Items.Item(I)) > 14 Then
-				Text1.SelectedText = Mid(frmOrderEntry.lstViewDates.Items.Item(I).ToString, 15, 10)
+				Text1.SelectedText = Mid(frmOrderEntry.lstViewDates.Items.Item(I).ToString, 16, 10)
 			Else
 				Text1.SelectedText = "          "
 			End If
@@ -79,7 +79,7 @@ Friend Class frmDateEnter
 						If Len(frmOrderEntry.lstViewDates.Items.Item(I)) > 14 Then
 							' Lines longer than 14 characters also carry a ship date after the due
 							' date, so the tail is kept.
-							frmOrderEntry.lstViewDates.Items.Item(I) = Microsoft.VisualBasic.Left(frmOrderEntry.lstViewDates.Items.Item(I).ToString, 4) + Text1.Text + Mid(frmOrderEntry.lstViewDates.Items.Item(I).ToString, 14, Len(frmOrderEntry.lstViewDates.Items.Item(I)) - 14)
+							frmOrderEntry.lstViewDates.Items.Item(I) = Microsoft.VisualBasic.Left(frmOrderEntry.lstViewDates.Items.Item(I).ToString, 4) + Text1.Text + Mid(frmOrderEntry.lstViewDates.Items.Item(I).ToString, 15, Len(frmOrderEntry.lstViewDates.Items.Item(I)) - 14)
 						Else
 							frmOrderEntry.lstViewDates.Items.Item(I) = Microsoft.VisualBasic.Left(frmOrderEntry.lstViewDates.Items.Item(I).ToString, 4) + Text1.Text
 						End If

@@ -442,13 +442,13 @@ Partial Friend Class frmOrderEntry
             ' A customer is keyed by bill-to, a tab, then ship-to, and must match exactly. The
             ' list file is rewritten only when the pair is new, so an existing pair is not added
             ' twice.
-            If BufferText(WorkStr & TB & txtShip.Text) = lstCustomers.Items(X).ToString Then
+            If BufferText(WorkStr) & TB & BufferText("" & txtShip.Text) = lstCustomers.Items(X).ToString Then
                 'cust found
                 VScroll1.Maximum = lstCustomers.Items.Count - 1 + VScroll1.LargeChange - 1
                 Exit Sub
             End If
         Next X
-        lstCustomers.Items.Add(BufferText(WorkStr & TB & txtShip.Text))
+        lstCustomers.Items.Add(BufferText(WorkStr) & TB & BufferText("" & txtShip.Text))
         WriteFileList(NetworkDrive & "Orders\CUSTOMER.LST", lstCustomers, False)
 
         VScroll1.Maximum = lstCustomers.Items.Count - 1 + VScroll1.LargeChange - 1
