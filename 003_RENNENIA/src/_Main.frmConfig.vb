@@ -480,7 +480,7 @@ Partial Friend Class frmConfig
 		' replaces the configID tab chosen above. Users with that permission get a synthetic left
 		' click at (0,0), so TabStrip1_MouseClick sets up whichever tab is current.
 		If Not IsUserAllowed(16) Then ' only sys admins can edit company settings.
-			TabStrip1.SelectedIndex = 8
+			TabStrip1.SelectedIndex = 7
 		Else
 			TabStrip1_MouseClick(TabStrip1, New System.Windows.Forms.MouseEventArgs(System.Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
 		End If
