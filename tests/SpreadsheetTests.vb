@@ -223,7 +223,7 @@ Public Class SpreadsheetTests
         If quantity IsNot Nothing Then answers = {quantity, dir & name & ".XLS", "No"}
         Using f As New frmMakeEdit(), dialogs As New DialogAnswers(answers)
             PDM1.OpenBOMKey = "ASM-1000-1"
-            PDM1.AlwaysSortBOM = False ' BOM.CFG's default; another test class may have left it on
+            PDM1.AlwaysSortBOM = False ' items in their BOM order (AlwaysSortBOM=N); another test class may have left it on
             item(f).PerformClick()
             Assert.Equal({title, "Open report?"}, dialogs.Asked.Skip(If(quantity Is Nothing, 0, 1)))
         End Using

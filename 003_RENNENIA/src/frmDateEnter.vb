@@ -17,6 +17,8 @@ Friend Class frmDateEnter
 				Exit For
 			End If
 		Next I
+		' The form is shown again for each date and keeps the text of its last use.
+		Text1.Text = ""
 		If frmOrderEntry.Label26.Text = "" Then
 			Me.Text = "Due Date"
 			Text1.SelectedText = Mid(frmOrderEntry.lstViewDates.Items.Item(I).ToString, 5, 10)

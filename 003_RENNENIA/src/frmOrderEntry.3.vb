@@ -4,14 +4,14 @@ Imports Microsoft.VisualBasic.Compatibility
 Partial Friend Class frmOrderEntry
 	Inherits System.Windows.Forms.Form
 	
-	Private Sub lstItem_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lstItem.Enter
+	Private Sub lstItem_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lstItem.GotFocus
 		On Error Resume Next
 		
 		' " " is the blank value that mnuNew puts in each slot. New Item appears only once model,
 		' frequency, cust ref, unit price and quantity are all filled.
 		If lstItem.Items(0).ToString <> " " And lstItem.Items(1).ToString <> " " And lstItem.Items(6).ToString <> " " And lstItem.Items(10).ToString <> " " And lstItem.Items(11).ToString <> " " Then
 			cmdNewItem.Visible = True
-			' ChangeShipDates is set by double-clicking a date. It is consumed here once on the
+			' ChangeShipDates is set by a Quantity entry or a date double-click. It is consumed once on the
 			' next entry: total recalculated, flag cleared, date list shown again.
 			If ChangeShipDates Then
 				
