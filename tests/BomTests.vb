@@ -38,6 +38,7 @@ Public Class BomTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        Settle()
         dialogs.Dispose()
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             f.Close()

@@ -54,6 +54,7 @@ Public Class DocumentsTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        Settle()
         answerer.Stop()
         File.WriteAllText(dir & "close", "")
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()

@@ -48,6 +48,7 @@ Public Class EcoTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        Settle()
         answerer.Stop()
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             f.Close()

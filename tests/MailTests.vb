@@ -56,6 +56,7 @@ Public Class MailTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        Settle()
         answerer.Stop()
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             f.Close()

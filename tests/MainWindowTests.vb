@@ -82,10 +82,11 @@ Public Class MainWindowTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        Settle()
         Environment.SetEnvironmentVariable("PATH", SearchPath)
-        ' Closing the main window ends the program, so it is disposed of unclosed; the others are hidden.
+        ' Closing the main window ends the program and closing the others asks questions, so all are disposed of unclosed.
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If TypeOf f Is frmPDM Then f.Dispose() Else f.Hide()
+            f.Dispose()
         Next
     End Sub
 

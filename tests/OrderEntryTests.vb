@@ -17,6 +17,7 @@ Public Class OrderEntryTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        Settle()
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If TypeOf f IsNot frmPDM Then f.Close()
         Next

@@ -42,6 +42,7 @@ Public Class PartsTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        Settle()
         dialogs.Dispose()
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             f.Close()

@@ -7,7 +7,13 @@ Imports RENNENIA
 ''' their menu items; the workbooks written are read back through the spreadsheet program.
 ''' </summary>
 Public Class SpreadsheetTests
+    Implements IDisposable
+
     Private Shared ReadOnly TB As String = vbTab
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Settle()
+    End Sub
 
     <Fact>
     Public Sub CurrentBomExportWritesTheBomLines()

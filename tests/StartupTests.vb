@@ -32,6 +32,7 @@ Public Class StartupTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        Settle()
         answerer.Stop()
         For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) TypeOf x Is frmLogin OrElse TypeOf x Is frmWelcome).ToList()
             f.Close()

@@ -53,4 +53,50 @@ Public Module TestSupport
             key.Flush()
         End Using
     End Sub
+
+    ''' <summary>
+    ''' Mono's Form finalizer detaches a dialog from the form that owned it by laying that form out
+    ''' again on the finalizer thread, which fails once the owner is disposed (a fatal exception, often
+    ''' at exit) and corrupts memory while the owner is being drawn. Every form that is shown, and every
+    ''' default instance, is kept from that finalizer. Mono also saves a changed registry key from a
+    ''' timer and again from the key's finalizer at exit, which then collide on the file: the program's
+    ''' keys are saved once more before exit.
+    ''' </summary>
+    Private ReadOnly Settling As Boolean = SettleAlways()
+
+    Private Declare Sub EndProcess Lib "libc" Alias "_exit" (ByVal status As Integer)
+
+    Private Function SettleAlways() As Boolean
+        ' A form on screen is seen within a tick: dialogs run their own message loops, which run timers too.
+        Dim watch As New System.Windows.Forms.Timer With {.Interval = 10, .Enabled = True}
+        AddHandler watch.Tick, Sub() Keep(System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form))
+        AddHandler AppDomain.CurrentDomain.ProcessExit,
+            Sub()
+                For Each name As String In {"SOFTWARE\Belvofen\rennenia", "SOFTWARE\Belvofen\rennenia\forms"}
+                    For Each root As RegistryKey In {Registry.CurrentUser, Registry.LocalMachine}
+                        Using key As RegistryKey = root.OpenSubKey(name, True)
+                            If key IsNot Nothing Then key.Flush()
+                        End Using
+                    Next
+                Next
+                ' Then the process ends with its exit code and without the finalizers that Mono runs at exit,
+                ' which free GDI+ fonts twice and lay out disposed forms once the results are written.
+                Console.Out.Flush() : Console.Error.Flush()
+                EndProcess(Environment.ExitCode)
+            End Sub
+        Return True
+    End Function
+
+    ''' <summary>Called when each test ends, before its forms are closed (see Settling).</summary>
+    Public Sub Settle()
+        Dim app As Object = RENNENIA.My.MyProject.Forms
+        Keep(app.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).
+             Select(Function(x) x.GetValue(app)).OfType(Of System.Windows.Forms.Form).Concat(System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)))
+    End Sub
+
+    Private Sub Keep(ByVal forms As IEnumerable(Of System.Windows.Forms.Form))
+        For Each f As System.Windows.Forms.Form In forms.ToList()
+            GC.SuppressFinalize(f)
+        Next
+    End Sub
 End Module

@@ -38,6 +38,7 @@ Public Class WhereSupplyTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        Settle()
         answerer.Stop()
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             f.Close()

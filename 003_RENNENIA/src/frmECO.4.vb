@@ -495,7 +495,7 @@ NTnext:
             For cnt = 0 To frmNull.lstFile.Items.Count - 1
                 ' A line is removed only when field 1 is the ECO name and field 2 is the undone
                 ' part number. The scan restarts after each removal, as in the part file.
-                If GetLineArg(frmNull.lstFile.Items(cnt).ToString, 1) = CmpnyECOname And GetLineArg(frmNull.lstFile.Items(cnt).ToString, 2) = tmpPN Then
+                If GetLineArg(frmNull.lstFile.Items(cnt).ToString, 1) = CmpnyECOname And ConverDocToPN(GetLineArg(frmNull.lstFile.Items(cnt).ToString, 2)) = tmpPN Then
                     frmNull.lstFile.Items.RemoveAt(cnt)
                     posprtnum = True
                     GoTo NTnext

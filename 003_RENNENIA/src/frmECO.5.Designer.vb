@@ -396,6 +396,7 @@ Partial Class frmECO
         '
         'chkDone
         '
+        Me.chkDone.AutoCheck = False
         Me.chkDone.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
         Me.chkDone.Cursor = System.Windows.Forms.Cursors.Default
         Me.chkDone.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))

@@ -81,7 +81,7 @@ Friend Class frmMyECOs
         MyECOLeft = VB6.PixelsToTwipsX(Me.Left)
     End Sub
 
-    Private Sub Grid_CellContentDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.CellContentDoubleClick
+    Private Sub Grid_CellContentDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.CellDoubleClick
         On Error Resume Next
 
         'if it's the open ECO list do nothing (the title is shown after InitializeForm's prefix)

@@ -184,7 +184,7 @@ Partial Friend Class frmParts
                 With PartInfo
                 .pn = Trim(UCase(GetLineArg(impline, 1)))
                 ' With IncludeRev, a P/N ending in the revision separator plus "*" is replaced by
-                ' its latest revision. Without it, the revision from column 2 is appended.
+                ' its latest revision. Without it, the revision from column 2, if any, is appended.
                 If IncludeRev Then
                     If VB.Right(.pn, 2) = revsepform & "*" Then
                         .pn = VB.Left(.pn, .pn.Length - 2)
@@ -192,7 +192,7 @@ Partial Friend Class frmParts
                     End If
                 End If
                 pnvr = checkrevformat(GetLineArg(impline, 2))
-                If Not IncludeRev Then .pn = .pn & revsepform & pnvr
+                If Not IncludeRev And pnvr <> "" Then .pn = .pn & revsepform & pnvr
                 End With
 
 				'line below must be after all changes to PART PN are made

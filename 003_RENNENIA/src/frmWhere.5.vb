@@ -173,7 +173,7 @@ Partial Friend Class frmWhere
             End If
             If IsListedPN(partstring) = True And CInt(chkAllBOMs.CheckState) + CInt(Check2.CheckState) + CInt(Check3.CheckState) + CInt(Check4.CheckState) > 0 Then
                 cmdSearch.Enabled = True
-                WhereKey = Text1.Text
+                WhereKey = partstring
             Else
                 cmdSearch.Enabled = False
             End If

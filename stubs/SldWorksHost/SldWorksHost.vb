@@ -33,10 +33,13 @@ Public Module SldWorksHost
 
     Private Sub Register()
         Dim exe As String = Reflection.Assembly.GetExecutingAssembly().Location
-        For Each ext As String In {".SLDPRT", ".SLDASM", ".SLDDRW"}
-            Registry.ClassesRoot.CreateSubKey(ext).SetValue("", "SldWorks.Document")
+        For Each key As String In {".SLDPRT", ".SLDASM", ".SLDDRW", "SldWorks.Document\shell\open\command"}
+            ' Saved at once: Mono otherwise saves a key some seconds later, after this program has ended.
+            Using entry As RegistryKey = Registry.ClassesRoot.CreateSubKey(key)
+                entry.SetValue("", If(key.StartsWith("."), "SldWorks.Document", """" & exe & """ ""%1"""))
+                entry.Flush()
+            End Using
         Next
-        Registry.ClassesRoot.CreateSubKey("SldWorks.Document\shell\open\command").SetValue("", """" & exe & """ ""%1""")
         Console.WriteLine("Registered " & exe)
     End Sub
 End Module
