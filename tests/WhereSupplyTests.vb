@@ -62,6 +62,15 @@ Public Class WhereSupplyTests
     End Sub
 
     <Fact>
+    Public Sub WhereUsedAfterATabChangeStillSearchesTheRevision()
+        Dim where As frmWhere = OpenTab(2)
+        where.TabStrip1.SelectedIndex = 0
+        Fire(where.TabStrip1, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        Search(where)
+        Assert.Equal({"AS-1000, Rev B|3|Top assembly", "AS-2000, Rev A|2|Sub assembly"}, Rows(where).OrderBy(Function(r) r))
+    End Sub
+
+    <Fact>
     Public Sub PartNumberRangeListsEachBomWithItsMatchingLines()
         Dim where As frmWhere = OpenWhereUsed("CP-0001", "A")
         where.chkRange.CheckState = CheckState.Checked
