@@ -17,7 +17,7 @@ Public Class BomTests
     Private dir As String
 
     Public Sub New()
-        AddHandler dialogs.Tick, AddressOf AnswerDialogs
+        AddHandler dialogs.Tick, Sub() AnswerDialogs(seen, answers, files)
         dialogs.Start()
         dir = NewDataFolder("H10BOM")
         ' PN.CFG as GlobalAssign reads it: a 3-letter prefix and "-", a 1-character revision after "-" (numbers unreleased).
@@ -293,22 +293,4 @@ Public Class BomTests
     Private Function BomFile(ByVal pn As String) As String()
         Return File.ReadAllLines(dir & "boms/" & PDM1.ConverToDocPN(pn) & ".BOM").Select(Function(l) PDM1.ConverDocToPN(PDM1.GetLeftOf(l, vbTab)) & vbTab & PDM1.GetRightOf(l, vbTab)).ToArray()
     End Function
-
-    ''' <summary>
-    ''' Answers the program's modal boxes while it waits on them: a message box with the next queued
-    ''' answer (else its first button), a file dialog with the next queued file; message texts are kept.
-    ''' </summary>
-    Private Sub AnswerDialogs(ByVal sender As Object, ByVal e As EventArgs)
-        For Each box As Form In Application.OpenForms.Cast(Of Form).ToList()
-            Dim buttons As List(Of Button) = box.Controls.OfType(Of Button).ToList()
-            If box.GetType().Name = "MessageBoxForm" Then
-                seen.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)))
-                Dim answer As String = If(answers.Count > 0, answers.Dequeue(), buttons(0).Text)
-                buttons.First(Function(b) b.Text = answer).PerformClick()
-            ElseIf box.GetType().Name = "DialogForm" And files.Count > 0 Then
-                box.Controls.OfType(Of ComboBox).First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso Not c.Text.Contains("(*.")).Text = files.Dequeue()
-                buttons.First(Function(b) b.Text = "Save" Or b.Text = "Open").PerformClick()
-            End If
-        Next
-    End Sub
 End Class

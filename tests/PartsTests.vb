@@ -18,7 +18,7 @@ Public Class PartsTests
     Private ReadOnly dir As String
 
     Public Sub New()
-        AddHandler dialogs.Tick, AddressOf AnswerDialogs
+        AddHandler dialogs.Tick, Sub() AnswerDialogs(seen, answers, files)
         dialogs.Start()
         dir = NewDataFolder("H9PARTS")
         ' PN.CFG, STAT2.CFG, SRCCD.CFG and ASS.CFG as GlobalAssign leaves them.
@@ -515,24 +515,6 @@ Public Class PartsTests
     Private Sub Answer(ParamArray buttons() As String)
         For Each b As String In buttons
             answers.Enqueue(b)
-        Next
-    End Sub
-
-    ''' <summary>
-    ''' Answers the program's modal boxes while it waits on them: a message box with the next queued
-    ''' answer (else its first button), a file dialog with the next queued file; message texts are kept.
-    ''' </summary>
-    Private Sub AnswerDialogs(ByVal sender As Object, ByVal e As EventArgs)
-        For Each box As Form In Application.OpenForms.Cast(Of Form).ToList()
-            Dim buttons As List(Of Button) = box.Controls.OfType(Of Button).ToList()
-            If box.GetType().Name = "MessageBoxForm" Then
-                seen.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)))
-                Dim answer As String = If(answers.Count > 0, answers.Dequeue(), buttons(0).Text)
-                buttons.First(Function(b) b.Text = answer).PerformClick()
-            ElseIf box.GetType().Name = "DialogForm" And files.Count > 0 Then
-                box.Controls.OfType(Of ComboBox).First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso Not c.Text.Contains("(*.")).Text = files.Dequeue()
-                buttons.First(Function(b) b.Text = "Save" Or b.Text = "Open").PerformClick()
-            End If
         Next
     End Sub
 End Class

@@ -1,3 +1,5 @@
+Imports System.Reflection
+Imports System.Windows.Forms
 Imports Microsoft.Win32
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
@@ -68,8 +70,8 @@ Public Module TestSupport
 
     Private Function SettleAlways() As Boolean
         ' A form on screen is seen within a tick: dialogs run their own message loops, which run timers too.
-        Dim watch As New System.Windows.Forms.Timer With {.Interval = 10, .Enabled = True}
-        AddHandler watch.Tick, Sub() Keep(System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form))
+        Dim watch As New Timer With {.Interval = 10, .Enabled = True}
+        AddHandler watch.Tick, Sub() Keep(Application.OpenForms.Cast(Of Form))
         AddHandler AppDomain.CurrentDomain.ProcessExit,
             Sub()
                 For Each name As String In {"SOFTWARE\Belvofen\rennenia", "SOFTWARE\Belvofen\rennenia\forms"}
@@ -90,13 +92,31 @@ Public Module TestSupport
     ''' <summary>Called when each test ends, before its forms are closed (see Settling).</summary>
     Public Sub Settle()
         Dim app As Object = RENNENIA.My.MyProject.Forms
-        Keep(app.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).
-             Select(Function(x) x.GetValue(app)).OfType(Of System.Windows.Forms.Form).Concat(System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)))
+        Keep(app.GetType().GetFields(BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).
+             Select(Function(x) x.GetValue(app)).OfType(Of Form).Concat(Application.OpenForms.Cast(Of Form)))
     End Sub
 
-    Private Sub Keep(ByVal forms As IEnumerable(Of System.Windows.Forms.Form))
-        For Each f As System.Windows.Forms.Form In forms.ToList()
+    Private Sub Keep(ByVal forms As IEnumerable(Of Form))
+        For Each f As Form In forms.ToList()
             GC.SuppressFinalize(f)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Answers the program's modal boxes while it waits on them: a message box with the next queued
+    ''' answer (else its first button), a file dialog with the next queued file; message texts are kept.
+    ''' </summary>
+    Public Sub AnswerDialogs(ByVal seen As List(Of String), ByVal answers As Queue(Of String), ByVal files As Queue(Of String))
+        For Each box As Form In Application.OpenForms.Cast(Of Form).ToList()
+            Dim buttons As List(Of Button) = box.Controls.OfType(Of Button).ToList()
+            If box.GetType().Name = "MessageBoxForm" Then
+                seen.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)))
+                Dim answer As String = If(answers.Count > 0, answers.Dequeue(), buttons(0).Text)
+                buttons.First(Function(b) b.Text = answer).PerformClick()
+            ElseIf box.GetType().Name = "DialogForm" And files.Count > 0 Then
+                box.Controls.OfType(Of ComboBox).First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso Not c.Text.Contains("(*.")).Text = files.Dequeue()
+                buttons.First(Function(b) b.Text = "Save" Or b.Text = "Open").PerformClick()
+            End If
         Next
     End Sub
 End Module
