@@ -67,10 +67,15 @@ Public Class PartsTests
     <Fact>
     Public Sub CreatesANewPartWithItsAssigneeAndLogEntry()
         Dim f As frmParts = Open()
-        NewPart(f, "EL-1007-01", "THERMISTOR NTC 10K")
-        Assert.Contains("EL_1007_01" & vbTab & "THERMISTOR NTC 10K" & vbTab & vbTab & "EA" & vbTab & "N" & vbTab & "OK" & vbTab & "ADMIN" & vbTab & "BUY", Lines("parts/EL.DAT"))
+        TypeNumber(f, "EL-1007-01")
+        ChangeStatus(f, "ON HOLD")
+        f.txtDesc.Text = "THERMISTOR NTC 10K"
+        Toolbar(f, 1)
+        Assert.Contains("EL_1007_01" & vbTab & "THERMISTOR NTC 10K" & vbTab & vbTab & "EA" & vbTab & "N" & vbTab & "ON HOLD" & vbTab & "ADMIN" & vbTab & "BUY", Lines("parts/EL.DAT"))
         Assert.Equal({"ADMIN"}, Lines("CONFIG/Assignments/EL_1007_01.DAT"))
-        Assert.Contains("ADMIN" & vbTab & "NEW" & vbTab & "PART" & vbTab & "EL-1007-01", File.ReadAllText(dir & "CONFIG/logs/log.DAT"))
+        Dim log As String = File.ReadAllText(dir & "CONFIG/logs/log.DAT")
+        Assert.Contains("STATUS CHG" & vbTab & "ON HOLD" & vbTab & "EL-1007-01", log)
+        Assert.Contains("ADMIN" & vbTab & "NEW" & vbTab & "PART" & vbTab & "EL-1007-01", log)
         Assert.Equal("EL-", f.txtPN.Text)
     End Sub
 
@@ -447,12 +452,6 @@ Public Class PartsTests
         f.txtPN.Text = pn
         f.txtPN_KeyDown(f.txtPN, New KeyEventArgs(Keys.D1))
         f.txtPN_KeyUp(f.txtPN, New KeyEventArgs(Keys.D1))
-    End Sub
-
-    Private Sub NewPart(ByVal f As frmParts, ByVal pn As String, ByVal desc As String)
-        TypeNumber(f, pn)
-        f.txtDesc.Text = desc
-        Toolbar(f, 1)
     End Sub
 
     Private Function Search(ByVal f As frmParts, ByVal text As String, ByVal key As Keys) As String

@@ -281,8 +281,9 @@ Partial Module PDM1
         Try
             ' targetfile is ByRef, so the caller's string comes back wrapped in QT. Wrapping
             ' happens when systype is above 4, so that the path stays one argument, its
-            ' backslashes kept, under Mono too.
-            If systype > 4 Then targetfile = QT & targetfile & QT
+            ' backslashes kept, under Mono too. A folder's closing "\" is doubled, else it would
+            ' escape the closing quote.
+            If systype > 4 Then targetfile = QT & targetfile & If(Right(targetfile, 1) = "\", "\", "") & QT
 
             If exec = "" Then
                 MsgBox("Launchexec error:  No executable specified.")

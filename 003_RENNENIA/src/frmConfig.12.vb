@@ -229,7 +229,7 @@ Partial Friend Class frmConfig
     Sub clearall()
         On Error Resume Next
         cmdBut.Text = ""
-        cmdBut.BackColor = ColorTranslator.FromOle(&H8000000F)
+        cmdBut.BackColor = SystemColors.Control
         txtDefBut.Text = ""
         setcombos()
         txtAButLbl.Text = ""

@@ -128,7 +128,7 @@ Partial Friend Class frmParts
             currentstatus = " "
         End If
 
-        Logevent("STATUS CHG", currentstatus, CurPart.pn)
+        Logevent("STATUS CHG", currentstatus, CompletePN(txtPN.Text, cmbRevs.Text))
 
         cmbStat.BackColor = GetStatColor(cmbStat.Text)
 

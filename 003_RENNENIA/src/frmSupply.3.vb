@@ -131,9 +131,8 @@ Partial Friend Class frmSupply
         'Columns to enable
         For X = 0 To 21
             Text_Renamed(X).[ReadOnly] = False
-            ' &H80000005 is the OLE system window colour, which gives editable fields the normal
-            ' background.
-            Text_Renamed(X).BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+            ' The system window colour gives editable fields the normal background.
+            Text_Renamed(X).BackColor = System.Drawing.SystemColors.Window
         Next X
 
         cmbType.Enabled = True
@@ -141,7 +140,7 @@ Partial Friend Class frmSupply
         cmbSal2.Enabled = True
 
         txtNotes.ReadOnly = False
-        txtNotes.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+        txtNotes.BackColor = System.Drawing.SystemColors.Window
 
     End Sub
 
