@@ -99,6 +99,15 @@ Public Class DocumentsTests
     End Sub
 
     <Fact>
+    Public Sub EditsAFolderDocumentWithItsProgramStartedOnTheFolder()
+        PDM1.doc(0, 0, 4) = "FPNdir"
+        Directory.CreateDirectory(dir & "SPECS/WID_0001")
+        Docs().OpenDoc(0, 0, "WID-0001", True)
+        Assert.True(WaitFor(Function() File.Exists(dir & "EDIT.SH.arg")))
+        Assert.Equal(PDM1.NetworkDrive & "SPECS\WID_0001\", File.ReadAllText(dir & "EDIT.SH.arg"))
+    End Sub
+
+    <Fact>
     Public Sub ViewsACopyInNvtempWithTheViewerAfterTheViewOnlyNotice()
         File.WriteAllText(dir & "SPECS/WID_0001.TXT", "spec")
         Dim f As frmDocs = Docs()
