@@ -199,11 +199,22 @@ Public Class AdminTests
     End Sub
 
     <Fact>
-    Public Sub DefaultTemplateIsCopiedIntoTheTypeFolderAndDeleted()
-        AddDocumentType(Open(2))
-        File.WriteAllText(AppDir & "H13ADMLOCAL/TEMPLATE.TXT", "template")
-        ' Back on the tab later, as the type's template name is read with the saved types.
+    Public Sub DoubleClickedTypeIsOpenedForEditing()
         Dim f As frmConfig = Open(2)
+        AddDocumentType(f)
+        ' A double click on the entry, raised as the list raises it from the mouse.
+        Dim r As Drawing.Rectangle = f.lstButtons.GetItemRectangle(0)
+        For Each name As String In {"OnMouseDown", "OnMouseUp"}
+            GetType(Control).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.lstButtons, {New MouseEventArgs(MouseButtons.Left, 2, r.X + 5, r.Y + 5, 0)})
+        Next
+        Assert.True(f.txtAPath.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub DefaultTemplateIsCopiedIntoTheTypeFolderAndDeleted()
+        Dim f As frmConfig = Open(2)
+        AddDocumentType(f)
+        File.WriteAllText(AppDir & "H13ADMLOCAL/TEMPLATE.TXT", "template")
         f.lstButtons.SelectedIndex = 0
         files.Enqueue(AppDir & "H13ADMLOCAL/TEMPLATE.TXT")
         f.cmdNewADef.CheckState = CheckState.Checked

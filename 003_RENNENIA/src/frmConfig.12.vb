@@ -385,8 +385,11 @@ Partial Friend Class frmConfig
         cmdECOSample.Text = Label52.Text
     End Sub
 
-    Private Sub lstButtons_DoubleClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lstButtons.DoubleClick
+    Private Sub lstButtons_DoubleClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lstButtons.DoubleClick, lstButtons.MouseUp
         On Error Resume Next
+        ' Mono raises SelectedIndexChanged after DoubleClick on the same release, which locks the
+        ' fields again; the release's MouseUp comes after both.
+        If TypeOf eventArgs Is MouseEventArgs AndAlso CType(eventArgs, MouseEventArgs).Clicks < 2 Then Exit Sub
         EditMode = True
         enableall()
         cmdNewADef.Enabled = False

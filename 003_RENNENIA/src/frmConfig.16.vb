@@ -378,6 +378,8 @@ Partial Friend Class frmConfig
 			resortdocs()
 			savedocfile()
 			clearall()
+			' As after a change, the types are read back so that the template name (DEF and extension) is set.
+			loaddocfile()
 			disableall()
 			EditMode = False
 			refreshdocs()
