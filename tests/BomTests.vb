@@ -172,10 +172,12 @@ Public Class BomTests
         Dim f As frmMakeEdit = OpenBomManager()
         Choose(f, "ASY-1000", "1") : Toolbar(f, "NewBOM")
         f.mnuTextfrmt.Checked = True
-        AddHandler dialogs.Tick, Sub()
-                                     Dim pick As frmPickList = Application.OpenForms.OfType(Of frmPickList).FirstOrDefault()
-                                     If pick IsNot Nothing AndAlso pick.Text1.Text <> "5" Then pick.Text1.Text = "5" : Fire(pick.cmdPick, "OnClick", EventArgs.Empty)
-                                 End Sub
+        ' The quantity is typed once the dialog is shown, after its Load has read the report format.
+        Dim pick As frmPickList = RENNENIA.My.MyProject.Forms.frmPickList
+        AddHandler pick.Shown, Sub()
+                                   pick.Text1.Text = "5"
+                                   Fire(pick.cmdPick, "OnClick", EventArgs.Empty)
+                               End Sub
         f.mnuReportPickList.PerformClick()
         Dim report As String = File.ReadAllText(PDM1.LocalDataPath.Replace("\", "/") & "TEMPBOM-1.TXT")
         Assert.Contains("Build Qty 5", report)
