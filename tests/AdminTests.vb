@@ -23,7 +23,7 @@ Public Class AdminTests
         ToDictionary(Function(x) x, Function(x) If(TypeOf x.GetValue(Nothing) Is Array, DirectCast(x.GetValue(Nothing), Array).Clone(), x.GetValue(Nothing)))
 
     Public Sub New()
-        AddHandler dialogs.Tick, AddressOf AnswerDialogs
+        AddHandler dialogs.Tick, Sub() AnswerDialogs(seen, New Queue(Of String), files, inputs)
         dir = NewDataFolder("H13ADM")
         PDM1.WritePassFileLine(PDM1.NetworkDrive & "CONFIG\PCHECK2.PSW", "ADMIN" & vbTab & "pw" & vbTab & "73758", False)
         PDM1.LoadPassfile(PDM1.NetworkDrive & "CONFIG\PCHECK2.PSW", App.frmNull.lstPass)
@@ -520,47 +520,4 @@ Public Class AdminTests
         PDM1.MakeNewDataPath(second)
         Return second
     End Function
-
-    Private Shared Sub Run(ByVal target As Object, ByVal name As String, Optional ByVal e As EventArgs = Nothing)
-        Dim m As MethodInfo = target.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance)
-        m.Invoke(target, If(m.GetParameters().Length = 0, Nothing, New Object() {Nothing, If(e, EventArgs.Empty)}))
-    End Sub
-
-    Private Shared Function Lines(ByVal file As String) As String()
-        Dim lst As New ListBox()
-        PDM1.LoadfiletoList(WinPath(file), lst)
-        Return lst.Items.Cast(Of Object).Select(Function(x) x.ToString()).ToArray()
-    End Function
-
-    Private Shared Function PassLines(ByVal file As String) As String()
-        Dim lst As New ListBox()
-        PDM1.LoadPassfile(WinPath(file), lst)
-        Return lst.Items.Cast(Of Object).Select(Function(x) x.ToString()).ToArray()
-    End Function
-
-    ''' <summary>
-    ''' Message boxes take their first button (Yes or OK). Input boxes, the
-    ''' password box and the folder browser take the next queued text; file dialogs the next file.
-    ''' </summary>
-    Private Sub AnswerDialogs(ByVal sender As Object, ByVal e As EventArgs)
-        For Each box As Form In Application.OpenForms.Cast(Of Form).ToList()
-            Dim buttons As List(Of Button) = box.Controls.OfType(Of Button).ToList()
-            If box.GetType().Name = "MessageBoxForm" Then
-                seen.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)))
-                buttons(0).PerformClick()
-            ElseIf TypeOf box Is frmDirBrowse Then
-                PDM1.DirBrowsePath = inputs.Dequeue()
-                box.Close()
-            ElseIf TypeOf box Is frmInput Then
-                CType(box, frmInput).TextBox1.Text = inputs.Dequeue()
-                box.Close()
-            ElseIf box.GetType() Is GetType(Form) And box.Controls.OfType(Of TextBox).Count = 1 And inputs.Count > 0 Then
-                box.Controls.OfType(Of TextBox).Single().Text = inputs.Dequeue()
-                buttons.First(Function(b) b.Text = "OK").PerformClick()
-            ElseIf box.GetType().Name = "DialogForm" And files.Count > 0 Then
-                box.Controls.OfType(Of ComboBox).First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso Not c.Text.Contains("(*.")).Text = files.Dequeue()
-                buttons.First(Function(b) b.Text = "Save" Or b.Text = "Open").PerformClick()
-            End If
-        Next
-    End Sub
 End Class

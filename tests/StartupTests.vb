@@ -225,23 +225,6 @@ Public Class StartupTests
         Return f
     End Function
 
-    Private Shared Sub Run(ByVal target As Object, ByVal name As String, Optional ByVal e As EventArgs = Nothing)
-        Dim m As MethodInfo = target.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance)
-        m.Invoke(target, If(m.GetParameters().Length = 0, Nothing, New Object() {Nothing, If(e, EventArgs.Empty)}))
-    End Sub
-
-    Private Shared Function PassLines(ByVal file As String) As List(Of String)
-        Dim lst As New ListBox()
-        PDM1.LoadPassfile(WinPath(file), lst)
-        Return lst.Items.Cast(Of Object).Select(Function(x) x.ToString()).ToList()
-    End Function
-
-    Private Shared Function Lines(ByVal file As String) As String()
-        Dim lst As New ListBox()
-        PDM1.LoadfiletoList(WinPath(file), lst)
-        Return lst.Items.Cast(Of Object).Select(Function(x) x.ToString()).ToArray()
-    End Function
-
     Private Sub answerer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles answerer.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If TypeOf f Is frmDirBrowse Then

@@ -1,6 +1,7 @@
 Imports System.Reflection
 Imports System.Windows.Forms
 Imports Microsoft.Win32
+Imports RENNENIA
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
@@ -105,8 +106,9 @@ Public Module TestSupport
     ''' <summary>
     ''' Answers the program's modal boxes while it waits on them: a message box with the next queued
     ''' answer (else its first button), a file dialog with the next queued file; message texts are kept.
+    ''' Given inputs, the folder browser, frmInput and an input box take the next queued text.
     ''' </summary>
-    Public Sub AnswerDialogs(ByVal seen As List(Of String), ByVal answers As Queue(Of String), ByVal files As Queue(Of String))
+    Public Sub AnswerDialogs(ByVal seen As List(Of String), ByVal answers As Queue(Of String), ByVal files As Queue(Of String), Optional ByVal inputs As Queue(Of String) = Nothing)
         For Each box As Form In Application.OpenForms.Cast(Of Form).ToList()
             Dim buttons As List(Of Button) = box.Controls.OfType(Of Button).ToList()
             If box.GetType().Name = "MessageBoxForm" Then
@@ -116,7 +118,38 @@ Public Module TestSupport
             ElseIf box.GetType().Name = "DialogForm" And files.Count > 0 Then
                 box.Controls.OfType(Of ComboBox).First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso Not c.Text.Contains("(*.")).Text = files.Dequeue()
                 buttons.First(Function(b) b.Text = "Save" Or b.Text = "Open").PerformClick()
+            ElseIf inputs IsNot Nothing Then
+                If TypeOf box Is frmDirBrowse Then
+                    PDM1.DirBrowsePath = inputs.Dequeue()
+                    box.Close()
+                ElseIf TypeOf box Is frmInput Then
+                    CType(box, frmInput).TextBox1.Text = inputs.Dequeue()
+                    box.Close()
+                ElseIf box.GetType() Is GetType(Form) And box.Controls.OfType(Of TextBox).Count = 1 And inputs.Count > 0 Then
+                    box.Controls.OfType(Of TextBox).Single().Text = inputs.Dequeue()
+                    buttons.First(Function(b) b.Text = "OK").PerformClick()
+                End If
             End If
         Next
     End Sub
+
+    ''' <summary>Runs a form's method or event handler by name, as its control's event would.</summary>
+    Public Sub Run(ByVal target As Object, ByVal name As String, Optional ByVal e As EventArgs = Nothing)
+        Dim m As MethodInfo = target.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance)
+        m.Invoke(target, If(m.GetParameters().Length = 0, Nothing, New Object() {Nothing, If(e, EventArgs.Empty)}))
+    End Sub
+
+    ''' <summary>A data file's lines, read by the program's own LoadfiletoList.</summary>
+    Public Function Lines(ByVal file As String) As String()
+        Dim lst As New ListBox()
+        PDM1.LoadfiletoList(WinPath(file), lst)
+        Return lst.Items.Cast(Of Object).Select(Function(x) x.ToString()).ToArray()
+    End Function
+
+    ''' <summary>A password file's lines, read by the program's own LoadPassfile.</summary>
+    Public Function PassLines(ByVal file As String) As String()
+        Dim lst As New ListBox()
+        PDM1.LoadPassfile(WinPath(file), lst)
+        Return lst.Items.Cast(Of Object).Select(Function(x) x.ToString()).ToArray()
+    End Function
 End Module
