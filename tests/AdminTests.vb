@@ -99,6 +99,7 @@ Public Class AdminTests
         Assert.Contains("PLANT2" & vbTab & WinPath(AppDir & "H13PLANT2/"), Lines(dir & "CONFIG/dblist.dat"))
         Assert.Equal("ADMIN", PDM1.GetLineArg(PassLines(AppDir & "H13PLANT2/CONFIG/PCHECK2.PSW")(0), 1))
         Assert.Equal(2, f.gridDB.Rows.Count)
+        Assert.True(File.Exists(AppDir & "H13PLANT2/Suppliers/0001.DAT"))
     End Sub
 
     <Fact>
@@ -505,6 +506,18 @@ Public Class AdminTests
         Next
         Run(f, "cmdCatApply_Click")
         f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub RepairDeletesTheOrphanFilesTheUserAgreesTo()
+        Dim orphans As String() = {"CONFIG/notifs/GHOST.DAT", "boms/ZZZ_9999_1.BOM", "CONFIG/Assignments/ZZZ_9999_1.DAT", "CONFIG/Compliances/ZZZ_9999_1.DAT"}
+        For Each f As String In orphans
+            Directory.CreateDirectory(Path.GetDirectoryName(dir & f))
+            File.WriteAllText(dir & f, "x" & vbCrLf)
+        Next
+        Run(Open(1), "cmdCleanDatabase_Click")
+        Assert.Equal("Finished with database cleanup.", seen.Last())
+        Assert.Empty(orphans.Where(Function(f) File.Exists(dir & f)))
     End Sub
 
     Private Sub AddDocumentType(ByVal f As frmConfig)

@@ -140,6 +140,15 @@ Public Class BomTests
     End Sub
 
     <Fact>
+    Public Sub AReportOptionOpensTheReportsMenuAgain()
+        Dim f As frmMakeEdit = OpenBomManager()
+        f.mnuBOMAll.PerformClick()
+        For i As Integer = 1 To 20 : Application.DoEvents() : Threading.Thread.Sleep(10) : Next
+        Assert.True(f.mnuReport.DropDown.Visible)
+        f.mnuReport.HideDropDown()
+    End Sub
+
+    <Fact>
     Public Sub CondensedReportRollsUpQuantitiesThroughTheLevels()
         SaveBom("ASY-1000-1", "ASY-2000-1" & vbTab & "2" & vbTab & "", "CMP-0001-1" & vbTab & "1" & vbTab & "R9")
         SaveBom("ASY-2000-1", "CMP-0001-1" & vbTab & "3" & vbTab & "R1,R2,R3", "CMP-0003-1" & vbTab & "4" & vbTab & "")

@@ -83,9 +83,8 @@ begkeepgoing:
 
         'delete any notification file not in the DB
         For Each filetodelete As String In My.Computer.FileSystem.GetFiles(PDM1.NetworkDrive & "CONFIG\notifs\", FileIO.SearchOption.SearchTopLevelOnly, "*.DAT")
-            ' Paths and names are uppercased so they match the uppercase reserved names below,
+            ' Names are uppercased so they match the uppercase reserved names below,
             ' since string comparison here is case-sensitive.
-            filetodelete = UCase(filetodelete)
             FSOType = PDM1.getfilefrompath(UCase(filetodelete))
 
             PN = PDM1.GetFileWithoutExtension(FSOType)
@@ -154,7 +153,6 @@ keepgoing:
 
         'delete any part data file not in the MPL dB
         For Each filetodelete As String In My.Computer.FileSystem.GetFiles(PDM1.NetworkDrive & "parts\", FileIO.SearchOption.SearchTopLevelOnly, "*.DAT")
-            filetodelete = UCase(filetodelete)
             FSOType = PDM1.getfilefrompath(UCase(filetodelete))
 
             Fn = PDM1.GetFileWithoutExtension(FSOType)
@@ -178,13 +176,12 @@ keepgoing:
         '****************************************************************
 
         For Each filetodelete As String In My.Computer.FileSystem.GetFiles(PDM1.NetworkDrive & "parts\", FileIO.SearchOption.SearchTopLevelOnly, "*.DAT")
-            filetodelete = UCase(filetodelete)
 
             PN = UCase(filetodelete)
 
             ' lstFile is shared by every section. Each section reloads it, so nothing carries
             ' over from the one before.
-            PDM1.LoadfiletoList(PN, lstFile)
+            PDM1.LoadfiletoList(filetodelete, lstFile)
 
 srcpnspostupd:
             For l = 0 To lstFile.Items.Count - 1
@@ -213,7 +210,6 @@ srcpnspostupd:
 
         'delete any custom part data file not in the MPL dB
         For Each filetodelete As String In My.Computer.FileSystem.GetFiles(PDM1.NetworkDrive & "parts\Custom\", FileIO.SearchOption.SearchTopLevelOnly, "*.DAT")
-            filetodelete = UCase(filetodelete)
 
             FSOType = UCase(filetodelete)
 
@@ -238,7 +234,6 @@ srcpnspostupd:
         '************************************************************************
 
         For Each filetodelete As String In My.Computer.FileSystem.GetFiles(PDM1.NetworkDrive & "parts\Datasheets\", FileIO.SearchOption.SearchTopLevelOnly, "*.*")
-            filetodelete = UCase(filetodelete)
 
             Temp = UCase(filetodelete)
 
@@ -261,7 +256,6 @@ srcpnspostupd:
         Next
 
         For Each filetodelete As String In My.Computer.FileSystem.GetFiles(PDM1.NetworkDrive & "parts\Supply\", FileIO.SearchOption.SearchTopLevelOnly, "*.DAT")
-            filetodelete = UCase(filetodelete)
 
             Temp = UCase(filetodelete)
 
@@ -284,7 +278,6 @@ srcpnspostupd:
         Next
 
         For Each filetodelete As String In My.Computer.FileSystem.GetFiles(PDM1.NetworkDrive & "parts\Supply\Docs\", FileIO.SearchOption.SearchTopLevelOnly, "*.*")
-            filetodelete = UCase(filetodelete)
 
             Temp = UCase(filetodelete)
 
@@ -315,7 +308,6 @@ srcpnspostupd:
 
         'delete any bom data file not in the MPL dB
         For Each filetodelete As String In My.Computer.FileSystem.GetFiles(PDM1.NetworkDrive & "boms\", FileIO.SearchOption.SearchTopLevelOnly, "*.BOM")
-            filetodelete = UCase(filetodelete)
 
             Temp = UCase(filetodelete)
 
@@ -341,9 +333,8 @@ srcpnspostupd:
         'delete any BOM data where item number is not in MPL
 
         For Each filetodelete As String In My.Computer.FileSystem.GetFiles(PDM1.NetworkDrive & "boms\", FileIO.SearchOption.SearchTopLevelOnly, "*.BOM")
-            filetodelete = UCase(filetodelete)
 
-            PDM1.LoadfiletoList(UCase(filetodelete), lstFile)
+            PDM1.LoadfiletoList(filetodelete, lstFile)
 
 srcbompns:
             For l = 0 To lstFile.Items.Count - 1
@@ -744,7 +735,6 @@ begkeepwalken:
         '	delete any assignment data file not in the MPL dB
 
         For Each filetodelete As String In My.Computer.FileSystem.GetFiles(PDM1.NetworkDrive & "CONFIG\Assignments\", FileIO.SearchOption.SearchTopLevelOnly, "*.DAT")
-            filetodelete = UCase(filetodelete)
 
             PN = UCase(filetodelete)
 
@@ -772,7 +762,6 @@ begkeepwalken:
         'delete any compliance data file  not in  MPL dB
 
         For Each filetodelete As String In My.Computer.FileSystem.GetFiles(PDM1.NetworkDrive & "CONFIG\Compliances\", FileIO.SearchOption.SearchTopLevelOnly, "*.DAT")
-            filetodelete = UCase(filetodelete)
 
             PN = UCase(filetodelete)
 

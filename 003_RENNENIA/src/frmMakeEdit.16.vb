@@ -175,10 +175,10 @@ Partial Friend Class frmMakeEdit
                 mnuMinCost.Checked = True
             End If
         End If
-        ' Pending messages are processed first so the Alt+R keystroke goes to the window after the
-        ' menu has closed.
+        ' Pending messages are processed first so the Reports menu opens again after the menu has
+        ' closed.
         Application.DoEvents()
-        SendKeys.Send("%r")
+        BeginInvoke(New MethodInvoker(AddressOf mnuReport.ShowDropDown))
     End Sub
     Private Sub mnuPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPrint.Click
         On Error Resume Next
@@ -203,7 +203,7 @@ Partial Friend Class frmMakeEdit
             mnuTabbedfrmt.Checked = False
         End If
         Application.DoEvents()
-        SendKeys.Send("%r")
+        BeginInvoke(New MethodInvoker(AddressOf mnuReport.ShowDropDown))
     End Sub
 
     Private Sub mnuTabbedfrmt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTabbedfrmt.Click
@@ -217,7 +217,7 @@ Partial Friend Class frmMakeEdit
             mnuTabbedfrmt.Checked = True
         End If
         Application.DoEvents()
-        SendKeys.Send("%r")
+        BeginInvoke(New MethodInvoker(AddressOf mnuReport.ShowDropDown))
     End Sub
 
     Private Sub mnuLabCost_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLabCost.Click
@@ -240,7 +240,7 @@ Partial Friend Class frmMakeEdit
             mnuLabCost.Checked = True
         End If
         Application.DoEvents()
-        SendKeys.Send("%r")
+        BeginInvoke(New MethodInvoker(AddressOf mnuReport.ShowDropDown))
     End Sub
 
     Private Sub mnuImpInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuImpInfo.Click

@@ -295,9 +295,7 @@ Partial Friend Class frmMakeEdit
         ' Redline is turned off for multi-bill reports; only the single-bill choice turns it back
         ' on.
         mnuRedline.Enabled = False
-        ' SendKeys sends Alt+R to whatever window has focus, so the report only refreshes when
-        ' this form is active as the keys arrive.
-        SendKeys.Send("%r")
+        BeginInvoke(New MethodInvoker(AddressOf mnuReport.ShowDropDown))
         Application.DoEvents()
         Cursor.Current = Cursors.Default
 
@@ -310,7 +308,7 @@ Partial Friend Class frmMakeEdit
         mnuBOMAllCond.Checked = True
 
         mnuRedline.Enabled = False
-        SendKeys.Send("%r")
+        BeginInvoke(New MethodInvoker(AddressOf mnuReport.ShowDropDown))
         Application.DoEvents()
         Cursor.Current = Cursors.Default
 
@@ -323,7 +321,7 @@ Partial Friend Class frmMakeEdit
         mnuBOMAllCond.Checked = False
 
 
-        SendKeys.Send("%r")
+        BeginInvoke(New MethodInvoker(AddressOf mnuReport.ShowDropDown))
         ' Redline comes back only when printing is enabled.
         If mnuPrint.Enabled Then mnuRedline.Enabled = True
         Application.DoEvents()
@@ -428,9 +426,9 @@ Partial Friend Class frmMakeEdit
             ' Minimum cost stays checked only when labor cost is checked.
             If mnuLabCost.Checked = False Then mnuMinCost.Checked = False
         End If
-        ' Menu state is processed before the keystrokes so the report reads the new check marks.
+        ' Menu state is processed before the Reports menu opens again.
         Application.DoEvents()
-        SendKeys.Send("%r")
+        BeginInvoke(New MethodInvoker(AddressOf mnuReport.ShowDropDown))
     End Sub
 
     Private Sub mnuCustomFilter_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuCustomFilter.Click
