@@ -280,6 +280,7 @@ Public Class AdminTests
         Dim g As frmConfig = Open(6)
         Assert.Equal({"ACME", "Ann Admin", "Guides", WinPath(dir & "GUIDES/"), PDM1.NetworkDrive & "CONFIG\LOGO.JPG"},
                      {g.txtOrg.Text, g.txtAdmin.Text, g.txtRef1.Text, g.txtEngGuide.Text, g.txtPDMImg.Text})
+        Assert.Equal(New Drawing.Size(8, 8), g.Picture2.Image.Size)
         Assert.Equal({"ACME", "Guides"}, {PDM1.CmpnyNm, PDM1.Ref1ButtonTitle})
     End Sub
 

@@ -270,11 +270,11 @@ Public Class WhereSupplyTests
         Dim f As frmSupply = OpenSuppliers()
         Click(f.cmdUpdate)
         Assert.Equal({"Apply", "0004"}, {f.cmdUpdate.Text, f.lblID.Text})
-        f.cmbType.Text = "Distributor" : f.Text_Renamed(0).Text = "Zeta Bolts Ltd" : f.Text_Renamed(3).Text = "Leeds" : f.txtNotes.Text = "Metric, stainless"
+        f.cmbType.Text = "Distributor" : f.Text_Renamed(0).Text = "Zeta Bolts Ltd" : f.Text_Renamed(3).Text = "Leeds" : f.txtNotes.Text = "Metric, stainless" & vbLf & "net 30"
         Click(f.cmdUpdate)
         Assert.Contains("0004" & T & "Zeta Bolts Ltd", f.lstSuppliers.Items.Cast(Of String))
         Choose(f, "0004", True)
-        Assert.Equal({"Update", "Leeds", "Metric, stainless"}, {f.cmdUpdate.Text, f.Text_Renamed(3).Text, f.txtNotes.Text})
+        Assert.Equal({"Update", "Leeds", "Metric, stainless" & vbCrLf & "net 30"}, {f.cmdUpdate.Text, f.Text_Renamed(3).Text, f.txtNotes.Text})
         f.Text_Renamed(3).Text = "York"
         Click(f.cmdUpdate)
         Assert.Contains("City=York", Read("Suppliers/0004.DAT"))

@@ -182,13 +182,13 @@ Partial Friend Class frmConfig
 			loadorgfile()
 			If Loginpic <> "" And System.IO.File.Exists(Loginpic) = True Then
 				' Image.FromFile keeps the picture file locked while the image is in use.
-				Picture1.Image = System.Drawing.Image.FromFile(Loginpic)
+				Picture1.Image = System.Drawing.Image.FromFile(Loginpic.Replace("\", IO.Path.DirectorySeparatorChar))
 			End If
 			If PDMpic <> "" And System.IO.File.Exists(PDMpic) = True Then
-				Picture2.Image = System.Drawing.Image.FromFile(PDMpic)
+				Picture2.Image = System.Drawing.Image.FromFile(PDMpic.Replace("\", IO.Path.DirectorySeparatorChar))
 			End If
 			If PDMpic2 <> "" And System.IO.File.Exists(PDMpic2) = True Then
-				Picture3.Image = System.Drawing.Image.FromFile(PDMpic2)
+				Picture3.Image = System.Drawing.Image.FromFile(PDMpic2.Replace("\", IO.Path.DirectorySeparatorChar))
 			End If
 		ElseIf cfgcurframe = 7 Then
 			loadcomputers()

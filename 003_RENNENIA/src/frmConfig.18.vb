@@ -451,7 +451,7 @@ Partial Friend Class frmConfig
         If txtPDMImg2.Text <> "" Then
             ' Image.FromFile keeps the file open until the image is disposed, so copying over this
             ' CONFIG file again while it is shown can fail.
-            Picture3.Image = Image.FromFile(txtPDMImg2.Text)
+            Picture3.Image = Image.FromFile(txtPDMImg2.Text.Replace("\", IO.Path.DirectorySeparatorChar))
         End If
 
         cmdOrgApply.Enabled = True

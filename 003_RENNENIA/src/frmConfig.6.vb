@@ -460,10 +460,10 @@ Partial Friend Class frmConfig
 		' Images are loaded only when a path is set. An empty path leaves the current button image
 		' in place.
 		If Not PDMpic = "" Then
-			frmPDM.cmdOrg.Image = System.Drawing.Image.FromFile(PDMpic)
+			frmPDM.cmdOrg.Image = System.Drawing.Image.FromFile(PDMpic.Replace("\", IO.Path.DirectorySeparatorChar))
 		End If
 		If Not PDMpic2 = "" Then
-			frmPDM.cmdOrg2.Image = System.Drawing.Image.FromFile(PDMpic2)
+			frmPDM.cmdOrg2.Image = System.Drawing.Image.FromFile(PDMpic2.Replace("\", IO.Path.DirectorySeparatorChar))
 		End If
 
 		cmdOrgApply.Enabled = False

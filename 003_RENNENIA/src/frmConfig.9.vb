@@ -430,7 +430,7 @@ Partial Friend Class frmConfig
         txtPDMImg.Text = NetworkDrive & "CONFIG\" & imgfil
         ' Image.FromFile keeps the file open until the image is disposed, so the copy in CONFIG
         ' stays in use while it is shown.
-        If txtPDMImg.Text <> "" Then Picture2.Image = System.Drawing.Image.FromFile(txtPDMImg.Text)
+        If txtPDMImg.Text <> "" Then Picture2.Image = System.Drawing.Image.FromFile(txtPDMImg.Text.Replace("\", IO.Path.DirectorySeparatorChar))
         cmdOrgApply.Enabled = True
     End Sub
 
@@ -488,7 +488,7 @@ Partial Friend Class frmConfig
             CpyFileOverwrite(setimage, NetworkDrive & "CONFIG\" & imgfil, True)
         End If
         txtLoginImg.Text = NetworkDrive & "CONFIG\" & imgfil
-        If txtLoginImg.Text <> "" Then Picture1.Image = System.Drawing.Image.FromFile(txtLoginImg.Text)
+        If txtLoginImg.Text <> "" Then Picture1.Image = System.Drawing.Image.FromFile(txtLoginImg.Text.Replace("\", IO.Path.DirectorySeparatorChar))
         cmdOrgApply.Enabled = True
     End Sub
 

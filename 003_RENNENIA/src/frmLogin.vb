@@ -481,7 +481,7 @@ Friend Class frmLogin
         End If
 
         If Loginpic <> "" And System.IO.File.Exists(Loginpic) Then
-            Picture1.Image = System.Drawing.Image.FromFile(Loginpic)
+            Picture1.Image = System.Drawing.Image.FromFile(Loginpic.Replace("\", IO.Path.DirectorySeparatorChar))
         Else
             Picture1.Image = LoginpicDefault
         End If

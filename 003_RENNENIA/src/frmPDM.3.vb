@@ -239,10 +239,10 @@ Partial Friend Class frmPDM
 			Me.Left = VB6.TwipsToPixelsX((PDMLeft))
 		End If
 		If PDMpic <> "" And File.Exists(PDMpic) Then
-			cmdOrg.Image = System.Drawing.Image.FromFile(PDMpic)
+			cmdOrg.Image = System.Drawing.Image.FromFile(PDMpic.Replace("\", IO.Path.DirectorySeparatorChar))
 		End If
 		If PDMpic2 <> "" And File.Exists(PDMpic2) Then
-			cmdOrg2.Image = System.Drawing.Image.FromFile(PDMpic2)
+			cmdOrg2.Image = System.Drawing.Image.FromFile(PDMpic2.Replace("\", IO.Path.DirectorySeparatorChar))
 		End If
 
         Call LoadtMPL()
