@@ -255,17 +255,21 @@ Public Class DocumentsTests
             PDM1.WriteFileLine(PDM1.NetworkDrive & "CONFIG\" & cfg, "", False)
         Next
         PDM1.ReserveDoc("WID-0001", 0, 0, False)
+        PDM1.ReserveDoc("WID-0002", 0, 0, False)
         ' Disposed rather than closed at the end: closing the main window ends the program.
         Using main As New frmPDM()
             main.Show()
             Application.DoEvents()
             Assert.True(main.TimerDocRes.Enabled)
-            Assert.True(WaitFor(Function() main.GridInUse.Rows.Count = 1))
+            Assert.True(WaitFor(Function() main.GridInUse.Rows.Count = 2))
             Assert.Equal({"WID-0001", "Spec", "VIEW"}, {CStr(main.GridInUse.Rows(0).Cells(0).Value), CStr(main.GridInUse.Rows(0).Cells(2).Value), CStr(main.GridInUse.Rows(0).Cells(4).Value)})
             Assert.IsAssignableFrom(Of System.Drawing.Image)(main.GridInUse.Rows(0).Cells(1).Value)
-            main.GridInUse.Rows(0).Selected = True
+            ' Mono raises CellClick before it selects the clicked row.
+            Handle(main, "GridInUse_CellClick", New DataGridViewCellEventArgs(0, 1))
+            Assert.Equal(main.GridInUse.Top + 23 + 34, main.cmdRelease.Top)
+            main.GridInUse.Rows(1).Selected = True
             Handle(main, "cmdRelease_Click", EventArgs.Empty)
-            Assert.Empty(InUse())
+            Assert.Equal("WID-0001", Fields(InUse().Single(), 0).Single())
         End Using
     End Sub
 

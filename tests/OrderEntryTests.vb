@@ -139,11 +139,21 @@ Public Class OrderEntryTests
     <Fact>
     Public Sub CustomerIsPickedFromTheListAndCanBeDeleted()
         Dim f As frmOrderEntry = SavedOrder()
+        PDM1.WriteFileLine(PDM1.NetworkDrive & "Orders\CUSTOMER.LST", "ZED" & T & "ZED DOCK", True)
         f.txtBill.Text = "" : f.txtShip.Text = ""
         Raise(f.txtBill, "OnDoubleClick", EventArgs.Empty)
         Assert.Equal({"ACME" & vbCrLf & "1 MAIN ST", "ACME DOCK"}, {f.txtBill.Text, f.txtShip.Text})
+        f.VScroll1.Value = 1
+        Run(f, "VScroll1_Scroll", New ScrollEventArgs(ScrollEventType.EndScroll, 1))
+        Assert.Equal("ZED DOCK", f.txtShip.Text)
+        ' Mono paints the list as the customer goes: a failure there would end every window.
+        Dim errs As New List(Of String)
+        Dim failed As New Threading.ThreadExceptionEventHandler(Sub(o, e) errs.Add(e.Exception.Message))
+        AddHandler Application.ThreadException, failed
         f.mnuDelCust.PerformClick()
-        Assert.Empty(Read("Orders/CUSTOMER.LST"))
+        RemoveHandler Application.ThreadException, failed
+        Assert.Empty(errs)
+        Assert.Equal({"ACME||1 MAIN ST" & T & "ACME DOCK"}, Read("Orders/CUSTOMER.LST"))
     End Sub
 
     <Fact>

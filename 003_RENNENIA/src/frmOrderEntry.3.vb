@@ -244,7 +244,9 @@ Partial Friend Class frmOrderEntry
 		On Error Resume Next
 		
 		' The scrollbar value is used as the index of the customer to remove. The list file is
-		' then rewritten from the listbox.
+		' then rewritten from the listbox. The list is scrolled to its top first: Mono would
+		' paint from a removed last item.
+		lstCustomers.TopIndex = 0
 		lstCustomers.Items.RemoveAt(VScroll1.Value)
 		System.Windows.Forms.Application.DoEvents()
 		

@@ -367,8 +367,8 @@ Partial Friend Class frmPDM
 
     Private Sub GridInUse_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles GridInUse.CellClick
         On Error Resume Next
-        ' Places the button beside the selected row. For example, row 2 sits at Top + 23 + 68.
-        cmdRelease.Top = GridInUse.Top + 23 + 34 * GridInUse.SelectedRows.Item(0).Index
+        ' Places the button beside the clicked row. For example, row 2 sits at Top + 23 + 68.
+        cmdRelease.Top = GridInUse.Top + 23 + 34 * e.RowIndex
         cmdRelease.Left = 430
         cmdRelease.Enabled = True
         cmdRelease.Visible = True
