@@ -496,7 +496,7 @@ Partial Module PDM1
         End While
         ' Each replacement is one character for one, so the length and the index i stay valid; a
         ' CR/LF pair becomes "||", and so does a lone LF (a line break typed under Mono).
-        intext = Replace(Replace(intext, vbCrLf, vbLf), vbLf, vbCrLf)
+        intext = intext.Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf)
         For i = 1 To Len(intext)
             If Mid(intext, i, 1) = Chr(13) Then
                 intext = Left(intext, i - 1) & "|" & Mid(intext, i + 1, Len(intext) - i)
