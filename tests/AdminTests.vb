@@ -199,6 +199,16 @@ Public Class AdminTests
     End Sub
 
     <Fact>
+    Public Sub PackageExclusionStaysWithItsTypeWhenAnotherIsDeleted()
+        Dim f As frmConfig = Open(2)
+        AddDocumentType(f, "SPECS", True)
+        AddDocumentType(f)
+        f.lstButtons.SelectedIndex = 0
+        Run(f, "Command6_Click")
+        Assert.Contains("1doc pkg exclude=0", Lines(dir & "CONFIG/DOCS.CFG"))
+    End Sub
+
+    <Fact>
     Public Sub DoubleClickedTypeIsOpenedForEditing()
         Dim f As frmConfig = Open(2)
         AddDocumentType(f)
@@ -327,6 +337,16 @@ Public Class AdminTests
         g.cmdUserDel.CheckState = CheckState.Checked
         Assert.Equal({"ADMIN", "BOB"}, PassLines(second & "CONFIG\PCHECK2.PSW").Select(Function(x) PDM1.GetLineArg(x, 1)))
         Assert.Equal({"ADMIN"}, g.lstUser.Items.Cast(Of Object).Select(Function(x) x.ToString()))
+    End Sub
+
+    <Fact>
+    Public Sub NewUserDoesNotTakeTheRequestRightOfTheUserShownBefore()
+        PDM1.WritePassFileLine(PDM1.NetworkDrive & "CONFIG\PCHECK2.PSW", "ADMIN" & vbTab & "pw" & vbTab & "204830", False)
+        Dim f As frmConfig = Open(8)
+        f.lstUser.SelectedIndex = 0
+        Assert.True(f.chkECRs.Checked)
+        f.cmdUserAdd.CheckState = CheckState.Checked
+        Assert.False(f.chkECRs.Checked)
     End Sub
 
     <Fact>
@@ -507,10 +527,10 @@ Public Class AdminTests
         f.Close()
     End Sub
 
-    Private Sub AddDocumentType(ByVal f As frmConfig)
+    Private Sub AddDocumentType(ByVal f As frmConfig, Optional ByVal name As String = "DRAWINGS", Optional ByVal excl As Boolean = False)
         Run(f, "CmdAdd_Click")
-        f.txtDefBut.Text = "DRAWINGS" : f.txtAButLbl.Text = "DWG" : f.txtAExt1.Text = ".TXT"
-        f.txtAPath.Text = "DRAW" : f.cmbADocDir.Text = "FPNfile" : f.txtAExec.Text = "notepad"
+        f.txtDefBut.Text = name : f.txtAButLbl.Text = "DWG" : f.txtAExt1.Text = ".TXT" : f.chkDocExcl.Checked = excl
+        f.txtAPath.Text = Left(name, 4) : f.cmbADocDir.Text = "FPNfile" : f.txtAExec.Text = "notepad"
         Run(f, "CmdAdd_Click")
     End Sub
 

@@ -132,7 +132,10 @@ Public Class BomTests
         Dim f As frmMakeEdit = OpenBomManager()
         Choose(f, "ASY-1000", "1") : Toolbar(f, "NewBOM")
         f.mnuTextfrmt.Checked = True
+        ' A report of an earlier multi-level run is removed.
+        File.WriteAllText(PDM1.LocalDataPath.Replace("\", "/") & "TEMPBOM-2.TXT", "old")
         f.mnuOpt1.PerformClick()
+        Assert.False(File.Exists(PDM1.LocalDataPath.Replace("\", "/") & "TEMPBOM-2.TXT"))
         Dim report As String = File.ReadAllText(PDM1.LocalDataPath.Replace("\", "/") & "TEMPBOM-1.TXT")
         Assert.Contains("Filtered (CMP) BOM report for: ", report)
         Assert.Contains("CMP-0001", report)

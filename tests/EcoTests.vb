@@ -315,11 +315,11 @@ Public Class EcoTests
     <Fact>
     Public Sub HistoryIsBrowsedRecordByRecord()
         CloseDesignChange()
-        PDM1.UserName = "AUTHOR" : PDM1.level = Author
+        PDM1.UserName = "WRITER" : PDM1.level = 8192
         BeginEco(App.frmECOChoice.chkCorrection, key:="ABC-1001-B")
         FillAndSave()
         App.frmECO.Close()
-        OpenAs("AUTHOR", Author, False)
+        OpenAs("WRITER", 8192, False)
         Assert.Equal("Document Correction ECO", App.frmECO.Text)
         Assert.True(App.frmECO.cmdPrevECO.Visible And Not App.frmECO.cmdNextECO.Visible)
         Handle(App.frmECO, "cmdPrevECO_Click", EventArgs.Empty)
@@ -327,6 +327,7 @@ Public Class EcoTests
         Assert.True(App.frmECO.cmdNextECO.Visible And Not App.frmECO.cmdPrevECO.Visible)
         Handle(App.frmECO, "cmdNextECO_Click", EventArgs.Empty)
         Assert.Equal("ABC-1001-B", App.frmECO.lblOldPart.Text)
+        Assert.True(App.frmECO.mnuUndo.Enabled)
     End Sub
 
     <Fact>
@@ -338,6 +339,7 @@ Public Class EcoTests
         Handle(App.frmECO, "mnuECOReport_Click", EventArgs.Empty)
         Dim report As String = File.ReadAllText(PDM1.LocalDataPath.Replace("\", "/") & "ECORPT.TXT", Text.Encoding.Unicode)
         Assert.Contains("Thicker plate.", report)
+        Assert.Matches("Manufacturing: MFG\s*$", report)
         Handle(App.frmECO, "ApprovalReportToolStripMenuItem_Click", EventArgs.Empty)
         report = File.ReadAllText(PDM1.LocalDataPath.Replace("\", "/") & "ECORPT.TXT", Text.Encoding.Unicode)
         Assert.Contains("MFG, Manufacturing, Approve, ", report)
@@ -394,6 +396,7 @@ Public Class EcoTests
         answers.Enqueue(DialogResult.No)
         App.frmMyECOs.mnuReportFile.PerformClick()
         Assert.Contains("ABC-1001-B", Read("MYECOS.TXT"))
+        Assert.Contains("AUTHOR" & vbTab & "DESIGN CHANGE", Read("MYECOS.TXT"))
         Assert.DoesNotContain("ABC-9999-A", Read("MYECOS.TXT"))
         App.frmMyECOs.mnuReportScreen.PerformClick()
         Assert.Contains("ABC-1001-B", File.ReadAllText(PDM1.LocalDataPath.Replace("\", "/") & "TEMPLOG.TXT", Text.Encoding.Unicode))

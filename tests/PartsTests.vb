@@ -178,6 +178,9 @@ Public Class PartsTests
         files.Enqueue(PDM1.NetworkDrive & "QUOTE.PDF")
         f.cmdChgDoc.CheckState = CheckState.Checked
         Assert.Equal("quote", File.ReadAllText(dir & "parts/Supply/Docs/EL_1006_01~0001-1.PDF"))
+        Answer("Yes")
+        f.cmdChgDoc.CheckState = CheckState.Checked
+        Assert.False(File.Exists(dir & "parts/Supply/Docs/EL_1006_01~0001-1.PDF"))
     End Sub
 
     <Fact>

@@ -368,6 +368,7 @@ refreshLasterr:
             End If
             zz = MsgBoxResult.Cancel
             Try
+                If InStr(filetodel, "*") > 0 Then Array.ForEach(Directory.GetFiles(getpathfromfile(filetodel), getfilefrompath(filetodel)), AddressOf File.Delete)
                 If File.Exists(filetodel) Then
                     File.Delete(filetodel)
                 End If

@@ -255,6 +255,7 @@ Partial Friend Class frmConfig
         For i = 0 To 16
             Check1(i).CheckState = 0
         Next i
+        chkECRs.CheckState = 0
         cmdUserAdd.Enabled = False
         cmdUserDel.Enabled = False
         cmdUserCopy.Enabled = False

@@ -363,7 +363,7 @@ Partial Friend Class frmConfig
 					' label wins, and a row whose label is in no type's list is not copied, so the
 					' clear below drops it.
 					If lstButtons.Items(i).ToString = doc(j, 0, 1) Then
-						For fld = 0 To 17
+						For fld = 0 To 19
 							sdoc(k, 0, fld) = doc(j, 0, fld)
 							sdoc(k, 1, fld) = doc(j, 1, fld)
 						Next 
@@ -376,14 +376,14 @@ Partial Friend Class frmConfig
 		
 		' doc is wiped before the copy-back, so only rows gathered into sdoc survive the resort.
 		For i = 0 To 19
-			For j = 0 To 17
+			For j = 0 To 19
 				doc(i, 0, j) = ""
 				doc(i, 1, j) = ""
 			Next 
 		Next 
 		
 		For i = 0 To 19
-			For j = 0 To 17
+			For j = 0 To 19
 				doc(i, 0, j) = sdoc(i, 0, j)
 				doc(i, 1, j) = sdoc(i, 1, j)
 			Next 

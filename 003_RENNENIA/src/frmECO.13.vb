@@ -303,6 +303,7 @@ Partial Friend Class frmECO
             If optAprvl1.Enabled = True And System.Drawing.ColorTranslator.ToOle(optAprvl1.ForeColor) = &H8000 Then
                 ApproverNm = ""
                 For ApprIndex = 0 To lstApprovals.Items.Count - 1
+                    If lstApprovals.Items.Item(ApprIndex).ToString = "*****" Then Exit For
                     ' Approval entries start with a department letter (M, F, P, Q or T for options
                     ' 1 to 5), then one separator character, then the name. Mid from position 3
                     ' drops that two-character prefix, and the length test makes sure a name
@@ -320,6 +321,7 @@ Partial Friend Class frmECO
             If optAprvl2.Enabled = True And System.Drawing.ColorTranslator.ToOle(optAprvl2.ForeColor) = &H8000 Then
                 ApproverNm = ""
                 For ApprIndex = 0 To lstApprovals.Items.Count - 1
+                    If lstApprovals.Items.Item(ApprIndex).ToString = "*****" Then Exit For
                     If VB.Left(lstApprovals.Items.Item(ApprIndex).ToString, 1) = "F" And Len(lstApprovals.Items.Item(ApprIndex)) > 2 Then
                         ApproverNm = Mid(lstApprovals.Items.Item(ApprIndex).ToString, 3, Len(lstApprovals.Items.Item(ApprIndex)) - 2)
                         If InStr(ApproverNm, TB) > 0 Then
@@ -333,6 +335,7 @@ Partial Friend Class frmECO
             If optAprvl3.Enabled = True And System.Drawing.ColorTranslator.ToOle(optAprvl3.ForeColor) = &H8000 Then
                 ApproverNm = ""
                 For ApprIndex = 0 To lstApprovals.Items.Count - 1
+                    If lstApprovals.Items.Item(ApprIndex).ToString = "*****" Then Exit For
                     If VB.Left(lstApprovals.Items.Item(ApprIndex).ToString, 1) = "P" And Len(lstApprovals.Items.Item(ApprIndex)) > 2 Then
                         ApproverNm = Mid(lstApprovals.Items.Item(ApprIndex).ToString, 3, Len(lstApprovals.Items.Item(ApprIndex)) - 2)
                         If InStr(ApproverNm, TB) > 0 Then
@@ -346,6 +349,7 @@ Partial Friend Class frmECO
             If optAprvl4.Enabled = True And System.Drawing.ColorTranslator.ToOle(optAprvl4.ForeColor) = &H8000 Then
                 ApproverNm = ""
                 For ApprIndex = 0 To lstApprovals.Items.Count - 1
+                    If lstApprovals.Items.Item(ApprIndex).ToString = "*****" Then Exit For
                     If VB.Left(lstApprovals.Items.Item(ApprIndex).ToString, 1) = "Q" And Len(lstApprovals.Items.Item(ApprIndex)) > 2 Then
                         ApproverNm = Mid(lstApprovals.Items.Item(ApprIndex).ToString, 3, Len(lstApprovals.Items.Item(ApprIndex)) - 2)
                         If InStr(ApproverNm, TB) > 0 Then
@@ -359,6 +363,7 @@ Partial Friend Class frmECO
             If optAprvl5.Enabled = True And System.Drawing.ColorTranslator.ToOle(optAprvl5.ForeColor) = &H8000 Then
                 ApproverNm = ""
                 For ApprIndex = 0 To lstApprovals.Items.Count - 1
+                    If lstApprovals.Items.Item(ApprIndex).ToString = "*****" Then Exit For
                     If VB.Left(lstApprovals.Items.Item(ApprIndex).ToString, 1) = "T" And Len(lstApprovals.Items.Item(ApprIndex)) > 2 Then
                         ApproverNm = Mid(lstApprovals.Items.Item(ApprIndex).ToString, 3, Len(lstApprovals.Items.Item(ApprIndex)) - 2)
                         If InStr(ApproverNm, TB) > 0 Then

@@ -276,10 +276,10 @@ Partial Friend Class frmECO
 		If PresentECO = ECOCount Then
 			cmdNextECO.Visible = False
 		End If
-		SetUndoMenu()
 		' The extra parentheses pass a copy, so a ByRef parameter cannot alter PresentECO.
 		LoadECOForm((PresentECO))
 		LoadApprovalFile((lblNewPart.Text))
+		SetUndoMenu()
 		DisableAllControls()
 		CheckBOMDifferences()
 	End Sub

@@ -19,7 +19,7 @@ Partial Friend Class frmMakeEdit
 
         ' delete temp BOM files
         DeleteFile(LocalDataPath & "tempcond.BOM", True)
-        DeleteFile(LocalDataPath & "tempbom*.TXT", True)
+        DeleteFile(LocalDataPath & "TEMPBOM*.TXT", True)
 
         ' The walk below reloads GridBom with each child, so the opening key and description are
         ' kept here and restored after the walk.

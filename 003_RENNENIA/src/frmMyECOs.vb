@@ -294,7 +294,7 @@ Friend Class frmMyECOs
                 ' Date and time are joined with no tab, to match the single Date/Time header
                 ' field.
                 s = Grid.Rows(i).Cells(0).Value.ToString & TB & Grid.Rows(i).Cells(1).Value.ToString _
-                    & Grid.Rows(i).Cells(2).Value.ToString & TB & Grid.Rows(i).Cells(3).Value.ToString & TB & Grid.Rows(i).Cells(4).Value.ToString
+                    & Grid.Rows(i).Cells(2).Value.ToString & TB & Grid.Rows(i).Cells(3).Value.ToString & TB & Grid.Rows(i).Cells(4).Value.ToString & TB & Grid.Rows(i).Cells(5).Value.ToString
                 outlist.Items.Add(s)
             End If
         Next i

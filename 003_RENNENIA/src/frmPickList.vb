@@ -49,7 +49,7 @@ Friend Class frmPickList
         j = 1
         ' Clears temp files left by an earlier run before a new list is built.
         PDM1.DeleteFile(PDM1.LocalDataPath & "tempcond.BOM", True)
-        If PDM1.fdir(PDM1.LocalDataPath & "picklist*.TXT") <> "" Then PDM1.DeleteFile(PDM1.LocalDataPath & "picklist*.TXT", True)
+        If PDM1.fdir(PDM1.LocalDataPath & "TEMPBOM*.TXT") <> "" Then PDM1.DeleteFile(PDM1.LocalDataPath & "TEMPBOM*.TXT", True)
         PDM1.GlobalLoadBOMtoList(PDM1.OpenBOMKey, frmNull.lstTemp4)
         If frmMakeEdit.mnuBOMSingle.Checked Then
             PicklistHeader(PDM1.OpenBOMKey, "Single-level Picklist for: ")
@@ -109,7 +109,6 @@ Friend Class frmPickList
                 frmNull.lstTemp4.Sorted = False
                 PDM1.DeleteFile(PDM1.LocalDataPath & "tempcond.BOM", True)
             End If
-            If PDM1.fdir(PDM1.LocalDataPath & "TEMPBOM*.TXT") <> "" Then PDM1.DeleteFile(PDM1.LocalDataPath & "TEMPBOM*.TXT", True)
         End If
         ' The form closes after one pick list, so each run needs a fresh open.
         Me.Close()
