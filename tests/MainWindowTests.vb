@@ -278,7 +278,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub F1OpensUserHelpAtTheTopicUnderThePointer()
+    Public Sub F1OpensTheShippedUserHelpAtTheTopicUnderThePointer()
         OutsideProgram("browser")
         Registry.SetValue("HKEY_CLASSES_ROOT\.htm", "", "htmlfile")
         Registry.SetValue("HKEY_CLASSES_ROOT\htmlfile\shell\open\command", "", """" & AppDir & "browser"" %1")
@@ -288,10 +288,12 @@ Public Class MainWindowTests
         Raise(f.cmdBOMs, "OnKeyUp", New KeyEventArgs(Keys.F1))
         Threading.Thread.Sleep(500)
         Assert.False(File.Exists(AppDir & "browser.txt"))
-        Directory.CreateDirectory(AppDir & "MAINWINLOCAL/help")
-        File.WriteAllText(AppDir & "MAINWINLOCAL/help/nvpdmhlpusr.htm", "<html></html>")
+        ' The first start copies the install folder's help into the local data folder (GlobalAssign).
+        Dim install As String = WinPath(AppDomain.CurrentDomain.BaseDirectory)
+        If Directory.Exists(install & "help") Then PDM1.CopyDir(install & "help", PDM1.LocalDataPath & "help")
         Raise(f.cmdBOMs, "OnKeyUp", New KeyEventArgs(Keys.F1))
         Assert.Equal("file:///" & AppDir & "MAINWINLOCAL/help/nvpdmhlpusr.htm#BOMsMgrBtn", Started("browser"))
+        Assert.Contains("<a name=""BOMsMgrBtn"">", File.ReadAllText(AppDir & "MAINWINLOCAL/help/nvpdmhlpusr.htm"))
     End Sub
 End Class
 

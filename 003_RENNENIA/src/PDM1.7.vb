@@ -40,11 +40,11 @@ Partial Module PDM1
                     If Not FolderHasUserModifyRights(LocalDataPath) Then
                         SetFolderPermissiontoUsersModify(LocalDataPath)
                     End If
-                    System.IO.Directory.CreateDirectory(LocalDataPath & "\Help")
-                    If Not FolderHasUserModifyRights(LocalDataPath & "\Help") Then
-                        SetFolderPermissiontoUsersModify(LocalDataPath & "\Help")
+                    System.IO.Directory.CreateDirectory(LocalDataPath & "\help")
+                    If Not FolderHasUserModifyRights(LocalDataPath & "\help") Then
+                        SetFolderPermissiontoUsersModify(LocalDataPath & "\help")
                     End If
-                    If System.IO.Directory.Exists(LocalAppPath & "\Help") Then CopyDir(LocalAppPath & "\Help", LocalDataPath & "\Help")
+                    If System.IO.Directory.Exists(LocalAppPath & "\help") Then CopyDir(LocalAppPath & "\help", LocalDataPath & "\help")
                     System.IO.Directory.CreateDirectory(LocalDataPath & "\SampleDB")
                     If Not FolderHasUserModifyRights(LocalDataPath & "\SampleDB") Then
                         SetFolderPermissiontoUsersModify(LocalDataPath & "\SampleDB")
