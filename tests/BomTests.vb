@@ -145,7 +145,13 @@ Public Class BomTests
     <Fact>
     Public Sub AReportOptionOpensTheReportsMenuAgain()
         Dim f As frmMakeEdit = OpenBomManager()
-        f.mnuBOMAll.PerformClick()
+        ' Clicked in the open menu, as the user clicks it.
+        f.mnuReport.ShowDropDown()
+        Application.DoEvents()
+        Dim at As Drawing.Point = f.mnuBOMAll.Bounds.Location + New Drawing.Size(5, 5)
+        For Each ev As String In {"OnMouseMove", "OnMouseDown", "OnMouseUp"}
+            Fire(f.mnuReport.DropDown, ev, New MouseEventArgs(If(ev = "OnMouseMove", MouseButtons.None, MouseButtons.Left), 1, at.X, at.Y, 0))
+        Next
         For i As Integer = 1 To 20 : Application.DoEvents() : Threading.Thread.Sleep(10) : Next
         Assert.True(f.mnuReport.DropDown.Visible)
         f.mnuReport.HideDropDown()

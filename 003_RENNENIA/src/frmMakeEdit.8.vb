@@ -295,8 +295,8 @@ Partial Friend Class frmMakeEdit
         ' Redline is turned off for multi-bill reports; only the single-bill choice turns it back
         ' on.
         mnuRedline.Enabled = False
-        BeginInvoke(New MethodInvoker(AddressOf mnuReport.ShowDropDown))
         Application.DoEvents()
+        BeginInvoke(New MethodInvoker(AddressOf mnuReport.ShowDropDown))
         Cursor.Current = Cursors.Default
 
     End Sub
@@ -308,8 +308,8 @@ Partial Friend Class frmMakeEdit
         mnuBOMAllCond.Checked = True
 
         mnuRedline.Enabled = False
-        BeginInvoke(New MethodInvoker(AddressOf mnuReport.ShowDropDown))
         Application.DoEvents()
+        BeginInvoke(New MethodInvoker(AddressOf mnuReport.ShowDropDown))
         Cursor.Current = Cursors.Default
 
     End Sub
@@ -321,10 +321,10 @@ Partial Friend Class frmMakeEdit
         mnuBOMAllCond.Checked = False
 
 
-        BeginInvoke(New MethodInvoker(AddressOf mnuReport.ShowDropDown))
         ' Redline comes back only when printing is enabled.
         If mnuPrint.Enabled Then mnuRedline.Enabled = True
         Application.DoEvents()
+        BeginInvoke(New MethodInvoker(AddressOf mnuReport.ShowDropDown))
         Cursor.Current = Cursors.Default
     End Sub
 
