@@ -290,7 +290,7 @@ Partial Module PDM1
             ' already in the new database are left as they are.
             If answer = MsgBoxResult.Yes Then
                 For Each plist In My.Computer.FileSystem.GetFiles(NetworkDrive & SupplyPath, FileIO.SearchOption.SearchTopLevelOnly, "*.DAT")
-                    fname = VB.UCase(getfilefrompath(plist))
+                    fname = getfilefrompath(plist)
                     If Not File.Exists(datapath & SupplyPath & fname) Then
                         FileCopy(plist, datapath & SupplyPath & fname)
                     End If

@@ -177,11 +177,11 @@ keepgoing:
 
         For Each filetodelete As String In My.Computer.FileSystem.GetFiles(PDM1.NetworkDrive & "parts\", FileIO.SearchOption.SearchTopLevelOnly, "*.DAT")
 
-            PN = UCase(filetodelete)
+            PN = filetodelete
 
             ' lstFile is shared by every section. Each section reloads it, so nothing carries
             ' over from the one before.
-            PDM1.LoadfiletoList(filetodelete, lstFile)
+            PDM1.LoadfiletoList(PN, lstFile)
 
 srcpnspostupd:
             For l = 0 To lstFile.Items.Count - 1
