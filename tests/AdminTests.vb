@@ -247,6 +247,12 @@ Public Class AdminTests
     End Sub
 
     <Fact>
+    Public Sub PartNumberTypedWithItsRevisionIsReadInTheSessionThatTurnedRevisionsOff()
+        PNFormat(3, "FIXED 1", False)
+        Assert.Equal("1", PDM1.GetPNRev("ASM-3000-1"))
+    End Sub
+
+    <Fact>
     Public Sub StatusesCompliancesAndAssignmentOptionIsApplied()
         Dim f As frmConfig = Open(4)
         Run(f, "cmdAddStat_Click") : f.txtStat.Text = "PROTO" : Run(f, "cmdAddStat_Click")
@@ -511,11 +517,12 @@ Public Class AdminTests
         Return f
     End Function
 
-    ''' <summary>The Part Numbers tab applied: prefix length, one "-" separator, revisions in the number.</summary>
-    Private Sub PNFormat(ByVal prefix As Integer, ByVal revlen As String)
+    ''' <summary>The Part Numbers tab applied: prefix length, one "-" separator, revisions in the number unless includeRev is off.</summary>
+    Private Sub PNFormat(ByVal prefix As Integer, ByVal revlen As String, Optional ByVal includeRev As Boolean = True)
         Dim f As frmConfig = Open(3)
         f.txtPrfxLen.Text = CStr(prefix) : f.cmbRevLen.Text = revlen
         f.chkPN(2).CheckState = CheckState.Checked
+        If Not includeRev Then f.chkPN(2).CheckState = CheckState.Unchecked
         Run(f, "cmdPNApply_Click")
         f.Close()
     End Sub

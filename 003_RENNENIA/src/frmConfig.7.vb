@@ -230,6 +230,7 @@ Partial Friend Class frmConfig
         Else
             IncludeRev = False
             AllowManrev = False
+            revsepform = "-"
         End If
 		
 		cmdPNApply.Enabled = False
