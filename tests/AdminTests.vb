@@ -522,6 +522,7 @@ Public Class AdminTests
         Dim f As frmConfig = Open(3)
         f.txtPrfxLen.Text = CStr(prefix) : f.cmbRevLen.Text = revlen
         f.chkPN(2).CheckState = CheckState.Checked
+        ' Unticked after the tick, so that the box's own handler runs, as on a user's click.
         If Not includeRev Then f.chkPN(2).CheckState = CheckState.Unchecked
         Run(f, "cmdPNApply_Click")
         f.Close()
