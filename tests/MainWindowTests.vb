@@ -29,22 +29,6 @@ Public Class MainWindowTests
         Next
     End Sub
 
-    ''' <summary>An executable in the program folder that writes its arguments to its name & ".txt".</summary>
-    Private Shared Sub OutsideProgram(ByVal name As String)
-        File.Delete(AppDir & name & ".txt")
-        File.WriteAllText(AppDir & name, "#!/bin/sh" & vbLf & "echo ""$@"" > """ & AppDir & name & ".txt""" & vbLf)
-        Process.Start("chmod", "+x " & AppDir & name).WaitForExit()
-    End Sub
-
-    ''' <summary>What the outside program was started with, once it has run; Nothing if it was not.</summary>
-    Private Shared Function Started(ByVal name As String) As String
-        For i As Integer = 1 To 50
-            If File.Exists(AppDir & name & ".txt") AndAlso File.ReadAllText(AppDir & name & ".txt") <> "" Then Return File.ReadAllText(AppDir & name & ".txt").Trim()
-            Threading.Thread.Sleep(100)
-        Next
-        Return Nothing
-    End Function
-
     ''' <summary>A shown main window for a user with these rights.</summary>
     Private Shared Function MainWindow(ByVal userLevel As Integer) As frmPDM
         PDM1.level = userLevel

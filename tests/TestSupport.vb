@@ -37,6 +37,22 @@ Public Module TestSupport
         End Using
     End Function
 
+    ''' <summary>An executable in the program folder that writes its arguments to its name & ".txt".</summary>
+    Public Sub OutsideProgram(ByVal name As String)
+        File.Delete(AppDir & name & ".txt")
+        File.WriteAllText(AppDir & name, "#!/bin/sh" & vbLf & "printf '%s\n' ""$*"" > """ & AppDir & name & ".txt""" & vbLf)
+        Process.Start("chmod", "+x " & AppDir & name).WaitForExit()
+    End Sub
+
+    ''' <summary>What the outside program was started with, once it has run; Nothing if it was not.</summary>
+    Public Function Started(ByVal name As String) As String
+        For i As Integer = 1 To 50
+            If File.Exists(AppDir & name & ".txt") AndAlso File.ReadAllText(AppDir & name & ".txt") <> "" Then Return File.ReadAllText(AppDir & name & ".txt").Trim()
+            Threading.Thread.Sleep(100)
+        Next
+        Return Nothing
+    End Function
+
     ''' <summary>A fresh folder below AppDir, given as the programs write paths (backslashes).</summary>
     Public Function NewFolder(ByVal name As String) As String
         Dim dir As String = AppDir & name & "/"

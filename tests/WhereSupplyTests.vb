@@ -304,18 +304,21 @@ Public Class WhereSupplyTests
 
     <Fact>
     Public Sub AttachesAndViewsASupplierDocument()
-        File.WriteAllText(dir & "SPEC.TXT", "spec")
+        File.WriteAllText(dir & "SPEC.SPX", "spec")
+        ' The document opens in the program associated with its extension: one of the test's own,
+        ' whatever this machine associates with common types.
+        OutsideProgram("viewer")
+        Microsoft.Win32.Registry.SetValue("HKEY_CLASSES_ROOT\.spx", "", "spxfile")
+        Microsoft.Win32.Registry.SetValue("HKEY_CLASSES_ROOT\spxfile\shell\open\command", "", """" & AppDir & "viewer"" %1")
         Dim f As frmSupply = OpenSuppliers()
         Choose(f, "0001", True)
-        answers.Enqueue(WinPath(dir & "SPEC.TXT"))
+        answers.Enqueue(WinPath(dir & "SPEC.SPX"))
         f.mnuAddDoc.PerformClick()
-        Assert.Equal("spec", File.ReadAllText(dir & "Suppliers/Docs/0001.TXT"))
+        Assert.Equal("spec", File.ReadAllText(dir & "Suppliers/Docs/0001.SPX"))
         Choose(f, "0001", False)
         Assert.True(f.cmdDoc.Enabled)
-        asked.Clear()
         Click(f.cmdDoc)
-        ' No program is associated with .TXT here, so the launch reports the file it was given.
-        Assert.Contains("Suppliers\Docs\0001.TXT", asked.Single())
+        Assert.EndsWith("Suppliers\Docs\0001.SPX", Started("viewer"))
     End Sub
 
     <Fact>
