@@ -109,16 +109,26 @@ Module ImpExp
     Public Sub SyncExportParts()
         On Error Resume Next
         If debugmode Then Exit Sub
-        ' The caller must already have filled SYNC.DAT. It is removed after the copy, so every
-        ' call needs a fresh batch.
+        ' The caller must already have filled SYNC.DAT. It is removed after a successful copy, so
+        ' every call needs a fresh batch.
+        Err.Clear()
         FileCopy(LocalDataPath & EXPSYNCFILE, getseqfile() & ".PAD")
+        If Err.Number <> 0 Then
+            MsgBox("Could not copy export file: " & Err.Description)
+            Exit Sub
+        End If
         Application.DoEvents()
         DeleteFile(LocalDataPath & EXPSYNCFILE, False)
     End Sub
     Public Sub SyncExportBOM()
         On Error Resume Next
         If debugmode Then Exit Sub
+        Err.Clear()
         FileCopy(LocalDataPath & EXPSYNCFILE, getseqfile() & ".BAD")
+        If Err.Number <> 0 Then
+            MsgBox("Could not copy export file: " & Err.Description)
+            Exit Sub
+        End If
         Application.DoEvents()
         DeleteFile(LocalDataPath & EXPSYNCFILE, False)
     End Sub
@@ -172,7 +182,7 @@ Module ImpExp
         Dim found As Boolean
         ' The base name is built from the current date and time. The loop moves past any name
         ' already used with any extension, so all record types share one sequence.
-        getseqfile = Format(Today, "yymmdd") & Format(TimeOfDay, "HhNnSs")
+        getseqfile = Format(Today, "yyMMdd") & Format(TimeOfDay, "HHmmss")
         Do
             file = fdir(NetworkDrive & ExportPath & getseqfile & ".*")
             If file <> "" Then
@@ -242,7 +252,12 @@ Module ImpExp
         Next
         FileClose(ID)
         ' The whole BOM goes out as one .BAD file under one sequence number.
+        Err.Clear()
         FileCopy(LocalDataPath & EXPSYNCFILE, getseqfile() & ".BAD")
+        If Err.Number <> 0 Then
+            MsgBox("Could not copy export file: " & Err.Description)
+            Exit Sub
+        End If
         Application.DoEvents()
         DeleteFile(LocalDataPath & EXPSYNCFILE, False)
     End Sub
