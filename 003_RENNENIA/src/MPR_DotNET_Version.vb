@@ -21,11 +21,11 @@ Public Class MPR_DotNET_Version
     End Function
  
     ''' <summary>
-    ''' The 1000-byte buffer is allocated once for each instance, when the instance is constructed.
+    ''' The 1000-byte buffer is allocated on each lookup call and released when that call ends.
     ''' </summary>
     Private bufSize As Integer = 1000
     Private myPath As String = ""
-    Private lpBuffer As IntPtr = Marshal.AllocHGlobal(bufSize)
+    Private lpBuffer As IntPtr = IntPtr.Zero
 
     Public Sub New(ByVal path As String)
         myPath = path
@@ -36,6 +36,7 @@ Public Class MPR_DotNET_Version
 
         Dim nameInfo As New UNIVERSAL_NAME_INFO()
 
+        lpBuffer = Marshal.AllocHGlobal(bufSize)
         Try
             Dim apiRet As Integer = GetUName(myPath, INFO_LEVEL.UNIVERSAL_NAME_INFO_LEVEL, lpBuffer, bufSize)
 
