@@ -226,7 +226,9 @@ L0:
 		DeleteFile(destfile, False)
 		
 		If debugmode Then MsgBox(srcfile & "," & destfile)
+		Err.Clear()
 		FileCopy(srcfile, destfile)
+		If verbose And Err.Number <> 0 Then MsgBox("Can't copy '" & srcfile & "' to '" & destfile & "'.  " & ErrorToString())
 		
 	End Sub
 	
@@ -291,7 +293,7 @@ L0:
         Next
         Exit Sub
 L0:
-        Resume Next
+        MsgBox("Copy of files from '" & srcfile & "' to '" & destfile & "' did not complete.  " & ErrorToString())
 		
 	End Sub
 	
