@@ -353,7 +353,7 @@ Partial Module PDM1
             End If
         Next
         ' With no matching line, this returns "" and the combo is left empty.
-        If Not foundpn Then Return LoadRevs
+        If Not foundpn Then LoadingRevs = False : Return LoadRevs
         pnroot = GetPNRoot(tkey)
 
         'choose rev, if alpha and numeric revs exist, pick by revrel
