@@ -470,7 +470,7 @@ Partial Module PDM1
             tstr2 = GetRightOf(tstr2, TB)
 
         Loop
-        ReDim Preserve tarray(ndx)
+        ReDim Preserve tarray(ndx - 1)
 
         Return tarray
 
