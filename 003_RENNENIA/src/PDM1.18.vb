@@ -38,21 +38,21 @@ Partial Module PDM1
         LabCostTotal = 0
         Dim r1 As Integer = 0
         For i = r1 To ingrid.Rows.Count - 1
-            itemno = ingrid.Rows(i).Cells(2).Value.ToString()
+            itemno = Convert.ToString(ingrid.Rows(i).Cells(2).Value)
             ' An empty filter prints every row; otherwise only item numbers that begin with the
             ' prefix.
             If filterprfx = "" Or Left(itemno, Len(filterprfx)) = filterprfx Then
                 key = itemno
-                tempdes = ingrid.Rows(i).Cells(4).Value.ToString()
+                tempdes = Convert.ToString(ingrid.Rows(i).Cells(4).Value)
                 onerown = Trim(Str(r))
                 ' Extended quantity is the Qty multiplier times the leading number of the grid
                 ' quantity; Val ignores the unit, so Qty "2" and cell "3 EA" give "6".
                 tempstr2 = Trim(Str(Val(Qty) * Val(ingrid.Rows(i).Cells(3).Value)))
-                tempstr1 = ingrid.Rows(i).Cells(3).Value.ToString()
+                tempstr1 = Convert.ToString(ingrid.Rows(i).Cells(3).Value)
                 ' The unit after the first space is kept, giving "6 EA"; later Val(onerow) reads
                 ' only the 6.
                 onerow = Trim(tempstr2) & " " & GetRightOf(tempstr1, " ")
-                tempnote = Trim(ingrid.Rows(i).Cells(5).Value.ToString())
+                tempnote = Trim(Convert.ToString(ingrid.Rows(i).Cells(5).Value))
                 refstr = BufferText(tempnote)
                 If wcost = True Then 'if we are calculating costs
                     MatCost = getPNcost(key, True, usemincost)
@@ -120,7 +120,7 @@ Partial Module PDM1
                     ' Lines whose rounded material cost is zero, including unpriced parts, are
                     ' collected in frmNull.lstTemp5.
                     If (wcost) And (Val(curcost) = 0) Then
-                        frmNull.lstTemp5.Items.Add(ingrid.Rows(i).Cells(2).Value.ToString() & ", " & ingrid.Rows(i).Cells(4).Value.ToString() & ", " & Trim(onerow))
+                        frmNull.lstTemp5.Items.Add(Convert.ToString(ingrid.Rows(i).Cells(2).Value) & ", " & Convert.ToString(ingrid.Rows(i).Cells(4).Value) & ", " & Trim(onerow))
                     End If
                 Else
                     If frmt = "TEXT" Then
