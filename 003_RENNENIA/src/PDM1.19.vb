@@ -250,6 +250,10 @@ RestartScan:
         LoadPartFile(Prefix, frmNull.lstTPL, False)
 
         inlist.Items.Clear()
+        If frmNull.lstTPL.Items.Count = 0 Then
+            System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+            Exit Sub
+        End If
         modstr = frmNull.lstTPL.Items.Item(0).ToString
         curargidx = 1
         toldpn = GetLineArg(modstr, curargidx)
