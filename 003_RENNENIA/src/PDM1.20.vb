@@ -398,9 +398,9 @@ Partial Module PDM1
                 'released rev number or internal only alpha rev number:
                 Response = MsgBox("Do you want to release '" & GetPNRoot(key) & "' to a numeric revision?", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2)
                 If Response = MsgBoxResult.Yes Then
-                    newrev$ = beginningrev
-                Else
                     newrev$ = initrelrev
+                Else
+                    newrev$ = beginningrev
                 End If
             ElseIf Right$(newrev$, 1) Like nonrelrevform Then
                 If newrev$ = endnonrelrev Then
