@@ -79,6 +79,7 @@ Partial Module PDM1
 		Dim materialcost, tcost, mintcost, itemscost, labcost As Double
 		Dim dummy As String
 		Dim cmppn As String
+		Dim suplines() As String
 		On Error Resume Next
 		
 		cmppn = tpn
@@ -97,16 +98,20 @@ Partial Module PDM1
 		If File.Exists(NetworkDrive & PNSupplyPath & ConverToDocPN(cmppn) & ".DAT") Then
             dummy = NetworkDrive & PNSupplyPath & ConverToDocPN(cmppn) & ".DAT"
             LoadfiletoList(dummy, frmNull.lstTemp3)
+            ReDim suplines(frmNull.lstTemp3.Items.Count - 1)
             For i = 0 To frmNull.lstTemp3.Items.Count - 1
-                dummy = frmNull.lstTemp3.Items.Item(i).ToString
+                suplines(i) = frmNull.lstTemp3.Items.Item(i).ToString
+            Next
+            For i = 0 To UBound(suplines)
+                dummy = suplines(i)
                 ' Field 15 holds the material cost; field 10 is used only when field 15 reads as
                 ' zero.
                 materialcost = Val(GetLineArg(dummy, 15))
                 If materialcost = 0 Then
-                    dummy = frmNull.lstTemp3.Items.Item(i).ToString
+                    dummy = suplines(i)
                     materialcost = Val(GetLineArg(dummy, 10))
                 End If
-                dummy = frmNull.lstTemp3.Items.Item(i).ToString
+                dummy = suplines(i)
                 tcost = Val(GetLineArg(dummy, ADMINISTER))
                 If getitemscost And BOMexists(cmppn) And materialcost = 0 Then
                     ' getBOMitemsCost leaves its labour total in curlabcost, so it must run before
@@ -176,7 +181,7 @@ Partial Module PDM1
                 If BOMexists(tpn2) And pricepp = 0 Then
                     ' getPNcost on the line above has just overwritten curlabcost, so this reads
                     ' that sub-assembly's labour, not the running total.
-                    totalcost = totalcost + (Val(tq) * Val(curlabcost)) 'lab cost will be count * val @ bom
+                    totalcost = totalcost + (Val(tq) * Val(GetLineArg(frmNull.lstPrint.Items(j).ToString, 2)) * Val(curlabcost)) 'lab cost will be count * val @ bom
                     frmNull.lstImpBOM.Items.Add(tpn2 & TB & Trim(Str(Val(tq) * Val(GetLineArg(frmNull.lstPrint.Items(j).ToString, 2)))))
                 Else
                     frmNull.lstTemp2.Items.Add(tpn2 & TB & Trim(Str(Val(tq) * Val(GetLineArg(frmNull.lstPrint.Items(j).ToString, 2)))))
@@ -359,6 +364,7 @@ Partial Module PDM1
                 Exit Function
             End If
             frmNull.ProgBar.Value = frmNull.ProgBar.Value + 1
+            fln = New String() {}
             fln = File.ReadAllLines(filename)
             For j = 0 To fln.GetLength(0) - 1
                 ' This is an exact, case-sensitive match of the first field against the document
