@@ -126,6 +126,7 @@ Partial Module PDM1
         ' because that earliest item is inserted last.
         Do Until frmNull.lstTemp4.Items.Count <= 1
             t = GetLatestRevIndexFromList(frmNull.lstTemp4)
+            If t < 0 Then t = 0
             inctl.Items.Insert(0, frmNull.lstTemp4.Items(t))
             frmNull.lstTemp4.Items.RemoveAt(t)
         Loop
@@ -147,6 +148,7 @@ Partial Module PDM1
         inctl.Items.Clear()
         Do Until frmNull.lstTemp4.Items.Count <= 1
             t = GetLatestRevIndexFromList(frmNull.lstTemp4)
+            If t < 0 Then t = 0
             If t > -1 Then
                 inctl.Items.Insert(0, frmNull.lstTemp3.Items(t))
                 frmNull.lstTemp4.Items.RemoveAt(t)
