@@ -347,8 +347,7 @@ Partial Module PDM1
 		
 		i = InStr(tstr2, searchstr)
 		
-		' After each replacement the search starts again from the beginning of the
-		' already-replaced text.
+		' After each replacement the search resumes just past the inserted text.
 		While i > 0
 			' This checks whether anything follows the match. For example, in "abcX" with search
 			' "X" (i=4), nothing remains, so only the left part and replstr are kept.
@@ -363,7 +362,7 @@ Partial Module PDM1
 				Exit Function
 			End If
 			
-			i = InStr(tstr2, searchstr)
+			i = InStr(i + Len(replstr), tstr2, searchstr)
 		End While
 		
 		InstrReplace = tstr2
@@ -418,9 +417,9 @@ Partial Module PDM1
 		
 		numinstances = 0
 		searchlen = Len(cmpstr)
-		' An input that is no longer than cmpstr counts zero, including one equal to it.
+		' An input that is shorter than cmpstr counts zero.
 		' Overlapping matches are counted, so "aaa" contains "aa" twice.
-		If Len(Inputstr) <= searchlen Then
+		If Len(Inputstr) < searchlen Then
 			NumStrInstances = numinstances
 			Exit Function
 		End If
