@@ -295,22 +295,12 @@ Partial Module PDM1
         For Each frRule In dirRules
             ' Any rule granting DeleteSubdirectoriesAndFiles is replaced by an Allow for the same
             ' account and inheritance without that right, so the folder no longer lets its files
-            ' be deleted. Delete on each file is still granted.
-            If (frRule.FileSystemRights And FileSystemRights.DeleteSubdirectoriesAndFiles) = FileSystemRights.DeleteSubdirectoriesAndFiles Then
+            ' be deleted. The rule's other rights, including Delete on each file, stay as they were.
+            If (frRule.FileSystemRights And FileSystemRights.DeleteSubdirectoriesAndFiles) = FileSystemRights.DeleteSubdirectoriesAndFiles And frRule.AccessControlType = AccessControlType.Allow Then
                 'This one needs modification!
-                dirSecurity.SetAccessRule(New FileSystemAccessRule(frRule.IdentityReference, _
-                                                            FileSystemRights.ReadData Or _
-                                                            FileSystemRights.WriteData Or _
-                                                            FileSystemRights.AppendData Or _
-                                                            FileSystemRights.ReadExtendedAttributes Or _
-                                                            FileSystemRights.WriteExtendedAttributes Or _
-                                                            FileSystemRights.ExecuteFile Or _
-                                                            FileSystemRights.ReadAttributes Or _
-                                                            FileSystemRights.WriteAttributes Or _
-                                                            FileSystemRights.Delete Or _
-                                                            FileSystemRights.ReadPermissions Or _
-                                                            FileSystemRights.ChangePermissions Or _
-                                                            FileSystemRights.TakeOwnership, _
+                dirSecurity.RemoveAccessRuleSpecific(frRule)
+                dirSecurity.AddAccessRule(New FileSystemAccessRule(frRule.IdentityReference, _
+                                                            frRule.FileSystemRights And Not FileSystemRights.DeleteSubdirectoriesAndFiles, _
                                                             frRule.InheritanceFlags, _
                                                             frRule.PropagationFlags, _
                                                             AccessControlType.Allow))
@@ -378,7 +368,7 @@ Partial Module PDM1
                                                                 ace.PropagationFlags, _
                                                                 AccessControlType.Allow))
                 End If
-                frmProgress.Prog1.Value = frmProgress.Prog1.Value + 1
+                If frmProgress.Prog1.Value < frmProgress.Prog1.Maximum Then frmProgress.Prog1.Value = frmProgress.Prog1.Value + 1
                 Application.DoEvents()
             Next
             ' One write per file, after all of its rules have been set.
