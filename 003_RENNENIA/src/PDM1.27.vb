@@ -257,8 +257,8 @@ Partial Module PDM1
                     LoadfiletoList(NetworkDrive & PNSupplyPath & (ConverToDocPN(tpn)) & ".DAT", frmNull.lstTemp2)
                     If frmNull.lstTemp2.Items.Count = 0 Then
                         'no sourcing options
-                        frmNull.lstExport.Items.Add(tpn & delim & tdesc _
-                                                    & delim & Trim(Str(bldqty * Val(tqty))))
+                        frmNull.lstExport.Items.Add(tpn & TB & tdesc _
+                                                    & TB & Trim(Str(bldqty * Val(tqty))))
                     Else
                         ' One row per supplier line. Only the first carries P/N, description and
                         ' quantity; later rows leave those three blank so they group under the
@@ -511,7 +511,7 @@ Partial Module PDM1
                 ' process is left running; each is checked first because a failure can come before
                 ' it is set.
                 If Not (oBook Is Nothing) Then
-                    oBook.Close()
+                    oBook.Close(False)
                 End If
                 If Not (otemprow Is Nothing) Then
                     otemprow.Quit()

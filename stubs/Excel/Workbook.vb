@@ -49,8 +49,8 @@ Namespace Excel
             Return New Worksheet(Me, sheet)
         End Function
 
-        ''' <summary>Closes the workbook without saving.</summary>
-        Public Sub Close()
+        ''' <summary>Closes the workbook without saving, whatever SaveChanges says.</summary>
+        Public Sub Close(Optional SaveChanges As Object = Nothing)
             Owner.Opened.Remove(Me)
         End Sub
 
