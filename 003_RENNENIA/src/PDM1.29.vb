@@ -39,10 +39,11 @@ Partial Module PDM1
             frmNull.lstExport.Items.Clear()
             cnt = 0 : i = 1
             ExportBOM = GetBOMItems(tkey)
+            If ExportBOM Is Nothing Then ExportBOM = New String() {}
             For j = 0 To ExportBOM.Length - 1
                 nxt = ExportBOM(j)
                 Cursor.Current = Cursors.WaitCursor
-                Attribs = GetPartAttribs(tkey)
+                Attribs = GetPartAttribs(GetLineArg(nxt, 1))
                 ' A second field holding a space is split into quantity and unit, so "2 EA" gives
                 ' Qty "2" and UOM "EA". Otherwise the unit comes from Attribs.
                 If InStr(GetLineArg(nxt, 2), " ") > 0 Then
