@@ -101,24 +101,21 @@ Partial Module PDM1
 						part = GetPartAttribs(t)
 
 						frmNull.lstTemp4.Items.Clear()
-						' Gathers the parent field of every row exported so far.
-						For j2 = 0 To frmNull.lstExport.Items.Count - 1
-							t2 = frmNull.lstExport.Items(j2).ToString
-							If ExportSepRev Then
-								t = GetLineArg(t2, 3)
-								t2 = GetLineArg(t2, 2)
-								If t <> "" Then
-									t2 = t2 + revsepform + t
+						' Gathers tparent and every part above it in the rows exported so far.
+						frmNull.lstTemp4.Items.Add(tparent)
+						fail = 1
+						Do While fail > 0
+							fail = 0
+							For j2 = 0 To frmNull.lstExport.Items.Count - 1
+								t2 = frmNull.lstExport.Items(j2).ToString
+								If CompleteStringInList(frmNull.lstTemp4, GetLineArg(t2, 3), True, 0) > -1 And CompleteStringInList(frmNull.lstTemp4, GetLineArg(t2, 2), True, 0) = -1 Then
+									frmNull.lstTemp4.Items.Add(GetLineArg(t2, 2))
+									fail = 1
 								End If
-							Else
-								t2 = GetLineArg(t2, 2)
-							End If
-							If IsPN(t2) Then
-								frmNull.lstTemp4.Items.Add(t2)
-							End If
-						Next j2
+							Next j2
+						Loop
 
-						' An item that already shows up as a parent in an exported row is treated
+						' An item that is tparent or one of the parts above it is treated
 						' as circular, and the export stops with nothing written.
 						If frmNull.lstTemp4.Items.Count > 0 Then
 							fail = CompleteStringInList(frmNull.lstTemp4, part.pn, True, 0)
