@@ -28,6 +28,8 @@ Partial Module PDM1
         ' Open the sourceKey we are copying from
         Dim sourceKey As RegistryKey = parentKey.OpenSubKey(keyNameToCopy)
         RecurseCopyKey(sourceKey, newKey)
+        sourceKey.Close()
+        newKey.Close()
     End Sub
     Private Sub RecurseCopyKey(ByVal sourceKey As RegistryKey, ByVal destinationKey As RegistryKey)
 
@@ -37,7 +39,7 @@ Partial Module PDM1
         Dim objRegValueKind As RegistryValueKind
         For i As Integer = 0 To values.Length - 1
             strObjValue = values(i)
-            objValue = sourceKey.GetValue(strObjValue)
+            objValue = sourceKey.GetValue(strObjValue, Nothing, RegistryValueOptions.DoNotExpandEnvironmentNames)
             objRegValueKind = sourceKey.GetValueKind(strObjValue)
             ' Passing the value kind keeps types such as DWORD or multi-string instead of
             ' converting them to plain strings.
@@ -52,6 +54,8 @@ Partial Module PDM1
             sourceSubKey = sourceKey.OpenSubKey(sKey)
             destSubKey = destinationKey.CreateSubKey(sKey)
             RecurseCopyKey(sourceSubKey, destSubKey)
+            sourceSubKey.Close()
+            destSubKey.Close()
         Next
 
     End Sub
@@ -120,10 +124,10 @@ Partial Module PDM1
                 di.GetAccessControl(AccessControlSections.Access). _
                 GetAccessRules(True, True, _
                 GetType(System.Security.Principal.NTAccount))
-                ' Matches on the text of the rights, so any combined right whose name contains
-                ' "Modify" counts.
-                If rule.IdentityReference.ToString = "BUILTIN\Users" And InStr(rule.FileSystemRights.ToString, _
-                    "Modify") > 0 Then
+                ' Tests the Modify bits of the rights, so any combined right that includes
+                ' Modify counts.
+                If rule.IdentityReference.ToString = "BUILTIN\Users" And (rule.FileSystemRights And _
+                    FileSystemRights.Modify) = FileSystemRights.Modify Then
                     Exit Function
                 End If
             Next
@@ -413,11 +417,13 @@ NetworkDrive & CategoryPath & incat & ".TXT")
             End If
             ClassesRootKey = ClassesRootKey.OpenSubKey(FileExtension.Trim)
             HandlingProgramDescription = ClassesRootKey.GetValue("")
+            ClassesRootKey.Close()
             ExtensionKey = ExtensionKey.OpenSubKey(HandlingProgramDescription & "\shell\open\command")
             ' Splits on double quotes. For "C:\x\app.exe" "%1", element 0 is empty and element 1
             ' gives C:\x\app.exe. For notepad.exe %1 there are no quotes, so the result is
             ' "notepad.exe " with a trailing space.
             Dim sArray() As String = Split(ExtensionKey.GetValue(Nothing), Chr(34))
+            ExtensionKey.Close()
             If sArray(0).Trim.Length > 0 Then
                 HandlingProgramPath = sArray(0).Replace("%1", "")
             Else
