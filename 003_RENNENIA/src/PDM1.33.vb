@@ -43,7 +43,9 @@ Module PDM1
 
                     n = frmDocs.TreeView1.Nodes.Find(frmNull.lstFileSorted.Items(i).ToString, True)
                     ' Only expanded categories are reloaded.
-                    If n(0).IsExpanded Then
+                    If n.Length = 0 Then
+                        Debug.Print("Category has no node in the tree: " & frmNull.lstFileSorted.Items(i).ToString)
+                    ElseIf n(0).IsExpanded Then
                         Debug.Print("Collapse and reopen category: " & frmNull.lstFileSorted.Items(i).ToString)
                         ' The list date is reset before the collapse and expand so that the reload
                         ' does not rely on the cached date.
@@ -51,7 +53,7 @@ Module PDM1
                         n(0).Collapse()
                         n(0).Expand()
                         n = frmDocs.TreeView1.Nodes.Find(CurrentCategory, True)
-                        If n(0).IsExpanded Then
+                        If n.Length > 0 AndAlso n(0).IsExpanded Then
                             Debug.Print("Reopen the current sub-category: " & CurrentDocTree)
                             ' Only the text before " > " is looked up. For example, "Drawings >
                             ' Rev A" gives "Drawings".
@@ -65,7 +67,7 @@ Module PDM1
                                 For k = 0 To n.Length - 1
                                     ' The same key can appear under several categories, so only
                                     ' the node whose parent is CurrentCategory is reopened.
-                                    If n(k).Parent.Text = CurrentCategory Then
+                                    If n(k).Parent IsNot Nothing AndAlso n(k).Parent.Text = CurrentCategory Then
                                         frmDocs.TreeView1_NodeClick(frmDocs.TreeView1, New TreeNodeMouseClickEventArgs(n(k), MouseButtons.None, 0, 0, 0))
                                         frmDocs.TreeView1_MouseUp(frmDocs.TreeView1, New MouseEventArgs(MouseButtons.Left, 0, 0, 0, 0))
                                     End If
