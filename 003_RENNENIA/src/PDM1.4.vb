@@ -368,7 +368,8 @@ Partial Module PDM1
         End If
 
         If File.Exists(NetworkDrive & NotifPath & notiffile & ".NOT") Then
-            LoadNotifFile(notiffile, frmNull.lstFile)
+            frmNull.lstFile.Items.Clear()
+            LoadfiletoList(NetworkDrive & NotifPath & notiffile & ".NOT", frmNull.lstFile)
             For i = 0 To frmNull.lstFile.Items.Count - 1
                 ' Case-insensitive, so a line already present is not appended twice.
                 If UCase(tistring) = UCase(frmNull.lstFile.Items.Item(i).ToString) Then
