@@ -567,13 +567,14 @@ Làm_lại_rồi:
 
         Using (objwriteout)
             For i = 0 To ingrid.Rows.Count - 1
-                newext = ingrid.Rows(i).Cells(6).Value.ToString
-                instring = Trim(ingrid.Rows(i).Cells(3).Value.ToString)
+                If ingrid.Rows(i).IsNewRow Then Continue For
+                newext = Convert.ToString(ingrid.Rows(i).Cells(6).Value)
+                instring = Trim(Convert.ToString(ingrid.Rows(i).Cells(3).Value))
                 If InStr(instring, " ") > 0 Then
                     c = " "
                     instring = GetLeftOf(instring, c)
                 End If
-                outstring = ingrid.Rows(i).Cells(5).Value.ToString
+                outstring = Convert.ToString(ingrid.Rows(i).Cells(5).Value)
                 newline = ConverToDocPN(newext) & TB & instring & TB & outstring
                 objwriteout.WriteLine(newline)
             Next
