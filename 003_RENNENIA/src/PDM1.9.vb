@@ -50,10 +50,9 @@ errorfound:
             For i = 0 To ingrid.Rows.Count - 1
                 templine = ""
                 For j = 0 To ingrid.Columns.Count - 1
-                    ' A cell whose Value is Nothing makes this statement fail, and Resume Next
-                    ' skips it, so that cell is dropped and the later cells of the row shift one
-                    ' column left.
-                    templine = templine & TB & ingrid.Rows(i).Cells(j).Value.ToString
+                    ' A cell whose Value is Nothing is written as an empty string, so the later
+                    ' cells of the row keep their columns.
+                    templine = templine & TB & Convert.ToString(ingrid.Rows(i).Cells(j).Value)
                 Next j
                 ' Every cell is written with a leading TB, so the first one is stripped: cells
                 ' "A","B" give TB & "A" & TB & "B", which becomes "A" & TB & "B".
@@ -74,9 +73,8 @@ errorfound:
         Dim sw As IO.StreamWriter
         Dim i As Integer 'i is an index
         'connect the handle to the file in system
-        On Error Resume Next
-        ' Under Resume Next any failure, including the file not opening, is skipped without notice
-        ' and the caller gets no result.
+        On Error GoTo errorfound
+        ' Any failure, including the file not opening, shows a message and ends the write.
         sw = New IO.StreamWriter(infile, wfltype, System.Text.Encoding.Unicode) ' support  Chinese and Japanese characters
         Using sw
             For i = 0 To inlist.Items.Count - 1
@@ -84,6 +82,9 @@ errorfound:
             Next
             sw.Close()
         End Using
+        Exit Sub
+errorfound:
+        MsgBox(Err.Description)
     End Sub
     Sub WritePartFileList(ByRef prfx As String, ByRef inlist As ListBox, ByRef wfltype As Boolean)
         'inlist is a partlist Listbox
@@ -95,7 +96,7 @@ errorfound:
         Dim sw As IO.StreamWriter
         Dim j As Integer
         'connect the handle to the file in system
-        On Error Resume Next
+        On Error GoTo errorfound
         ' NetworkDrive must end with "\": "X:\" and prefix "ABC" give "X:\parts\ABC.DAT".
         sw = New IO.StreamWriter(NetworkDrive & PartsPath & prfx & ".DAT", wfltype, System.Text.Encoding.Unicode) ' support  Chinese and Japanese characters
         Using sw
@@ -106,6 +107,9 @@ errorfound:
             Next
             sw.Close()
         End Using
+        Exit Sub
+errorfound:
+        MsgBox(Err.Description)
 
     End Sub
 
@@ -331,9 +335,9 @@ errorfound:
         'convert local path in global path
         getabsolutepath = inpath
 
-        ' Only the drive letter form counts as absolute. Any other input, including a UNC path or
+        ' The drive letter form and a UNC path count as absolute. Any other input, including
         ' an empty string, gets NetworkDrive put in front of it.
-        If Mid(inpath, 2, 1) = ":" Then 'already absolute address
+        If Mid(inpath, 2, 1) = ":" Or Left(inpath, 2) = "\\" Then 'already absolute address
         Else
             getabsolutepath = NetworkDrive & inpath
         End If
