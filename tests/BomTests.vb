@@ -205,7 +205,7 @@ Public Class BomTests
     <Fact>
     Public Sub ExportsTheMultiLevelBomAsText()
         SaveBom("ASY-1000-1", "ASY-2000-1" & vbTab & "2" & vbTab & "", "CMP-0001-1" & vbTab & "1" & vbTab & "R9")
-        SaveBom("ASY-2000-1", "CMP-0003-1" & vbTab & "4" & vbTab & "")
+        SaveBom("ASY-2000-1", "CMP-0003-1" & vbTab & "4" & vbTab & "", "CMP-0001-1" & vbTab & "1" & vbTab & "J")
         Dim f As frmMakeEdit = OpenBomManager()
         Choose(f, "ASY-1000", "1") : Toolbar(f, "NewBOM")
         files.Enqueue(dir & "MULTI.TXT") : answers.Enqueue("No")
@@ -214,6 +214,8 @@ Public Class BomTests
         Assert.Contains("Level" & vbTab & "Parent P/N" & vbTab & "Item P/N" & vbTab & "Qty" & vbTab & "UOM" & vbTab & "Desc" & vbTab & "Refs", lines)
         Assert.Contains("1" & vbTab & "ASY-1000" & vbTab & "ASY-2000" & vbTab & "2" & vbTab & "EA" & vbTab & "Sub-assembly" & vbTab, lines)
         Assert.Contains("2" & vbTab & "ASY-2000" & vbTab & "CMP-0003" & vbTab & "4" & vbTab & "EA" & vbTab & "Screw" & vbTab, lines)
+        ' A one-character reference is kept.
+        Assert.Contains("2" & vbTab & "ASY-2000" & vbTab & "CMP-0001" & vbTab & "1" & vbTab & "EA" & vbTab & "Resistor" & vbTab & "J", lines)
     End Sub
 
     <Fact>

@@ -662,11 +662,11 @@ Partial Module PDM1
     ' Restores line breaks ("||") and tabs ("~") in stored text
     Public Function AntiBufferText(ByRef intext As String) As String
         ' intext is ByRef, so the caller's own variable is rewritten with the converted text as
-        ' well as returned. Input shorter than two characters returns an empty string, not the
-        ' input, so a lone "~" gives "".
+        ' well as returned. Empty input returns an empty string, and a single character is
+        ' converted like any other, so a lone "~" gives a tab.
         On Error Resume Next
         AntiBufferText = ""
-        If Len(intext) > 1 Then
+        If Len(intext) > 0 Then
             Dim i As Integer
             For i = 1 To Len(intext)
                 ' Both replacements keep the length unchanged, since "||" becomes the
