@@ -378,7 +378,7 @@ Partial Module PDM1
 
                 ' A row equal to the next one is left out and its position kept for removal from
                 ' the part file.
-                If i < (frmNull.lstTPL.Items.Count - 2) Then
+                If i < (frmNull.lstTPL.Items.Count - 1) Then
                     If inpn <> GetLineArg(frmNull.lstTPL.Items(i + 1).ToString, 1) Then
                         frmNull.lstFileSorted.Items.Add(pn1 & TB & descr1 & TB & stat1 & TB & inpn)
                     Else
