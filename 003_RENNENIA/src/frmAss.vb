@@ -17,7 +17,10 @@ Friend Class frmAss
 		Dim arg1 As Short
 		On Error Resume Next
 		
-		If frmAssPN = "" Then Me.Close()
+		If frmAssPN = "" Then
+			Me.Close()
+			Exit Sub
+		End If
 		
 		' Width and height of 0 are ignored because only X and Y are specified.
 		SetBounds((System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width - Width) \ 2, _
@@ -71,6 +74,8 @@ Friend Class frmAss
 	Private Sub frmAss_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 		Dim temppn As String
 		On Error Resume Next
+		
+		If frmAssPN = "" Then Exit Sub
 		
 		If AssWindowFunction = "Assign" Then
 			
@@ -135,13 +140,13 @@ Friend Class frmAss
 		If lstAss.Items.Count = 0 Then
 			If AssWindowFunction = "Assign" Then
 				
-				If System.IO.File.Exists((NetworkDrive & "CONFIG\Assignments\" & frmAssPN & ".DAT")) Then
-					Kill((NetworkDrive & "CONFIG\Assignments\" & frmAssPN & ".DAT"))
+				If System.IO.File.Exists((NetworkDrive & "CONFIG\Assignments\" & ConverToDocPN(frmAssPN) & ".DAT")) Then
+					Kill((NetworkDrive & "CONFIG\Assignments\" & ConverToDocPN(frmAssPN) & ".DAT"))
 				End If
 			ElseIf AssWindowFunction = "Compliance" Then 
 				
-				If System.IO.File.Exists((NetworkDrive & "CONFIG\Compliances\" & frmAssPN & ".DAT")) Then
-					Kill((NetworkDrive & "CONFIG\Compliances\" & frmAssPN & ".DAT"))
+				If System.IO.File.Exists((NetworkDrive & "CONFIG\Compliances\" & ConverToDocPN(frmAssPN) & ".DAT")) Then
+					Kill((NetworkDrive & "CONFIG\Compliances\" & ConverToDocPN(frmAssPN) & ".DAT"))
 				End If
 			End If
 		End If
