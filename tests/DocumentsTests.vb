@@ -230,6 +230,19 @@ Public Class DocumentsTests
     End Sub
 
     <Fact>
+    Public Sub DoubleClickingThePartsOwnCategoryLeavesItThere()
+        Dim f As frmDocs = Docs()
+        dialogs("frmCats") = Sub(c)
+                                 Dim cats As ListBox = DirectCast(c, frmCats).lstCats
+                                 cats.SelectedIndex = cats.Items.IndexOf("GADGETS")
+                                 Handle(c, "lstCats_DoubleClick", EventArgs.Empty)
+                                 If c.Visible Then c.Close()
+                             End Sub
+        Click(f, Expand(f.TreeView1.Nodes(0).Nodes("GADGETS")).Nodes("WID-0002"), MouseButtons.Right)
+        Assert.Contains("WID_0002", Lines("CONFIG/Categories/GADGETS.TXT"))
+    End Sub
+
+    <Fact>
     Public Sub AnAdministratorForcesAnotherUsersEditingReservationToAWarning()
         PDM1.UserName = "BOB" : PDM1.ReserveDoc("WID-0001", 0, 0, True) : PDM1.UserName = "ADMIN"
         Dim f As frmDocs = Docs()

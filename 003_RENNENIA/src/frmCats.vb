@@ -128,6 +128,7 @@ Friend Class frmCats
 
 	Private Sub lstCats_DoubleClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lstCats.DoubleClick
 		On Error Resume Next
+		If Not cmdMove.Enabled Then Exit Sub
 		' The state is unchecked here, so the call performs the move directly.
 		cmdMove_CheckStateChanged(cmdMove, New System.EventArgs())
 	End Sub
