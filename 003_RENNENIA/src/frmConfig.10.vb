@@ -166,9 +166,12 @@ Partial Friend Class frmConfig
                             appy = tnet & "CONFIG\NVHISTORY\" & finey
                             DeleteFile(appy, False)
                             System.Windows.Forms.Application.DoEvents()
+                            Err.Clear()
                             FileCopy(fin, tnet & "CONFIG\NVHISTORY\" & finey)
-                            System.Windows.Forms.Application.DoEvents()
-                            DeleteFile(fin, False)
+                            If Err.Number = 0 Then
+                                System.Windows.Forms.Application.DoEvents()
+                                DeleteFile(fin, False)
+                            End If
                         End If
                     Next fin
                     CpyFileOverwrite(diaImportOpen.FileName, tnet & "CONFIG\NVCURRENT\" & finame, True)
