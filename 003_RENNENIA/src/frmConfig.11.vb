@@ -277,7 +277,7 @@ Partial Friend Class frmConfig
 				WriteFileLine(WRITESTRING, CommentString, CommentTF)
 			End If
 			WRITESTRING = NetworkDrive & "CONFIG\ASS.CFG"
-			CommentString = "DEFAULTSTATUS=OK" & PDM1.DefaultStatus
+			CommentString = "DEFAULTSTATUS=" & PDM1.DefaultStatus
 			CommentTF = True
 			WriteFileLine(WRITESTRING, CommentString, CommentTF)
 		End If
