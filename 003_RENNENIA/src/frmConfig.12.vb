@@ -309,7 +309,7 @@ Partial Friend Class frmConfig
         txtAView.Enabled = True
         txtACopy.Enabled = True
         chkbyRefA.Enabled = True
-        chkbyRefB.Enabled = True
+        If doc(butindex, 1, 3) <> "" Then chkbyRefB.Enabled = True
         chkA9.Enabled = True
         chkA10.Enabled = True
         chkAllEdit.Enabled = True
@@ -430,6 +430,7 @@ Partial Friend Class frmConfig
         stopflashbuttons()
         ToolTip1.SetToolTip(CmdAdd, "Add Document Type")
         ToolTip1.SetToolTip(Command6, "Delete Document Type")
+        If lstButtons.SelectedIndex = -1 Then Exit Sub
         For i = 0 To 20
             If lstButtons.Items(lstButtons.SelectedIndex).ToString = doc(i, 0, 1) Then
                 butindex = i
