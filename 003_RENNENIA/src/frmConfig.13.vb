@@ -90,6 +90,9 @@ Partial Friend Class frmConfig
         Color1 = Color.Navy
         sb2 = New SolidBrush(Color1)
         e.Graphics.DrawString(sender.Items(e.Index), e.Font, sb2, e.Bounds.X, e.Bounds.Y)
+        sb.Dispose()
+        sb2.Dispose()
+        p.Dispose()
     End Sub
 
     Private Sub lstStat_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lstStat.SelectedIndexChanged
