@@ -457,7 +457,7 @@ Partial Friend Class frmConfig
         End If
         EOFdelete.Enabled = False
         txtEOF.Text = ""
-        EOFadd.Enabled = True
+        PriorityAdd.Enabled = True
         lstEOF.SelectedIndex = -1
         lstEOF.Focus()
 
