@@ -171,10 +171,10 @@ hell:
 			dt(5) = GetLineArg(oX, SLog.ID)
 			
 			' Only the last "/" in the time field is treated as the split between date and time
-			' and is replaced with a space before CDate. If the field has no "/", column 1 keeps
-			' the date from the previous row.
+			' and is replaced with a space before CDate. If the field has no "/", column 1 is left
+			' empty.
 			pX = GetLineArg(oX, SLog.Time)
-			
+			dt(1) = Nothing
 			For jX = Len(pX) To 1 Step -1
 				If Mid(pX, jX, 1) = "/" Then
 					dt(1) = CDate(Strings.Left(pX, jX - 1) & " " & Strings.Right(pX, Len(pX) - jX))
@@ -198,6 +198,8 @@ hell:
 		
 		Exit Sub
 hell: 
+		Cursor.Current = Cursors.Default
+		MsgBox("Unable to build the document activity log: " & Err.Description)
 		
 	End Sub
 	
@@ -509,6 +511,7 @@ hell:
 		Exit Sub
 		
 hell: 
+		MsgBox("Unable to save settings to '" & NetworkDrive & "CONFIG\ASS.CFG': " & Err.Description)
 	End Sub
 	
 	Private Sub chkRevZero_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkRevZero.CheckedChanged
@@ -736,9 +739,9 @@ NextTry:
 			frmInput.TextBox1.Text = ""
 			frmInput.ShowDialog()
 			tempstring2 = Trim(frmInput.TextBox1.Text)
-			' An empty or "CANCEL" entry ends the whole application, not only this action.
+			' An empty or "CANCEL" entry cancels only this action.
 			If tempstring2 = "" Or tempstring2 = "CANCEL" Then
-				End
+				Exit Sub
 			Else
                 LoadPassfile(newPath & "CONFIG\PCHECK2.PSW", frmNull.lstFile)
 				
@@ -777,6 +780,7 @@ NextTry:
 		
 		Exit Sub
 hell: 
+		MsgBox("Unable to create or add the database: " & Err.Description)
 		
 	End Sub
 End Class
