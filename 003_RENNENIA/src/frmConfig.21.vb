@@ -26,8 +26,8 @@ Partial Friend Class frmConfig
             If DirBrowsePath = "" Then Exit Sub
             If Directory.Exists(DirBrowsePath & "CONFIG") = False Then
                 resp = MsgBox("Folder '" & DirBrowsePath & "' does not appear to be a valid " & Me.ProductName & " database.  Try again?", MsgBoxStyle.YesNoCancel)
-                If resp = MsgBoxResult.No Then Exit Sub
-                If resp = MsgBoxResult.Cancel Then Continue Do
+                If resp <> MsgBoxResult.Yes Then Exit Sub
+                Continue Do
             End If
             Exit Do
         Loop
@@ -59,6 +59,10 @@ Partial Friend Class frmConfig
             End If
         Else
             File.Copy(NetworkDrive & "CONFIG\PCHECK2.PSW", DirBrowsePath & "CONFIG\PCHECK2.PSW")
+            If File.Exists(DirBrowsePath & "CONFIG\PCHECK2.PSW") = False Then
+                MsgBox("Unable to copy the " & Me.ProductName & " password security file to '" & DirBrowsePath & "'.  Cancelling addition of database.")
+                Exit Sub
+            End If
         End If
 
         If File.Exists(DirBrowsePath & "CONFIG\WRKSTN2.PSW") = False Then
@@ -161,8 +165,9 @@ Partial Friend Class frmConfig
                 tmp1 = Trim(UCase(getfilefrompath(tmp3)))
                 ver2 = CInt(Val(Mid(tmp1, 6, 3)))
                 If ver1 > ver2 Then
+                    Err.Clear()
                     FileCopy(tmp3, tmp2 & "CONFIG\NVHISTORY\" & tmp1)
-                    Kill(tmp3)
+                    If Err.Number = 0 Then Kill(tmp3)
                 End If
 
             Next
@@ -179,8 +184,9 @@ Partial Friend Class frmConfig
 
                 If GetFileDateModified(tmp2 & "CONFIG\NVCURRENT\PDMLYNX.EXE") < GetFileDateModified(LocalAppPath & "PDMLYNX.EXE") Then
 
+                    Err.Clear()
                     FileCopy(tmp2 & "CONFIG\NVCURRENT\PDMLYNX.EXE", tmp2 & "CONFIG\NVHISTORY\PDMLYNX.EXE")
-                    Kill(tmp2 & "CONFIG\NVCURRENT\PDMLYNX.EXE")
+                    If Err.Number = 0 Then Kill(tmp2 & "CONFIG\NVCURRENT\PDMLYNX.EXE")
 
                 End If
 
