@@ -13,6 +13,8 @@ Partial Friend Class frmConfig
 			txtBExt1.Text = ""
 			txtBExt2.Text = ""
 			txtBExt3.Text = ""
+			chkbyRefB.Checked = False
+			chkbyRefB.Enabled = False
 		Else
 			If EditMode Then
 				txtBExt1.Enabled = True
@@ -79,7 +81,7 @@ Partial Friend Class frmConfig
 		If txtBButLbl.Text <> "" And cmbBDocDir.Text <> "" And txtBPath.Text <> "" Then
 			' KeyUp only enables these controls and never disables them. Disabling is left to the
 			' TextChanged and SelectedIndexChanged handlers.
-			chkbyRefB.Enabled = True
+			If cmbBDocDir.Text <> "RPNdir" And cmbBDocDir.Text <> "FPNdir" Then chkbyRefB.Enabled = True
 			chkB9.Enabled = True
 			chkB10.Enabled = True
 		End If
@@ -107,6 +109,9 @@ Partial Friend Class frmConfig
 		
 		Dim brush As New SolidBrush(col)
 		e.Graphics.DrawString(sender.Items(e.Index), e.Font, brush, e.Bounds.X, e.Bounds.Y)
+		brush.Dispose()
+		myPen.Dispose()
+		selbrush.Dispose()
 	End Sub
 	
 	Private Sub cmbDocType_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbDocType.DropDown
@@ -216,14 +221,16 @@ Partial Friend Class frmConfig
 		
 		Dim response As MsgBoxResult
 		
-		' These branches form one ElseIf chain, so at most one of them runs per call.
+		' The folder warning stands alone. The branches after it form one ElseIf chain, so at
+		' most one of them runs per call.
 		If UCase(txtAPath.Text) <> "" And UCase(txtAPath.Text) = UCase(txtBPath.Text) Then
 			response = MsgBox("WARNING! - Secondary Application Folder name is the same as the Primary Application Folder.  Proceed?", MsgBoxStyle.YesNo)
 			If response = MsgBoxResult.No Then
 				txtBPath.Focus()
 				Exit Function
 			End If
-		ElseIf txtBButLbl.Text <> "" And UCase(txtBButLbl.Text) = UCase(txtAButLbl.Text) Then 
+		End If
+		If txtBButLbl.Text <> "" And UCase(txtBButLbl.Text) = UCase(txtAButLbl.Text) Then
 			MsgBox("Secondary Application Button Label cannot be the same as the Primary Application Button Label.")
 			txtBButLbl.Focus()
 			Exit Function
@@ -284,6 +291,10 @@ Partial Friend Class frmConfig
 				response = MsgBox("Folder Name '" & tmpstring & "' does not exist.  Create?", MsgBoxStyle.YesNo)
 				If response = MsgBoxResult.Yes Then
 					My.Computer.FileSystem.CreateDirectory((tmpstring))
+					If Not System.IO.Directory.Exists(tmpstring) Then
+						MsgBox("Folder Name '" & tmpstring & "' could not be created.")
+						Exit Function
+					End If
 				Else
 					' Declining to create the folder reloads the doc file and reselects the
 					' current button, which discards the unsaved edits.
@@ -310,6 +321,10 @@ Partial Friend Class frmConfig
 				response = MsgBox("Folder Name '" & tmpstring & "' does not exist.  Create?", MsgBoxStyle.YesNo)
 				If response = MsgBoxResult.Yes Then
 					My.Computer.FileSystem.CreateDirectory((tmpstring))
+					If Not System.IO.Directory.Exists(tmpstring) Then
+						MsgBox("Folder Name '" & tmpstring & "' could not be created.")
+						Exit Function
+					End If
 				Else
 					loaddocfile()
 					refreshdocs()
@@ -415,10 +430,17 @@ Partial Friend Class frmConfig
 		For i = 0 To lstCategory.Items.Count - 1
 			tmpstring = lstCategory.Items(i).ToString
 			' An entry of the form "old~new" marks a pending rename. The file old.TXT becomes
-			' new.TXT and the list entry is cut down to "new".
+			' new.TXT and the list entry is cut down to "new". If the rename does not succeed the
+			' entry goes back to "old".
 			If InStr(tmpstring, "~") Then
+				Err.Clear()
 				Rename(NetworkDrive & "CONFIG\Categories\" & VB.Left(tmpstring, InStr(tmpstring, "~") - 1) & ".TXT", NetworkDrive & "CONFIG\Categories\" & VB.Right(tmpstring, Len(tmpstring) - InStr(tmpstring, "~")) & ".TXT")
-				VB6.SetItemString(lstCategory, i, VB.Right(tmpstring, Len(tmpstring) - InStr(tmpstring, "~")))
+				If Err.Number <> 0 And System.IO.File.Exists(NetworkDrive & "CONFIG\Categories\" & VB.Left(tmpstring, InStr(tmpstring, "~") - 1) & ".TXT") Then
+					MsgBox("Category '" & VB.Left(tmpstring, InStr(tmpstring, "~") - 1) & "' could not be renamed.")
+					VB6.SetItemString(lstCategory, i, VB.Left(tmpstring, InStr(tmpstring, "~") - 1))
+				Else
+					VB6.SetItemString(lstCategory, i, VB.Right(tmpstring, Len(tmpstring) - InStr(tmpstring, "~")))
+				End If
 			End If
 		Next 
 		
