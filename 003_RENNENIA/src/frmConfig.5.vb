@@ -339,8 +339,9 @@ Partial Friend Class frmConfig
         tmpver = lstCurVer.Items(lstCurVer.SelectedIndex).ToString
         ' A move is a copy that overwrites any file of the same name in NVHISTORY, followed by
         ' deletion from NVCURRENT.
+        Err.Clear()
         System.IO.File.Copy((Pdm1.NetworkDrive & "CONFIG\NVCURRENT\" & tmpver), (Pdm1.NetworkDrive & "CONFIG\NVHISTORY\" & tmpver), True)
-        Pdm1.DeleteFile(Pdm1.NetworkDrive & "CONFIG\NVCURRENT\" & tmpver, False)
+        If Err.Number = 0 Then Pdm1.DeleteFile(Pdm1.NetworkDrive & "CONFIG\NVCURRENT\" & tmpver, False)
         Dim dbnum As Integer
         Dim tmppath As String
         Dim maindb As String
@@ -355,8 +356,9 @@ Partial Friend Class frmConfig
                     ' Copies and then deletes within each database, the same way as the network
                     ' drive above.
                     If System.IO.File.Exists(tmppath & "CONFIG\NVCURRENT\" & tmpver) Or (Not (System.IO.File.Exists(tmppath & "CONFIG\NVHISTORY\" & tmpver))) Then
+                        Err.Clear()
                         System.IO.File.Copy((tmppath & "CONFIG\NVCURRENT\" & tmpver), (tmppath & "CONFIG\NVHISTORY\" & tmpver), True)
-                        Pdm1.DeleteFile(tmppath & "CONFIG\NVCURRENT\" & tmpver, False)
+                        If Err.Number = 0 Then Pdm1.DeleteFile(tmppath & "CONFIG\NVCURRENT\" & tmpver, False)
                     End If
                 End If
             Next dbnum
