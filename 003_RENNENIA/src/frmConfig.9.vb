@@ -55,6 +55,7 @@ Partial Friend Class frmConfig
                     'UPGRADE_WARNING: Couldn't resolve default property of object adddt(5). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
                     adddt(5) = GetLineArg(mstr, 4)
                     adstr = GetLineArg(mstr, 5)
+                    adddt(1) = Nothing
                     ' Field 5 holds date and time joined by a slash, as "M/D/YYYY/HH:MM". Scanning
                     ' from the end finds the last slash, which is turned into a space so CDate
                     ' gets "M/D/YYYY HH:MM"; Exit For stops after one replacement so the date's
@@ -104,6 +105,7 @@ Partial Friend Class frmConfig
                     mstr = GetRightOf(mstr, tempstr2)
                     tempstr2 = ", BY: "
                     adstr = GetLeftOf(mstr, tempstr2)
+                    adddt(1) = Nothing
                     For ww = Len(adstr) To 1 Step -1
                         If Mid(adstr, ww, 1) = "/" Then
                             'UPGRADE_WARNING: Couldn't resolve default property of object adddt(1). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
@@ -150,6 +152,7 @@ Partial Friend Class frmConfig
                     adddt(3) = GetLeftOf(mstr, tempstr2)
                     tempstr2 = "' ON "
                     adstr = GetRightOf(mstr, tempstr2)
+                    adddt(1) = Nothing
                     For ww = Len(adstr) To 1 Step -1
                         If Mid(adstr, ww, 1) = "/" Then
                             'UPGRADE_WARNING: Couldn't resolve default property of object adddt(1). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
@@ -426,6 +429,8 @@ Partial Friend Class frmConfig
             mbret = MsgBox("This image name is already being used for 1st custom reference button.  Overwrite?", MsgBoxStyle.YesNo)
             If mbret = MsgBoxResult.No Then Exit Sub
         End If
+        If Picture2.Image IsNot Nothing Then Picture2.Image.Dispose()
+        Picture2.Image = Nothing
         CpyFileOverwrite(setimage, NetworkDrive & "CONFIG\" & imgfil, True)
         txtPDMImg.Text = NetworkDrive & "CONFIG\" & imgfil
         ' Image.FromFile keeps the file open until the image is disposed, so the copy in CONFIG
