@@ -133,8 +133,8 @@ Partial Friend Class frmECO
 			Description = Microsoft.VisualBasic.Left(Description, 60)
 		End If
 		If ECOType = 2 Or ECOType = 1 Then
-			If System.IO.File.Exists(NetworkDrive & "CONFIG\Assignments\" & oldrev & ".DAT") = True Then
-				FileCopy(NetworkDrive & "CONFIG\Assignments\" & oldrev & ".DAT", NetworkDrive & "CONFIG\Assignments\" & newrev & ".DAT")
+			If System.IO.File.Exists(NetworkDrive & "CONFIG\Assignments\" & ConverToDocPN(oldrev) & ".DAT") = True Then
+				FileCopy(NetworkDrive & "CONFIG\Assignments\" & ConverToDocPN(oldrev) & ".DAT", NetworkDrive & "CONFIG\Assignments\" & ConverToDocPN(newrev) & ".DAT")
 			End If
 			' The old part is marked pending first. CurPart is then reused with the new number and
 			' description.
@@ -239,7 +239,7 @@ Partial Friend Class frmECO
 				' parsed.
 				If Microsoft.VisualBasic.Left(ListClose.Items(i).ToString, 1) = "-" Then
 					begrev = GetBegrevFromStr(Microsoft.VisualBasic.Right(ListClose.Items(i).ToString, Len(ListClose.Items(i)) - 1))
-					Endrev = GetBegrevFromStr(Microsoft.VisualBasic.Right(ListClose.Items(i).ToString, Len(ListClose.Items(i)) - 1))
+					Endrev = GetEndrevFromStr(Microsoft.VisualBasic.Right(ListClose.Items(i).ToString, Len(ListClose.Items(i)) - 1))
 				Else
 					begrev = GetBegrevFromStr(ListClose.Items(i).ToString)
 					Endrev = GetEndrevFromStr(ListClose.Items(i).ToString)
