@@ -4,7 +4,7 @@ Partial Friend Class frmECO
     Inherits System.Windows.Forms.Form
 
     Private Function SaveECOfile() As Boolean
-        On Error Resume Next
+        On Error GoTo SaveECOfileErr
         Dim LocNoIndents As Integer
 
         Dim i As Integer
@@ -107,8 +107,8 @@ Partial Friend Class frmECO
             lblImpRef.Text = PDM1.GetECORef()
         End If
 
-        ' This is set before any record is written, so a caller sees True as soon as the input
-        ' checks have passed.
+        ' This is set before any record is written, so a caller sees True once the input
+        ' checks have passed, unless a later step raises an error.
         SaveECOfile = True
 
         l = 0
@@ -407,6 +407,11 @@ Partial Friend Class frmECO
         ' The key goes back to the part that was in the ECO before any labels were changed.
         PDM1.CurrentKey = StrOldPN
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+        Exit Function
 
+SaveECOfileErr:
+        SaveECOfile = False
+        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+        MsgBox("Error saving " & PDM1.CmpnyECOname & ": " & Err.Description)
     End Function
 End Class
