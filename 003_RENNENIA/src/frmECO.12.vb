@@ -66,9 +66,8 @@ Partial Friend Class frmECO
             End If
             ' The upward walk follows only rows that are strictly shallower than the last row
             ' reached, so it lowers indents at each step. The downward walk then compares against
-            ' that lowered value, not the clicked row's. Example: indents 0,1,2 with the click on
-            ' index 2 leaves indents at 0, so every following row deeper than 0 takes the clicked
-            ' state.
+            ' the clicked row's depth, so only the following rows deeper than the clicked row take
+            ' the clicked state.
             indents = GetIndents(lstChgAfctsB.Items(ind).ToString)
             If ind > 0 Then
                 'Search up 
@@ -86,6 +85,7 @@ Partial Friend Class frmECO
                     End If
                 Next
             End If
+            indents = GetIndents(lstChgAfctsB.Items(ind).ToString)
             If ind < (lstChgAfctsB.Items.Count - 1) Then
                 'Search Down
                 For iter = ind + 1 To lstChgAfctsB.Items.Count - 1
@@ -119,10 +119,12 @@ Partial Friend Class frmECO
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
         System.Windows.Forms.Application.DoEvents()
         ' Exit and save are disabled before saving, so the form cannot be closed mid-save. They
-        ' are not re-enabled when the save fails.
+        ' are re-enabled when the save fails.
         Me.mnuExit.Enabled = False
         Me.cmdSaveECO.Enabled = False
         If Not (SaveECOfile()) Then
+            Me.mnuExit.Enabled = True
+            Me.cmdSaveECO.Enabled = True
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
             System.Windows.Forms.Application.DoEvents()
             Exit Sub
