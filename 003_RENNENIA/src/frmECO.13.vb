@@ -389,7 +389,13 @@ Partial Friend Class frmECO
         ' DoEvents lets the wait cursor paint before the file write blocks the form.
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
         System.Windows.Forms.Application.DoEvents()
+        Err.Clear()
         WriteFileList(currentaprvlfile, lstApprovals, False)
+        If Err.Number <> 0 Then
+            System.Windows.Forms.Cursor.Current = Cursors.Default
+            MsgBox("Unable to save approval: " & Err.Description)
+            Exit Sub
+        End If
         System.Windows.Forms.Application.DoEvents()
         ' The list is reloaded from the file just written, so it shows what was actually saved.
         LoadApprovalFile(lblNewPart.Text)
@@ -425,6 +431,7 @@ Partial Friend Class frmECO
         Dim idex As Integer
         Dim Answer As MsgBoxResult
         Dim Value As Integer
+        Dim ECOexists As Boolean
         ' This runs only for the one company matched by name, when Check3D14 (effect option 6) is
         ' set and RMA access is on.
         If InStr(UCase(CmpnyNm), "IXRALIO") > 0 And Check3D14.CheckState = 1 And RMA_ACCESS = True Then
@@ -502,13 +509,20 @@ Partial Friend Class frmECO
         MakeECOsaveList()
         ' The existence check must run before the write below, otherwise every save would be
         ' logged as an edit.
-        If System.IO.File.Exists(NetworkDrive & "ECO\" & ConverRootToDocPN(GetPNRoot(lblOldPart.Text)) & ".ECO") = False Then
+        ECOexists = System.IO.File.Exists(NetworkDrive & "ECO\" & ConverRootToDocPN(GetPNRoot(lblOldPart.Text)) & ".ECO")
+
+        Err.Clear()
+        WriteFileList(NetworkDrive & "ECO\" & ConverRootToDocPN(GetPNRoot(lblOldPart.Text)) & ".ECO", lstAllECO, False)
+        If Err.Number <> 0 Then
+            MsgBox("Unable to save " & CmpnyECOname & ": " & Err.Description)
+            Exit Sub
+        End If
+
+        If ECOexists = False Then
             Logevent("NEW", CmpnyECOname, lblOldPart.Text)
         Else
             Logevent("EDIT", CmpnyECOname, lblOldPart.Text)
         End If
-
-        WriteFileList(NetworkDrive & "ECO\" & ConverRootToDocPN(GetPNRoot(lblOldPart.Text)) & ".ECO", lstAllECO, False)
 
         RefreshCategoryPN(lblOldPart.Text)
 
