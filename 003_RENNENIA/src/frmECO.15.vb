@@ -391,9 +391,9 @@ Partial Friend Class frmECO
         Dim i As Integer
         If System.IO.File.Exists(bomfn) Then
             CpyFileOverwrite(bomfn, bomfn2, False)
-            ' The pending update file is deleted only when both files exist, so a failed copy
-            ' keeps it for another attempt.
-            If System.IO.File.Exists(bomfn2) And System.IO.File.Exists(bomfn) Then System.IO.File.Delete(bomfn)
+            ' The pending update file is deleted only when the plain BOM now matches it, so a failed
+            ' copy keeps it for another attempt.
+            If BOMFilesMatch(bomfn, bomfn2) Then System.IO.File.Delete(bomfn)
             LoadBOMfile(origrev, ListBOM)
             If EXTDATA Then ImpExp.ExportBOM(origrev, ListBOM)
         End If
@@ -414,6 +414,19 @@ Partial Friend Class frmECO
         Next
 
     End Sub
+    Private Function BOMFilesMatch(ByVal fn1 As String, ByVal fn2 As String) As Boolean
+        Try
+            Dim b1 As Byte() = System.IO.File.ReadAllBytes(fn1)
+            Dim b2 As Byte() = System.IO.File.ReadAllBytes(fn2)
+            If b1.Length <> b2.Length Then Return False
+            For j As Integer = 0 To b1.Length - 1
+                If b1(j) <> b2(j) Then Return False
+            Next
+            Return True
+        Catch
+            Return False
+        End Try
+    End Function
     ''' <summary>
     ''' Overwrites the origrev file of document apind, application slot appid, with the replrev
     ''' file, keeping a temp backup until the copy succeeds.
@@ -466,6 +479,7 @@ DeleteSourceFB:
             Dim msgr As MsgBoxResult
             msgr = MsgBox("In the process of replacing original '" & doc(apind, appid, 1) & "' document with updated version, " & ProductName & " could not delete the original.  Suggest closing any application that may have the document open.  Try deletion of original again?  (NO to leave the original document intact).", MsgBoxStyle.YesNo)
             If msgr = MsgBoxResult.Yes Then GoTo DeleteSourceFB
+            DeleteFile(tempbakorig, False)
             Exit Sub
         End If
 
@@ -484,6 +498,7 @@ WriteSourceFB:
             Else
                 FileCopy(tempbakorig, origfn)
                 System.Windows.Forms.Application.DoEvents()
+                If System.IO.File.Exists(origfn) Then DeleteFile(tempbakorig, False)
                 Exit Sub
             End If
         End If
@@ -491,6 +506,7 @@ WriteSourceFB:
         ' The replacement file is removed only after it has been copied into place; every earlier
         ' exit leaves it where it was.
         DeleteFile(replfn, False)
+        DeleteFile(tempbakorig, False)
 
     End Sub
     Private Sub mnuToPrinter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuToPrinter.Click
