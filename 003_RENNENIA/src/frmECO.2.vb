@@ -290,7 +290,7 @@ Partial Friend Class frmECO
         ListBOM.Sorted = False
     End Sub
     Private Sub AutoUpdateBOMs(ByRef silently As Boolean)
-        On Error Resume Next
+        On Error GoTo UpdateFailed
         Dim currentfile As String
         Dim qty As String
         Dim refs As String
@@ -362,6 +362,10 @@ Partial Friend Class frmECO
             End If
         Next childlevel
         Cursor.Current = Cursors.Default
+        Exit Sub
+UpdateFailed:
+        Cursor.Current = Cursors.Default
+        MsgBox("Updating BOMs for " & PDM1.CmpnyECOname & " stopped: " & Err.Description)
     End Sub
     Public Function getworkdoneby() As String
         On Error Resume Next
