@@ -24,6 +24,8 @@ Partial Friend Class frmECO
         Dim bom_qty As String = ""
         Dim bom_refs As String = ""
         Dim openECOfound As Boolean
+        Dim expQty As New System.Collections.Generic.List(Of String)
+        Dim expRefs As New System.Collections.Generic.List(Of String)
 
         Dim j As Integer
         Dim tmpPN As String
@@ -107,6 +109,8 @@ Partial Friend Class frmECO
                         If EXTDATA Then
                             'Export part substitution
                             lstExpBOM.Items.Add(bomfilename)
+                            expQty.Add(bom_qty)
+                            expRefs.Add(bom_refs)
                         End If
                         Exit For
                     End If
@@ -131,6 +135,8 @@ Partial Friend Class frmECO
                             If EXTDATA Then
                                 'Export part substitution
                                 lstExpBOM.Items.Add(bomfilename)
+                                expQty.Add(bom_qty)
+                                expRefs.Add(bom_refs)
                             End If
                             Exit For
                         End If
@@ -150,7 +156,7 @@ Partial Friend Class frmECO
                 If lstExpBOM.Items.Count > 0 Then
                     For i = 0 To lstExpBOM.Items.Count - 1 'For each affected PBOM
                         ImpExp.ExportBomPartDel(lstExpBOM.Items(i).ToString, tmpPN)
-                        ImpExp.ExportBomPartAdd(lstExpBOM.Items(i).ToString, currevpn, bom_qty, bom_refs)
+                        ImpExp.ExportBomPartAdd(lstExpBOM.Items(i).ToString, currevpn, expQty(i), expRefs(i))
                     Next
                 End If
                 frmUndoECO.Picture1.Item(0).Visible = True
@@ -188,6 +194,7 @@ FindIt:
             LoadfiletoList(NetworkDrive & "CONFIG\CAT.CFG", lstSorted)
 
             For cnt = 0 To lstSorted.Items.Count - 1
+                compliance = False
                 LoadfiletoList(NetworkDrive & "CONFIG\Categories\" & lstSorted.Items(cnt).ToString & ".TXT", lstFile)
                 For j = 0 To lstFile.Items.Count - 1
                     If ConverToDocPN(currevpn) = lstFile.Items(j).ToString Then
@@ -208,7 +215,7 @@ FindIt:
                         TmpNodes = frmDocs.TreeView1.Nodes.Find(lstSorted.Items(cnt).ToString, True)
                         ' An expanded category node is collapsed and re-expanded so that it shows
                         ' the changed list.
-                        If TmpNodes(0).IsExpanded Then
+                        If TmpNodes.Length > 0 AndAlso TmpNodes(0).IsExpanded Then
                             RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "MPLdate", "0")
                             TmpNodes(0).Collapse()
                             TmpNodes(0).Expand()
