@@ -442,11 +442,11 @@ Partial Friend Class frmECO
 	
 	Private Sub Check3D2_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Check3D2.MouseUp
 		On Error Resume Next
-		chkNoAction.CheckState = 0
 		If Not ECOeditMode Then
 			Check3D2.CheckState = checkarray(2)
 			Exit Sub
 		End If
+		chkNoAction.CheckState = 0
 		chgmade = True
 		mnuSave.Text = "Save and &Exit"
 		If ECOeditMode Then
