@@ -19,7 +19,7 @@ Partial Class frmECO
 #Region "Functions"
     Private Sub CloseoutPN(ByRef pnstoclose As String, ByRef CloseDate As String, ByRef Closeby As String)
         'closes out pns or rev letters
-        On Error Resume Next
+        On Error GoTo CloseoutFailed
         Cursor.Current = Cursors.WaitCursor
         Dim oldrev As String 'latest revision
         ' pnstoclose holds a begin and an end revision. The begin one is closed here, and the end
@@ -125,9 +125,14 @@ LoopThroughEcos:
         ' Set only when the whole closeout has run.
         readytocontinue = True
         Cursor.Current = Cursors.Default
+        Exit Sub
+CloseoutFailed:
+        Cursor.Current = Cursors.Default
+        MsgBox("Closeout of " & pnstoclose & " failed: " & Err.Description, MsgBoxStyle.Exclamation)
+        readytocontinue = True
     End Sub
     Private Sub RemoveAssignments(ByRef Closeby As String, ByRef newrevision As String, ByRef oldrevision As String, ByRef silently As Boolean)
-        On Error Resume Next
+        On Error GoTo AssignmentsFailed
         Dim indp As Integer
         Dim macoun As String = Closeby
         Dim supmac As String = ""
@@ -230,6 +235,10 @@ LoopThroughEcos:
                 WriteFileList(NetworkDrive & "CONFIG\Assignments\" & ConverToDocPN(oldrevision) & ".DAT", frmNull.lstAss, False)
             End If
         End If
+        readytocontinue = True
+        Exit Sub
+AssignmentsFailed:
+        MsgBox("Removing assignments failed: " & Err.Description, MsgBoxStyle.Exclamation)
         readytocontinue = True
     End Sub
     ''' <summary>
