@@ -161,7 +161,7 @@ Partial Friend Class frmECO
                     End If
                 Next Row
                 ExpandedParent = frmDocs.TreeView1.Nodes.Find(upperlist, True)
-                If ExpandedParent(0).IsExpanded() Then
+                If ExpandedParent.Length > 0 AndAlso ExpandedParent(0).IsExpanded() Then
                     ' Only the part of CurrentDocTree before " > " is used. For example,
                     ' "Assemblies > Brackets" gives "Assemblies".
                     If InStr(CurrentDocTree, " > ") > 0 Then
@@ -175,7 +175,7 @@ Partial Friend Class frmECO
                             ' Find searches all levels, so the same key can match in several
                             ' places. Only a node whose parent's text is the current category is
                             ' refreshed.
-                            If ExpandedParent(Row).Parent.Text = upperlist Then
+                            If Not ExpandedParent(Row).Parent Is Nothing AndAlso ExpandedParent(Row).Parent.Text = upperlist Then
                                 ADVAPI32.RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "MPLdate", "0")
                                 ' The click and mouse-up handlers are called directly, as if the
                                 ' user had selected this node again.
