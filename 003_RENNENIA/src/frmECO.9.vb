@@ -220,7 +220,7 @@ Partial Friend Class frmECO
                     ' Lines after -APLDTO- up to the -DSCRPN- tag are the affected items, one per
                     ' line. The separator is swapped to its display form as each one is added.
                     i = i + 1 : s = lstOpenECO.Items(i).ToString
-                    Do Until VB.Left(s, CntrlCd) = "-DSCRPN-"
+                    Do Until VB.Left(s, CntrlCd) = "-DSCRPN-" OrElse i >= lstOpenECO.Items.Count
                         lstChgAfcts.Items.Add(s.Replace(PDM1.StdRevSepChar, PDM1.revsepform)) : i = i + 1 : s = lstOpenECO.Items(i).ToString
                     Loop
                     UpdatelstChgAfctsB()
@@ -230,7 +230,7 @@ Partial Friend Class frmECO
                 ElseIf VB.Left(s, CntrlCd) = "-DSCRPN-" Then
                     Text1.Text = ""
                     i = i + 1 : s = lstOpenECO.Items(i).ToString
-                    Do Until VB.Left(s, CntrlCd) = "-CLSDAT-"
+                    Do Until VB.Left(s, CntrlCd) = "-CLSDAT-" OrElse i >= lstOpenECO.Items.Count
                         Text1.Text = Text1.Text & s & PDM1.CRLF : i = i + 1 : s = lstOpenECO.Items(i).ToString
                     Loop
                     ' Step back so -CLSDAT- is parsed by the outer loop. Each description line was
@@ -255,6 +255,7 @@ Partial Friend Class frmECO
             If PDM1.IncludeRev = False Then lblPN2.Visible = True : lblNewPart.Visible = False Else lblPN2.Visible = False : lblNewPart.Visible = True
             If PDM1.IncludeRev = False Then lblNewRev.Visible = True : Label6.Visible = True
             txtNewDesc.Visible = True
+            Frame4.Enabled = True : Frame4.Visible = True
             ' The first affected item decides the change type. Any other value, or an empty list,
             ' gives type 1 (design change).
             If lstChgAfcts.Items.Count > 0 Then
