@@ -459,6 +459,7 @@ Friend Class frmECOChoice
         ' password.
         If KeyAscii = 13 Or KeyAscii = 9 Then  'enter key or tab to pass
             txtPassword.Text = ""
+            lblPass.Text = ""
             txtPassword.Focus()
         Else
             ' Names are upper-cased as typed; see the case-sensitive match in CheckPassword.
