@@ -468,7 +468,7 @@ Friend Class frmECreq
         Dim tt, ii As Integer
         On Error Resume Next
         'Find the right line in the list of requests to load
-        For ii = 0 To lstFile.Items.Count
+        For ii = 0 To lstFile.Items.Count - 1
             ' tline is the grid's four cells joined by tabs, the same text as the first four
             ' fields of a file line, so the first line containing it is taken.
             If InStr(lstFile.Items(ii).ToString(), tline) Then Exit For
