@@ -60,13 +60,21 @@ Public Class frmInUse
             If CurrentFileName = GridInUse.Rows.Item(RowNumber).Cells(7).Value.ToString And _
                 CurrentUser = GridInUse.Rows.Item(RowNumber).Cells(9).Value.ToString And _
                 CurrentDocIND = GridInUse.Rows.Item(RowNumber).Cells(5).Value.ToString And _
-                CurrentDocAPP = GridInUse.Rows.Item(RowNumber).Cells(6).Value.ToString Then
+                CurrentDocAPP = GridInUse.Rows.Item(RowNumber).Cells(6).Value.ToString And _
+                PDM1.GetLineArg(tempstring, 8) <> "KILL" And _
+                PDM1.GetLineArg(tempstring, 8) <> "WARN" Then
                 CurrentComputerName = Trim(UCase(PDM1.GetLineArg(tempstring, 6)))
                 ' If the owner's computer is not online, the entry is deleted with no warning.
                 If GridInUse.Rows.Item(RowNumber).Cells(10).Value.ToString <> "YES" Then
                     frmNull.lstInUse.Items.RemoveAt(X)
+                    Err.Clear()
                     PDM1.WriteFileList(PDM1.NetworkDrive & "CONFIG\docinuse.dat", frmNull.lstInUse, False)
-                    MsgBox("Document reservation has been removed.")
+                    If Err.Number = 0 Then
+                        MsgBox("Document reservation has been removed.")
+                    Else
+                        MsgBox("Document reservation could not be removed because the shared file could not be written.")
+                        PDM1.LoadfiletoListTrim(PDM1.NetworkDrive & "CONFIG\docinuse.dat", frmNull.lstInUse)
+                    End If
                 Else
                     'Current computer to remove
                     If CurrentUser = PDM1.UserName And _
