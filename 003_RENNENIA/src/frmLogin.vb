@@ -284,6 +284,19 @@ Friend Class frmLogin
 				Exit Sub
 			End If
 			
+            If UCase(Trim(txtUser.Text)) <> UCase(Trim(GetLineArg(frmNull.lstPass.Items(PassIndex).ToString, 1))) Then
+                MsgBox("Name/Password not recognized.")
+                mnuChange.Checked = False
+                txtUser.Text = ""
+                txtUser.Focus()
+                txtPass.Text = ""
+                lblConfirm.Visible = False
+                txtConfirm.Text = ""
+                txtConfirm.Visible = False
+                Label2.Text = "Password"
+                Exit Sub
+            End If
+
 			Dim ID As Integer
 			For i = 0 To frmNull.lstPass.Items.Count - 1
 				If UCase(Trim(txtUser.Text)) = UCase(Microsoft.VisualBasic.Left(frmNull.lstPass.Items(i).ToString, InStr(frmNull.lstPass.Items(i).ToString, TB) - 1)) Then
@@ -458,6 +471,7 @@ Friend Class frmLogin
         On Error Resume Next
 
         Me.Visible = False
+        Dim oldPic As System.Drawing.Image = Picture1.Image
 		Dim myCulture As System.Globalization.CultureInfo
         If MultiLanguage Then
             SetLanguageToolStripMenuItem.Visible = True
@@ -484,6 +498,9 @@ Friend Class frmLogin
             Picture1.Image = System.Drawing.Image.FromFile(Loginpic.Replace("\", IO.Path.DirectorySeparatorChar))
         Else
             Picture1.Image = LoginpicDefault
+        End If
+        If oldPic IsNot Nothing AndAlso oldPic IsNot LoginpicDefault AndAlso oldPic IsNot Picture1.Image Then
+            oldPic.Dispose()
         End If
 
         If debugmode Then
