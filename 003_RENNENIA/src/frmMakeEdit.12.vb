@@ -6,7 +6,7 @@ Partial Friend Class frmMakeEdit
 
 #Region "Menus"
     Private Sub mnuSource_Click(sender As Object, e As EventArgs) Handles mnuSource.Click
-        On Error Resume Next
+        On Error GoTo ExportError
         Dim quantity As Integer
         Dim delimiter As String
         Dim result As DialogResult
@@ -54,6 +54,9 @@ Partial Friend Class frmMakeEdit
             End If
         End If
         PDM1.ExportSourcingOptions(PDM1.OpenBOMKey, fileName, quantity, isExcel, True, delimiter)
+        Exit Sub
+ExportError:
+        MsgBox("ERROR - Sourcing Options report '" & fileName & "' was not written: " & Err.Description, MsgBoxStyle.OkOnly)
     End Sub
 #End Region
 
