@@ -56,6 +56,7 @@ Partial Friend Class frmMakeEdit
             End If
             If System.IO.File.Exists(sSavedAsFile) Then
                 MsgBox("ERROR - Can't write to file '" & sSavedAsFile & "' as it may be in use.")
+                bErr = True
                 Exit Sub
             End If
 
@@ -100,6 +101,7 @@ Partial Friend Class frmMakeEdit
                 ' For text output the heading is written to the file now, and lstExport is then
                 ' cleared so it holds only data rows.
                 If Not WriteFileListVerbose(sSavedAsFile, lstExport, False) Then
+                    bErr = True
                     GoTo ExitPoint
                 End If
             End If
@@ -191,14 +193,14 @@ Partial Friend Class frmMakeEdit
                         lstExport.Items.Add((sPN & TB & sDesc & TB & sMfgD & TB & sRev & TB & sMfgP & TB & sMfg & TB & sWeb))
                         llStartSupp = lstExport.Items.Count - 1
                     Else
-                        For k = llStartSupp To llStartSupp + i - 1
+                        For k = llStartSupp To lstExport.Items.Count - 1
                             ' A duplicate is the same maker name and part number, ignoring case.
                             If UCase(sMfgD) = UCase(GetLineArg(lstExport.Items(k).ToString, 3)) And UCase(sRev) = UCase(GetLineArg(lstExport.Items(k).ToString, 4)) Then
                                 Exit For
                             End If
                         Next k
                         ' if didn't find a duplicate mfg and pn, add it
-                        If k = llStartSupp + i Then
+                        If k = lstExport.Items.Count Then
                             ' Extra supplier rows leave P/N and description blank so they group
                             ' under the part's first row.
                             lstExport.Items.Add(TB & TB & sMfgD & TB & sRev & TB & sMfgP & TB & sMfg & TB & sWeb)
@@ -265,6 +267,7 @@ Partial Friend Class frmMakeEdit
 
                 ' sort the file just to make look like the files in the supplier data directory
                 If Not WriteFileListVerbose(sSavedAsFile, lstExport, True) Then
+                    bErr = True
                     GoTo ExitPoint
                 End If
 
