@@ -62,6 +62,7 @@ Partial Friend Class frmMakeEdit
             ' before writing.
             If System.IO.File.Exists(pn) Then
                 MsgBox("ERROR - Can't write to file '" & pn & "' as it may be in use.")
+                Failed = True
                 Exit Sub
             End If
             ' Only the last three characters decide the format. Anything other than CSV or XLS
@@ -103,7 +104,7 @@ Partial Friend Class frmMakeEdit
 
                 ' The heading is written to the file first. lstExport is then cleared and reused
                 ' for the body rows.
-                If Not WriteFileListVerbose(pn, lstExport, False) Then Exit Sub
+                If Not WriteFileListVerbose(pn, lstExport, False) Then Failed = True : Exit Sub
             End If
 
             lstExport.Items.Clear()
@@ -213,7 +214,7 @@ Partial Friend Class frmMakeEdit
                         FormatBOMqty(GetLineArg(nextline, 4)) & TB & FormatBOMqty(GetLineArg(nextline, 5))
                     VB6.SetItemString(lstExport, i, ReplaceChars(nextline, TB, Sep))
                 Next i
-                If Not WriteFileListVerbose(pn, lstExport, True) Then Exit Sub
+                If Not WriteFileListVerbose(pn, lstExport, True) Then Failed = True : Exit Sub
             End If
 
 
@@ -223,13 +224,13 @@ Partial Friend Class frmMakeEdit
             Failed = True
         Finally
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
-            ' Excel is closed and the open prompt offered only when no exception occurred.
+            ' Excel is closed whenever it was started. The open prompt is offered only when no exception occurred.
+            If isexcel AndAlso xlApp IsNot Nothing Then
+                If xlBook IsNot Nothing Then xlBook.Close(False)
+                xlApp.Quit()
+                xlApp.Caption = ProductName & " Export" & CStr(TimeOfDay)
+            End If
             If Not Failed Then
-                If isexcel Then
-                    xlBook.Close()
-                    xlApp.Quit()
-                    xlApp.Caption = ProductName & " Export" & CStr(TimeOfDay)
-                End If
                 If System.IO.File.Exists(pn) Then
                     Result = MsgBox("Open report?", MsgBoxStyle.YesNo)
                     If Result = MsgBoxResult.Yes Then LaunchFile(pn)
