@@ -52,7 +52,7 @@ Partial Friend Class frmMakeEdit
             If File.Exists(newfilename) Then DeleteFile(newfilename, False)
             ' The file is deleted first and then checked again. If it still exists, it is
             ' taken to be locked, and the export stops before any work is done.
-            If File.Exists(newfilename) Then MsgBox("ERROR - Can't write to file '" & newfilename & "' as it may be in use.") : Exit Sub
+            If File.Exists(newfilename) Then MsgBox("ERROR - Can't write to file '" & newfilename & "' as it may be in use.") : Canceled = True : Exit Sub
 
             ' Only the last three characters decide the format. Anything other than CSV or
             ' XLS, such as TXT, keeps the tab separator.
@@ -87,7 +87,7 @@ Partial Friend Class frmMakeEdit
                 End If
                 ' The heading is written to the file now. lstExport is then cleared and reused
                 ' for the data rows, which are written by the second call further down.
-                If Not WriteFileListVerbose(newfilename, lstExport, False) Then Exit Sub
+                If Not WriteFileListVerbose(newfilename, lstExport, False) Then Canceled = True : Exit Sub
             End If
 
             lstExport.Items.Clear()
@@ -211,7 +211,7 @@ Partial Friend Class frmMakeEdit
                     ' rebuilt, because GetLineArg splits on the tab form.
                     Call VB6.SetItemString(lstExport, i, ReplaceChars(ExcelLine, TB, SepChar))
                 Next i
-                If Not WriteFileListVerbose(newfilename, lstExport, True) Then Exit Sub
+                If Not WriteFileListVerbose(newfilename, lstExport, True) Then Canceled = True : Exit Sub
 
             End If
 
@@ -225,12 +225,12 @@ Partial Friend Class frmMakeEdit
             Cursor.Current = Cursors.Default
             ' Exit Sub inside the Try also runs this block. The open prompt appears only if
             ' the report file exists.
+            If usemacro = True And Not BOMApp Is Nothing Then
+                If Not BOMWS2 Is Nothing Then BOMWS2.Close(False)
+                BOMApp.Quit()
+                BOMApp.Caption = Me.ProductName & " Export" & TimeOfDay
+            End If
             If Canceled = False Then
-                If usemacro = True Then
-                    BOMWS2.Close()
-                    BOMApp.Quit()
-                    BOMApp.Caption = Me.ProductName & " Export" & TimeOfDay
-                End If
                 If File.Exists(newfilename) Then
                     Dim response As MsgBoxResult
                     response = MsgBox("Open report?", MsgBoxStyle.YesNo)
