@@ -94,7 +94,7 @@ Partial Friend Class frmMakeEdit
                     For i = iStartrow To GridBom.RowCount - 1
                         ' Case-insensitive substring match on column 2, the part-number column;
                         ' leading and trailing spaces of the search text are ignored.
-                        If InStr(UCase(GridBom.Rows(i).Cells(2).Value.ToString), UCase(Trim(txtSchPN.Text))) > 0 Then
+                        If InStr(UCase(Convert.ToString(GridBom.Rows(i).Cells(2).Value)), UCase(Trim(txtSchPN.Text))) > 0 Then
                             GridBom.Rows(i).Selected = True
                             GridBom.FirstDisplayedScrollingRowIndex = i
                             Exit For
@@ -125,7 +125,7 @@ Partial Friend Class frmMakeEdit
                     For i = iStartrow To GridBom.RowCount - 1
                         ' Same search as the part-number box, but on column 4, the description
                         ' column.
-                        If InStr(UCase(GridBom.Rows(i).Cells(4).Value.ToString), UCase(Trim(txtSchDesc.Text))) > 0 Then
+                        If InStr(UCase(Convert.ToString(GridBom.Rows(i).Cells(4).Value)), UCase(Trim(txtSchDesc.Text))) > 0 Then
                             GridBom.Rows(i).Selected = True
                             GridBom.FirstDisplayedScrollingRowIndex = i
                             Exit For
