@@ -10,9 +10,9 @@ Partial Friend Class frmMakeEdit
         Dim j As Integer = 1
         Dim BomInKey As String
 
-        ' Any failing step below is skipped silently, so later steps can run on stale values such
-        ' as CurrentBOMDesc.
-        On Error Resume Next
+        ' Any failing step below stops the add and reports the error, so later steps never run on
+        ' stale values such as CurrentBOMDesc.
+        On Error GoTo AddKeyErr
         BomInKey = CurSelKey
         CurrentBOMDesc = GridParts.SelectedRows(0).Cells(2).Value.ToString
 
@@ -108,6 +108,10 @@ Partial Friend Class frmMakeEdit
         lblRev.Text = ""
         txtPN.Text = ""
         txtPN.Focus()
+        Exit Sub
+AddKeyErr:
+        MsgBox("Could not add part to BOM: " & Err.Description)
+        Cursor.Current = Cursors.Default
     End Sub
     Sub PNSelect(ByRef srcctl As Short)
         On Error Resume Next
