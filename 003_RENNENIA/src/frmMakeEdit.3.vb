@@ -45,6 +45,7 @@ Partial Friend Class frmMakeEdit
                 ' Excel versions below 9 are rejected before any workbook is opened.
                 If Val(xlstk.Version) < 9 Then
                     MsgBox("Excel import only works with Excel versions 2000 or later.")
+                    xlstk.Quit()
                     Exit Sub
                 End If
                 workbk = xlstk.Workbooks.Open(tmppn)
@@ -66,12 +67,14 @@ Partial Friend Class frmMakeEdit
                 workbk.Close()
                 xlstk.Quit()
                 xlstk.Caption = Me.ProductName & " Import" & TimeOfDay
+                workbk = Nothing
+                xlstk = Nothing
             ElseIf InStr(UCase(GetFileExtension(tmppn)), "CSV") > 0 Then
                 LoadfiletoList(tmppn, frmNull.lstFile)
                 For I = 0 To frmNull.lstFile.Items.Count - 1
-                    ' Commas become tabs so that CSV lines are split by GetLineArg the same
-                    ' way as tab-delimited lines.
-                    tchar = ReplaceChars(frmNull.lstFile.Items.Item(I).ToString(), ",", TB)
+                    ' Commas outside quoted fields become tabs so that CSV lines are split by
+                    ' GetLineArg the same way as tab-delimited lines.
+                    tchar = CsvLineToTabs(frmNull.lstFile.Items.Item(I).ToString())
                     VB6.SetItemString(frmNull.lstFile, I, tchar)
                 Next I
             Else
@@ -196,6 +199,35 @@ Partial Friend Class frmMakeEdit
             End If
         End Try
     End Sub
+
+    Private Function CsvLineToTabs(ByVal line As String) As String
+        Dim sb As New System.Text.StringBuilder()
+        Dim inQuotes As Boolean = False
+        Dim c As Char
+        Dim p As Integer
+        For p = 0 To line.Length - 1
+            c = line.Chars(p)
+            If inQuotes Then
+                If c = """"c Then
+                    If p + 1 < line.Length AndAlso line.Chars(p + 1) = """"c Then
+                        sb.Append(c)
+                        p += 1
+                    Else
+                        inQuotes = False
+                    End If
+                Else
+                    sb.Append(c)
+                End If
+            ElseIf c = """"c AndAlso (p = 0 OrElse line.Chars(p - 1) = ","c) Then
+                inQuotes = True
+            ElseIf c = ","c Then
+                sb.Append(TB)
+            Else
+                sb.Append(c)
+            End If
+        Next p
+        Return sb.ToString()
+    End Function
 
     Public Sub mnuOpt1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuOpt1.Click
 
