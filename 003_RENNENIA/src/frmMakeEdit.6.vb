@@ -248,28 +248,28 @@ DoOver_Export:
                 If Not WriteFileListVerbose(ExportNm, lstPrint, True) Then Exit Sub
 
             End If
-            ' The Finally block closes Excel and offers to open the file only when this line was
-            ' reached. An early Exit Sub or an exception leaves CleanupOK True and skips that
-            ' step.
+            ' The Finally block always closes Excel, but offers to open the file only when this
+            ' line was reached. An early Exit Sub or an exception leaves CleanupOK True and skips
+            ' that step.
             CleanupOK = False
             Exit Sub
 
         Catch excep As System.Exception
-            ' Errors containing this code are not shown to the user. All other errors are shown.
-            If InStr(excep.Message, "0x800A03EC") = 0 Then MsgBox(excep.Message)
+            ' All errors are shown to the user.
+            MsgBox(excep.Message)
             CleanupOK = True
 
         Finally
 
             Cursor.Current = Cursors.Default
 
-            If Not CleanupOK Then
+            If IsStringVB AndAlso Objappl IsNot Nothing Then
+                If ObjWB IsNot Nothing Then ObjWB.Close(False)
+                Objappl.Quit()
+                Objappl.Caption = ProductName & " Export" & TimeOfDay
+            End If
 
-                If IsStringVB Then
-                    ObjWB.Close()
-                    Objappl.Quit()
-                    Objappl.Caption = ProductName & " Export" & TimeOfDay
-                End If
+            If Not CleanupOK Then
 
                 ' The offer to open the report is made only if the file exists.
                 If System.IO.File.Exists(ExportNm) Then
