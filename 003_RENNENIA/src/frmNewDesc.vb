@@ -119,13 +119,28 @@ Friend Class frmNewDesc
 
     Private Sub Command1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Command1.KeyDown
         On Error Resume Next
-        ' Any key pressed on Continue accepts the dialog, but an empty description blocks it and
+        ' Enter or Space pressed on Continue accepts the dialog, but an empty description blocks it and
         ' sends focus back to the text box.
+        If e.KeyCode <> System.Windows.Forms.Keys.Return And e.KeyCode <> System.Windows.Forms.Keys.Space Then Exit Sub
         If Text1.Text = "" Then MsgBox("Must enter new description.  (Press 'ENTER' to copy from old description)") : Text1.Focus() : Exit Sub
         NewDescription = Text1.Text
         NewDisposition = Trim$(Str(Check1.CheckState + 2 * Check2.CheckState + 4 * Check3.CheckState + 8 * Check4.CheckState + 16 * Check5.CheckState + 32 * Check6.CheckState + 64 * Check7.CheckState + 128 * Check8.CheckState))
         Me.Close()
 
+    End Sub
+
+    Private Sub Check_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Check1.KeyUp, Check2.KeyUp, Check3.KeyUp, Check4.KeyUp, Check5.KeyUp, Check6.KeyUp, Check7.KeyUp, Check8.KeyUp
+        On Error Resume Next
+        ' The space bar toggles a box without a mouse event, so the same rules run here.
+        If e.KeyCode <> System.Windows.Forms.Keys.Space Then Exit Sub
+        If sender Is Check1 Then Check1_MouseUp(sender, Nothing)
+        If sender Is Check2 Then Check2_MouseUp(sender, Nothing)
+        If sender Is Check3 Then Check3_MouseUp(sender, Nothing)
+        If sender Is Check4 Then Check4_MouseUp(sender, Nothing)
+        If sender Is Check5 Then Check5_MouseUp(sender, Nothing)
+        If sender Is Check6 Then Check6_MouseUp(sender, Nothing)
+        If sender Is Check7 Then Check7_MouseUp(sender, Nothing)
+        If sender Is Check8 Then Check8_MouseUp(sender, Nothing)
     End Sub
 
     Private Sub Command1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Command1.MouseDown
