@@ -47,7 +47,7 @@ Partial Friend Class frmOrderEntry
                 End If
             Next j
         Next i
-        If IsUserAllowed(1) = True Then
+        If IsUserAllowed(1) = True And mnuHistory.Checked = False Then
             mnuClose.Enabled = True
         End If
     End Sub
@@ -205,7 +205,7 @@ Partial Friend Class frmOrderEntry
             lstViewDates.Width = VB6.TwipsToPixelsX(1815)
             Label26.Text = ""
             Label28.Text = "Items"
-            Label29.ForeColor = System.Drawing.ColorTranslator.FromOle(&HC00000)
+            Label28.ForeColor = System.Drawing.ColorTranslator.FromOle(&HC00000)
             Label29.Text = "Details:"
             Label29.ForeColor = System.Drawing.ColorTranslator.FromOle(&H4000)
             Shape2.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
