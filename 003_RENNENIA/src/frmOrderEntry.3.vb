@@ -32,7 +32,7 @@ Partial Friend Class frmOrderEntry
 		' When field 9 is longer than 7 characters and no pattern matches, the label keeps its
 		' previous text.
 		If Len(lstItem.Items(9)) > 7 Then 
-			If Strings.Left(Trim(lstItem.Items(9).ToString), 8) Like "[A-Z][A-Z]####[R][A-Z0-9]" Or Strings.Left(Trim(lstItem.Items(9).ToString), 6) Like "[A-Z][A-Z]####" Or Strings.Left(Trim(lstItem.Items(9).ToString), 9) Like "[A-Z][A-Z]-####" & revsepform & revform Or Strings.Left(Trim(lstItem.Items(9).ToString), Val("[A-Z][A-Z]####") + 1) Like "[A-Z][A-Z]-####" Then
+			If Strings.Left(Trim(lstItem.Items(9).ToString), 8) Like "[A-Z][A-Z]####[R][A-Z0-9]" Or Strings.Left(Trim(lstItem.Items(9).ToString), 6) Like "[A-Z][A-Z]####" Or Strings.Left(Trim(lstItem.Items(9).ToString), 9) Like "[A-Z][A-Z]-####" & revsepform & revform Or Strings.Left(Trim(lstItem.Items(9).ToString), 7) Like "[A-Z][A-Z]-####" Then
 				lblTaken.Text = "Rvwd + Apvd by:"
 			End If
 		Else
@@ -232,7 +232,11 @@ Partial Friend Class frmOrderEntry
 		
 		' Order matters: save first, then copy to HISTORY, and only then delete the live file. The
 		' file name comes from OrderToLoad, not txtOrdNum.
+		OrderSaved = False
 		mnuSave_Click(mnuSave, New System.EventArgs())
+		If OrderSaved = False Then
+			Exit Sub
+		End If
 		CpyFileOverwrite(NetworkDrive & "Orders\" & OrderToLoad, NetworkDrive & "Orders\HISTORY\" & OrderToLoad, True)
 		DeleteFile(NetworkDrive & "Orders\" & OrderToLoad, False)
 		mnuNew_Click(mnuNew, New System.EventArgs())
