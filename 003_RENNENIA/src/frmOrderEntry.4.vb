@@ -90,7 +90,13 @@ Partial Friend Class frmOrderEntry
 
         ' The work number is the file name, and NewWorkNumber takes the next number from these
         ' file names. Saving again under the same number replaces the earlier file.
+        Err.Clear()
         WriteFileList(NetworkDrive & "Orders\" & TempWork & ".ORD", lstFileBuffer, False)
+        If Err.Number <> 0 Then
+            Cursor.Current = Cursors.Default
+            MsgBox("Order could not be saved: " & Err.Description)
+            Exit Sub
+        End If
         OrderToLoad = TempWork & ".ORD"
 
         UpdateCustomerList()
