@@ -123,7 +123,7 @@ Partial Friend Class frmPDM
             ' Field 6 set to "Email Sent" is what stops a repeat mail. It lasts only once
             ' WriteNotifFile saves the list below.
             If GetLineArg(notifline, 1) = "PN WATCH" And EmailEnabled = True And GetLineArg(notifline, 6) <> "Email Sent" Then
-                lstWatch.Items(i) = "PN WATCH" & TB & partno & TB & watchdescrip & TB & GetLineArg(notifline, 4) & TB & GetLineArg(notifline, 5) & TB & "Email Sent"
+                lstWatch.Items(i) = "PN WATCH" & TB & partno & TB & watchdescrip & TB & GetLineArg(lstWatch.Items(i).ToString, 4) & TB & GetLineArg(notifline, 5) & TB & "Email Sent"
                 EmailBodyText = "(" & Me.ProductName & " auto-generated Email notification)" & Enewline & EmailBodyText
                 Send_Email("Watch Alarm for: " & partno & ", " & ReturnDescription(partno), "Watch Alarm Notification", GetUserEmail(UserName), EmailFrom)
                 emailsent = True
