@@ -338,6 +338,7 @@ incont:
                 e.Handled = True
             End If
         End If
+        r.Dispose()
     End Sub
 
     Private Sub GridNotif_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles GridNotif.Click
