@@ -52,7 +52,7 @@ Partial Friend Class frmPDM
             argument = PDM1.GetLatestRevPN(argument)
             PDM1.GetDescription(argument)
             PDM1.NewECO = False
-            If PDM1.CurrentKey = "" Then
+            If PDM1.CurrentKey <> argument Then
                 PDM1.CurrentKey = argument
             End If
             saveECO = PDM1.CurrentKey
@@ -104,7 +104,7 @@ Partial Friend Class frmPDM
                 If PDM1.debugmode Then MsgBox(reply)
                 Shell(reply, AppWinStyle.NormalFocus) 'run it
             Else
-                MsgBox("Can't find " & PDM1.LocalAppPath & multi)
+                MsgBox("Can't find " & progname)
             End If
             Exit Sub
         ElseIf action = "PN WATCH" Then
