@@ -121,7 +121,7 @@ Partial Friend Class frmParts
         GridPrfx.Visible = True
         System.Windows.Forms.Application.DoEvents()
 
-        WriteFileList(fi, lstPrint, False)
+        Dim ct As Boolean = WriteFileListVerbose(fi, lstPrint, False)
 
         ' The export left the last part of the last prefix selected, so the part and supplier
         ' fields are cleared.
@@ -131,6 +131,7 @@ Partial Friend Class frmParts
         clearallsupfields()
         Label22.Text = "Suppliers"
         System.Windows.Forms.Cursor.Current = Windows.Forms.Cursors.Default
+        If Not ct Then Exit Sub
         Response = MsgBox("View report?", MsgBoxStyle.YesNo)
         If Response = vbNo Then Exit Sub
         LaunchFile(fi)
