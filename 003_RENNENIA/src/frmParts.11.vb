@@ -51,11 +51,13 @@ Partial Friend Class frmParts
             mdret = diaImportSave.ShowDialog()
             If diaImportSave.FileName = "" Or mdret = System.Windows.Forms.DialogResult.Cancel Then
                 FrmPDM.TimerNotifs.Enabled = True
+                BlankFil = True
                 Exit Sub
             End If
             ExportFil = diaImportSave.FileName
             If ExportFil = "" Then
                 FrmPDM.TimerNotifs.Enabled = True
+                BlankFil = True
                 Exit Sub
             End If
             'write the last path to registry
@@ -69,6 +71,7 @@ Partial Friend Class frmParts
             ' check is the only sign that the old export is still in place.
             If System.IO.File.Exists(ExportFil) = True Then
                 MsgBox("ERROR - Can't write to file '" & ExportFil & "' as it may be in use.")
+                BlankFil = True
                 Exit Sub
             End If
             'if type is csv then tabval = commas
@@ -100,6 +103,8 @@ Partial Friend Class frmParts
                 excelapp = CreateObject("excel.application")
                 If Val(excelapp.Version) < 9 Then
                     MsgBox("Report only works with Excel versions 2000 or later.")
+                    excelapp.Quit()
+                    BlankFil = True
                     Exit Sub
                 End If
                 oFile = excelapp.Workbooks.Add
@@ -194,7 +199,7 @@ Partial Friend Class frmParts
                         'Add valid fields to report
                         For j = 0 To lstRpt.Items.Count - 1
                             If Trim(lstRpt.Items(j).ToString) <> "" Then
-                                If InStr(UCase(h), UCase(lstRpt.Items(j).ToString) & ",") > 0 Then
+                                If InStr("," & UCase(h), "," & UCase(lstRpt.Items(j).ToString) & ",") > 0 Then
                                     a = a & "/" & lstRpt.Items(j).ToString
                                 End If
                             End If
@@ -242,6 +247,10 @@ Partial Friend Class frmParts
             Next i
         Catch excepterror As Exception
             frmProgress.Close()
+            If Not excelapp Is Nothing Then
+                If Not oFile Is Nothing Then oFile.Close(False)
+                excelapp.Quit()
+            End If
             sheet1 = Nothing
             oFile = Nothing
             excelapp = Nothing
