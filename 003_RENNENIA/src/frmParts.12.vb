@@ -44,8 +44,8 @@ Partial Friend Class frmParts
 		System.Windows.Forms.Application.DoEvents()
 		searchinprogress = True
 
-		' Starts as cancelled so every early exit skips the Excel close and the "Open report?"
-		' prompt in Finally; it is cleared only after the file is saved.
+		' Starts as cancelled so every early exit skips the "Open report?" prompt in Finally and
+		' closes Excel without saving; it is cleared only after the file is saved.
 		bCancelled = True
 		IsExcelDoc = False
 		strTB = PDM1.TB
@@ -246,6 +246,10 @@ Partial Friend Class frmParts
 			frmProgress.Prog1.Value = 0
 			frmProgress.Prog1.Maximum = lstPrint.Items.Count
 			If IsExcelDoc Then frmProgress.Text = "Writing Excel fields..." Else frmProgress.Text = "Writing Text fields..."
+			If IsExcelDoc Then
+				XLSheet.columns("B").NumberFormat = "@"
+				XLSheet.columns("C").NumberFormat = "@"
+			End If
 			For intCount = 0 To lstPrint.Items.Count - 1
 				strTmp = lstPrint.Items(intCount).ToString
 				If IsExcelDoc Then
@@ -266,8 +270,6 @@ Partial Friend Class frmParts
 			Next
 
 			If IsExcelDoc Then
-				XLSheet.columns("B").NumberFormat = "@"
-				XLSheet.columns("C").NumberFormat = "@"
 				If Val(Xlapp.Version) > 11 Then
 					' Above version 11 the format is given explicitly; 56 is Excel's older .xls
 					' workbook format, matching the .XLS extension chosen in the dialog.
@@ -311,6 +313,9 @@ Partial Friend Class frmParts
 					intRet = MsgBox("Open report?", MsgBoxStyle.YesNo)
 					If intRet = MsgBoxResult.Yes Then LaunchFile(strFileName)
 				End If
+			ElseIf Xlapp IsNot Nothing Then
+				If XLBook IsNot Nothing Then XLBook.Close(False)
+				Xlapp.Quit()
 			End If
 		End Try
 	End Sub
@@ -322,6 +327,7 @@ Partial Friend Class frmParts
 		Dim intRet As MsgBoxResult
 		Dim strFile As String
 		Dim strDest As String
+		Dim strOld As String = ""
 
 		' Needs at least one of permissions 8, 16 or 4096.
 		If Not IsUserAllowed(8) And Not IsUserAllowed(16) And Not IsUserAllowed(4096) Then Exit Sub
@@ -334,9 +340,10 @@ Partial Friend Class frmParts
 		If InStr(mnuDatasheet.Text, "Change") > 0 Then
 			intRet = MsgBox("Delete Datasheet?  (NO to replace with new document)", MsgBoxStyle.YesNoCancel)
 			If intRet = MsgBoxResult.Cancel Then Exit Sub
-			' The old file is deleted for both Yes and No, before any replacement is chosen.
-			DeleteFile(NetworkDrive & "parts\Datasheets\" & strFile, True)
+			' On Yes the old file is deleted now; on No it is kept until a replacement is copied.
+			strOld = strFile
 			If intRet = MsgBoxResult.Yes Then
+				DeleteFile(NetworkDrive & "parts\Datasheets\" & strFile, True)
 				mnuDatasheet.Text = "&Attach Datasheet"
 				mnuDatasheet.Image = ImageList1.Images(4)
 				Toolbar1.Items(6).ImageIndex = 4
@@ -356,11 +363,17 @@ Partial Friend Class frmParts
 		System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 		' The stored datasheet keeps the source file's extension under the part's document name.
 		strDest = strDest & GetFileExtension(strFile)
+		Err.Clear()
 		CpyFileOverwrite(strFile, strDest, True)
-		Logxfer(strFile, strDest)
-		System.Windows.Forms.Application.DoEvents()
-		' Opens the copied file so the user can check it.
-		If System.IO.File.Exists(strDest) Then LaunchFile(strDest)
+		If Err.Number <> 0 Then
+			MsgBox("ERROR - Datasheet could not be copied. " & Err.Description)
+		Else
+			If intRet = MsgBoxResult.No And UCase(NetworkDrive & "parts\Datasheets\" & strOld) <> UCase(strDest) Then DeleteFile(NetworkDrive & "parts\Datasheets\" & strOld, True)
+			Logxfer(strFile, strDest)
+			System.Windows.Forms.Application.DoEvents()
+			' Opens the copied file so the user can check it.
+			If System.IO.File.Exists(strDest) Then LaunchFile(strDest)
+		End If
 		Toolbar1.Items(6).Enabled = True
 		If System.IO.File.Exists(strDest) Then
 			mnuDatasheet.Text = "&Change/Delete Datasheet"
