@@ -107,6 +107,8 @@ Partial Friend Class frmParts
 
             xlAPP = CreateObject("excel.application", "")
             If Val(xlAPP.Version) < 9 Then
+                xlAPP.Quit()
+                Cursor.Current = Cursors.Default
                 MsgBox("Excel import only works with Excel versions 2000 or later.")
                 Exit Sub
             End If
@@ -236,7 +238,7 @@ Partial Friend Class frmParts
                             If .desc = "" Then
                                 .desc = OldPart.desc
                             End If
-                            If .desc = "(PHANTOM)" Then
+                            If Trim(.desc) = "(PHANTOM)" Then
                                 .desc = OldPart.desc
                             End If
                             If .note = "" Then
@@ -269,7 +271,7 @@ Partial Friend Class frmParts
                             lstComp.Items.Add(VB.Left(comps, InStr(comps, ",", CompareMethod.Binary) - 1))
                             comps = VB.Right(comps, Len(comps) - InStr(comps, ",", CompareMethod.Binary))
                         Loop
-                        If Len(comps) > 1 Then lstComp.Items.Add(comps)
+                        If Len(comps) > 0 Then lstComp.Items.Add(comps)
                         ' The compliance file is rewritten only when column 9 is not blank. A
                         ' blank column leaves any existing file alone.
                         WriteFileList(NetworkDrive & "CONFIG\Compliances\" & ConverToDocPN(PartInfo.pn) & ".DAT", lstComp, False)
@@ -335,6 +337,16 @@ updfin:
         End If
 		
 		Catch ex As Exception
+		If searchinprogress Then
+			searchinprogress = False
+			frmNull.Label1.Text = "Searching for:"
+			frmNull.Label2.Visible = True
+			frmNull.lblBOM.Visible = True
+			frmNull.Visible = False
+			WriteFileList(NetworkDrive & "parts\rennenia.PRF", lstPrfx, False)
+			WriteFileList(LastImportPath & "MPL Import Report.TXT", lstPrint, False)
+		End If
+		Cursor.Current = Cursors.Default
 		' Messages containing this code are not shown. Excel is still closed below for every
 		' error.
 		If InStr(ex.Message, "0x800A03EC", CompareMethod.Binary) = 0 Then
