@@ -33,6 +33,7 @@ Partial Friend Class frmParts
                 xlApp = CreateObject("excel.application")
                 If Val(xlApp.Version) < 9 Then
                     MsgBox("Excel import only works with Excel versions 2000 or later.")
+                    xlApp.Quit()
                     Exit Sub
                 End If
                 xlBk = xlApp.Workbooks.Open(ImportFile)
@@ -56,9 +57,9 @@ Partial Friend Class frmParts
             ElseIf InStr(UCase(GetFileExtension(ImportFile)), "CSV") > 0 Then
                 LoadfiletoList(ImportFile, frmNull.lstFileSorted)
                 For i = 0 To frmNull.lstFileSorted.Items.Count - 1
-                    ' Commas become tabs so that GetLineArg reads CSV lines the same way as
-                    ' tab-delimited ones.
-                    Buffer = ReplaceChars(frmNull.lstFileSorted.Items(i).ToString, ",", TB)
+                    ' Commas outside quoted fields become tabs and the quotes are removed, so that
+                    ' GetLineArg reads CSV lines the same way as tab-delimited ones.
+                    Buffer = CsvLineToTabs(frmNull.lstFileSorted.Items(i).ToString)
                     SetItemString(frmNull.lstFileSorted, i, Buffer)
                 Next i
             Else
@@ -120,5 +121,32 @@ Partial Friend Class frmParts
             End If
         End Try
     End Sub
+
+    Private Function CsvLineToTabs(ByVal Line As String) As String
+        Dim sb As New System.Text.StringBuilder
+        Dim InQuotes As Boolean = False
+        Dim k As Integer = 0
+        Do While k < Line.Length
+            Dim c As Char = Line.Chars(k)
+            If c = """"c Then
+                If InQuotes AndAlso k + 1 < Line.Length AndAlso Line.Chars(k + 1) = """"c Then
+                    sb.Append(""""c)
+                    k += 1
+                ElseIf InQuotes Then
+                    InQuotes = False
+                ElseIf k = 0 OrElse Line.Chars(k - 1) = ","c Then
+                    InQuotes = True
+                Else
+                    sb.Append(c)
+                End If
+            ElseIf c = ","c AndAlso Not InQuotes Then
+                sb.Append(TB)
+            Else
+                sb.Append(c)
+            End If
+            k += 1
+        Loop
+        Return sb.ToString
+    End Function
 
 End Class
