@@ -76,6 +76,7 @@ Partial Friend Class frmParts
                 ' rejected before any workbook is opened.
                 If Val(EXCEL1.Version) < 9 Then
                     MsgBox("Excel import only works with Excel versions 2000 or later.")
+                    EXCEL1.Quit()
                     Cursor.Current = Cursors.Default
 
                     Exit Sub
@@ -258,7 +259,7 @@ Partial Friend Class frmParts
                                 End If
                             Next j
                         End If
-                        If Foundit = False Then 'PART SUPPLIER COMBO NOT FOUND
+                        If Foundit = False And Suppliername <> "" Then 'PART SUPPLIER COMBO NOT FOUND
 
                             ' The supply-file field order differs from the import column order, so
                             ' columns are written as listed here, not in sequence.
@@ -266,6 +267,8 @@ Partial Friend Class frmParts
                             WriteFileLine(NetworkDrive & "parts\Supply\" & ConverToDocPN(TestPN) & ".DAT", Str4, True)
 
                             VB6.SetItemString((frmNull.lstFile), RC, frmNull.lstFile.Items(RC).ToString & TB & "OK: " & SupplierID & " added to " & TestPN)
+                        ElseIf Suppliername = "" Then
+                            VB6.SetItemString((frmNull.lstFile), RC, frmNull.lstFile.Items(RC).ToString & TB & "ERROR:NO SUPPLIER NAME")
                         Else
                             VB6.SetItemString((frmNull.lstFile), RC, frmNull.lstFile.Items(RC).ToString & TB & "ERROR:DUPLICATE PN/SUPPLIER")
 
