@@ -523,7 +523,10 @@ Partial Friend Class frmParts
         End If
 
         'Draw the text using our text rectangle
-        _g.DrawString(_TabPage.Text, _Font, _TextBrush, _TabRect, New System.Drawing.StringFormat(_StringFlags))
+        _g.DrawString(_TabPage.Text, _Font, _TextBrush, _TabRect, _StringFlags)
+        _StringFlags.Dispose()
+        _Font.Dispose()
+        _TextBrush.Dispose()
 
     End Sub
 
@@ -686,9 +689,11 @@ Partial Friend Class frmParts
             LaunchUserHelp()
             Exit Sub
         ElseIf e.KeyCode = System.Windows.Forms.Keys.C Then
-            My.Computer.Clipboard.Clear()
             ' C copies "prefix, column 1" of the selected prefix row.
-            If GridPrfx.SelectedCells.Count > 0 Then My.Computer.Clipboard.SetText(GridPrfx.SelectedRows.Item(0).Cells(0).Value.ToString & ", " & GridPrfx.SelectedRows.Item(0).Cells(1).Value.ToString)
+            If GridPrfx.SelectedCells.Count > 0 Then
+                My.Computer.Clipboard.Clear()
+                My.Computer.Clipboard.SetText(GridPrfx.SelectedRows.Item(0).Cells(0).Value.ToString & ", " & GridPrfx.SelectedRows.Item(0).Cells(1).Value.ToString)
+            End If
         ElseIf e.KeyCode = System.Windows.Forms.Keys.Up Or e.KeyCode = System.Windows.Forms.Keys.Right Or e.KeyCode = System.Windows.Forms.Keys.Down Then
             If GridPrfx.SelectedCells.Count > 0 Then
                 GridPrfx_CellMouseClick(GridPrfx, New System.Windows.Forms.DataGridViewCellMouseEventArgs(0, GridPrfx.SelectedCells.Item(0).RowIndex, 0, 0, New System.Windows.Forms.MouseEventArgs(System.Windows.Forms.MouseButtons.Left, 1, 0, 0, 0)))
@@ -762,9 +767,11 @@ Partial Friend Class frmParts
             LaunchUserHelp()
             Exit Sub
         ElseIf e.KeyCode = System.Windows.Forms.Keys.C Then
-            My.Computer.Clipboard.Clear()
-            ' C copies "part number, description" from columns 1 and 2.
-            My.Computer.Clipboard.SetText(GridParts.SelectedRows.Item(0).Cells(1).Value.ToString & ", " & GridParts.SelectedRows.Item(0).Cells(2).Value.ToString)
+            If GridParts.SelectedRows.Count > 0 Then
+                My.Computer.Clipboard.Clear()
+                ' C copies "part number, description" from columns 1 and 2.
+                My.Computer.Clipboard.SetText(GridParts.SelectedRows.Item(0).Cells(1).Value.ToString & ", " & GridParts.SelectedRows.Item(0).Cells(2).Value.ToString)
+            End If
         ElseIf e.KeyCode = System.Windows.Forms.Keys.Up Or e.KeyCode = System.Windows.Forms.Keys.Right Or e.KeyCode = System.Windows.Forms.Keys.Down Then
 
             If GridParts.SelectedRows.Count > 0 Then
