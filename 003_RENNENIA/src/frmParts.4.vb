@@ -177,7 +177,6 @@ Partial Friend Class frmParts
         Else
             cmbStat.Text = CurPart.status
         End If
-        cmbStat.Text = CurPart.status
         cmbStat.BackColor = GetStatColor(cmbStat.Text)
         lblStat.Text = CurPart.statby
         ' The current* values keep the loaded state, and "(blank)" is kept as a single space.
@@ -468,8 +467,8 @@ Partial Friend Class frmParts
             If newrevfound = True Then Exit For
             ' The typed number only has to be a prefix of the grid value. For example, "1234"
             ' matches "1234-01".
-            If pn = Microsoft.VisualBasic.Left(GridParts.SelectedRows(0).Cells(1).Value.ToString, Microsoft.VisualBasic.Len(pn)) Then
-                CurrentPartKey = CompletePN(GridParts.SelectedRows(0).Cells(1).Value.ToString, cmbRevs.Text)
+            If pn = Microsoft.VisualBasic.Left(GridParts.Rows(i).Cells(1).Value.ToString, Microsoft.VisualBasic.Len(pn)) Then
+                CurrentPartKey = CompletePN(GridParts.Rows(i).Cells(1).Value.ToString, cmbRevs.Text)
                 CurPart = GetPartAttribs(CurrentPartKey)
                 ' If no record matches the key, the handler stops here and the fields keep what
                 ' they showed before.
