@@ -40,6 +40,10 @@ Partial Friend Class frmParts
         'Draw text
         e.Graphics.DrawString(sender.items(e.Index), e.Font, BrushBorder, e.Bounds.X, e.Bounds.Y)
 
+        Backbrush.Dispose()
+        PenColor.Dispose()
+        BrushBorder.Dispose()
+
     End Sub
 
     ''' <summary>
@@ -228,20 +232,19 @@ Partial Friend Class frmParts
             Else
                 txtDesc.Text = " "
             End If
-        Else
-            ' Status and unit of measure are checked only in this branch, that is, when the
-            ' description is 1 to 60 characters long.
-            If cmbStat.Text = "" Then
-                MsgBox("Enter Status Code...")
-                cmbStat.Focus()
-                Exit Sub
-            End If
+        End If
 
-            If cmbUOM.Text = "" Then
-                MsgBox("Enter Unit of Measure Code...")
-                cmbUOM.Focus()
-                Exit Sub
-            End If
+        ' Status and unit of measure are required whatever the description length.
+        If cmbStat.Text = "" Then
+            MsgBox("Enter Status Code...")
+            cmbStat.Focus()
+            Exit Sub
+        End If
+
+        If cmbUOM.Text = "" Then
+            MsgBox("Enter Unit of Measure Code...")
+            cmbUOM.Focus()
+            Exit Sub
         End If
 
         newpartkey = CompletePN(txtPN.Text, cmbRevs.Text)
@@ -287,7 +290,7 @@ Partial Friend Class frmParts
             End If
             If IsRelPN(latestpartrev) = False Then
                 If GetPNRev(latestpartrev) = endnonrelrev Then
-                    If GetPNRev(latestpartrev) <> initrelrev Then
+                    If GetPNRev(newpartkey) <> initrelrev Then
                         MsgBox("Error - the new part number must be at the first released revision level '" & initrelrev & "'.")
                         txtPN.Focus()
                         Exit Sub
