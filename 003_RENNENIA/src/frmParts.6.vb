@@ -54,6 +54,7 @@ Partial Friend Class frmParts
 		Dim indocfilename As String
 		Dim dfn As String
 		Dim DocExtension As Short
+		Dim bReplace As Boolean
 		On Error Resume Next
         ' These checkboxes act as buttons: a click checks the box, this resets it to unchecked,
         ' and that raises this event again with state 0, which runs the action once per click.
@@ -74,9 +75,9 @@ Partial Friend Class frmParts
             Else
                 choiceresults = MsgBox("Overwrite existing supplier " & GetLineArg(CurSupDataLine, 1) & " document, specific to " & CurrentPartKey & "?  (NO to cancel)", MsgBoxStyle.YesNo)
                 If choiceresults = MsgBoxResult.No Then Exit Sub
-                ' The old file is removed before the copy so a replacement with a different
-                ' extension does not leave two documents for one supplier.
-                DeleteFile(NetworkDrive & "parts\Supply\Docs\" & ConverToDocPN(CurrentPartKey) & "~" & GetLineArg(CurSupDataLine, 1) & ".*", True)
+                ' The old file is removed once the new copy is in place, so a replacement with a
+                ' different extension does not leave two documents for one supplier.
+                bReplace = True
             End If
 		End If
 
@@ -87,7 +88,15 @@ Partial Friend Class frmParts
             ' The stored name is the part key from ConverToDocPN, a tilde, the first field of the
             ' supplier line, then the picked file's extension.
             dfn = ConverToDocPN(CurrentPartKey) & "~" & GetLineArg(CurSupDataLine, 1) & GetFileExtension(indocfilename)
-            FileCopy(indocfilename, NetworkDrive & "parts\Supply\Docs\" & dfn)
+            If bReplace Then
+                FileCopy(indocfilename, NetworkDrive & "parts\Supply\Docs\~" & dfn)
+                If fdir(NetworkDrive & "parts\Supply\Docs\~" & dfn) <> "" Then
+                    DeleteFile(NetworkDrive & "parts\Supply\Docs\" & ConverToDocPN(CurrentPartKey) & "~" & GetLineArg(CurSupDataLine, 1) & ".*", True)
+                    Rename(NetworkDrive & "parts\Supply\Docs\~" & dfn, NetworkDrive & "parts\Supply\Docs\" & dfn)
+                End If
+            Else
+                FileCopy(indocfilename, NetworkDrive & "parts\Supply\Docs\" & dfn)
+            End If
 
 
             System.Windows.Forms.Application.DoEvents()
