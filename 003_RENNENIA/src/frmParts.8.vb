@@ -84,7 +84,7 @@ Partial Friend Class frmParts
     Sub SaveSuppliers(ByRef tkey As String)
         Dim t, CPN, filename, x As String
 
-        On Error Resume Next
+        On Error GoTo SaveErr
 
         If tkey = "" Then
             t = Label22.Text
@@ -111,6 +111,7 @@ Partial Friend Class frmParts
         filename = NetworkDrive & "parts\Supply\" & ConverToDocPN(t) & ".DAT"
         WriteFileList(filename, lstSup, 0)
         Exit Sub
+SaveErr:
         MsgBox("Error saving P/N supplier info.")
     End Sub
 
