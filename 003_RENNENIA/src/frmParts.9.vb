@@ -326,7 +326,7 @@ Partial Friend Class frmParts
         If eventArgs.KeyCode = System.Windows.Forms.Keys.F1 Then
             LaunchUserHelp()
 
-        ElseIf eventArgs.KeyCode = System.Windows.Forms.Keys.C Then
+        ElseIf eventArgs.KeyCode = System.Windows.Forms.Keys.C AndAlso eventArgs.Control Then
             'cntr+c
             My.Computer.Clipboard.Clear()
             Dim outp As String = ""
