@@ -25,8 +25,8 @@ Friend Class frmPrefixes
             Exit Sub
         End If
         'check if prefix has any active part numbers associated with it
-        partpath = NetworkDrive & "parts\" & Trim(txtPrefix.Text) & ".DAT"
-        ' The part list file is named after the text in the prefix box. With prefix text "AB", the
+        partpath = NetworkDrive & "parts\" & Trim(prfxtoKill) & ".DAT"
+        ' The part list file is named after the prefix in the selected row. With prefix "AB", the
         ' path ends in parts\AB.DAT.
         Call LoadfiletoList(partpath, lstfile)
         Dim i As Integer
