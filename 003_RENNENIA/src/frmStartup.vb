@@ -375,7 +375,10 @@ SkipProd:
             Thread.CurrentThread.CurrentUICulture = ci
 
             Me.SuspendLayout()
+            Dim oldControls(Me.Controls.Count - 1) As System.Windows.Forms.Control
+            Me.Controls.CopyTo(oldControls, 0)
             Me.Controls.Clear()
+            Me.BeginInvoke(New Action(Of System.Windows.Forms.Control())(AddressOf DisposeControls), New Object() {oldControls})
             Me.InitializeComponent()
 
         Else
@@ -407,6 +410,12 @@ SkipProd:
         Check3.Checked = reg3state
 
         Me.Visible = True
+    End Sub
+
+    Private Sub DisposeControls(ByVal oldControls() As System.Windows.Forms.Control)
+        For Each oldControl As System.Windows.Forms.Control In oldControls
+            oldControl.Dispose()
+        Next
     End Sub
 
     Private Sub LanguageToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LanguageToolStripMenuItem.Click
