@@ -319,6 +319,11 @@ Public Class WhereSupplyTests
         Assert.True(f.cmdDoc.Enabled)
         Click(f.cmdDoc)
         Assert.EndsWith("Suppliers\Docs\0001.SPX", Started("viewer"))
+        ' Choosing to replace it, then cancelling the file picker, keeps the document.
+        Choose(f, "0001", True)
+        answers.Enqueue("No") : answers.Enqueue("Cancel")
+        f.mnuAddDoc.PerformClick()
+        Assert.True(File.Exists(dir & "Suppliers/Docs/0001.SPX"))
     End Sub
 
     <Fact>

@@ -190,10 +190,10 @@ Partial Friend Class frmSupply
         If InStr(mnuAddDoc.Text, "Change") > 0 Then
             Response = MsgBox("Delete Supplier Document?  (NO to replace with new document)", MsgBoxStyle.YesNoCancel)
             If Response = MsgBoxResult.Cancel Then Exit Sub
-            ' The old file is deleted here for both Yes and No. After No, cancelling the file
-            ' picker leaves the supplier with no document.
-            DeleteFile(NetworkDrive & "Suppliers\Docs\" & OldDocument, True)
+            ' The old file is deleted here only for Yes. After No, it is replaced once the new
+            ' document has been copied.
             If Response = MsgBoxResult.Yes Then
+                DeleteFile(NetworkDrive & "Suppliers\Docs\" & OldDocument, True)
                 mnuAddDoc.Text = "&Attach Document"
                 mnuAddDoc.Image = ImageList1.Images.Item(4)
                 Toolbar1.Items.Item(5).ImageIndex = 4
@@ -217,7 +217,16 @@ Partial Friend Class frmSupply
         ' The stored name is the supplier ID plus the extension of the file picked, so one
         ' supplier keeps a single document name.
         strDestFolder = strDestFolder & GetFileExtension(NewDocument)
+        Err.Clear()
         CpyFileOverwrite(NewDocument, strDestFolder, True)
+        If Err.Number <> 0 Then
+            System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+            MsgBox("The document could not be copied.")
+            Exit Sub
+        End If
+        If OldDocument <> "" AndAlso StrComp(NetworkDrive & "Suppliers\Docs\" & OldDocument, strDestFolder, CompareMethod.Text) <> 0 Then
+            DeleteFile(NetworkDrive & "Suppliers\Docs\" & OldDocument, True)
+        End If
         System.Windows.Forms.Application.DoEvents()
         ' The document is only opened if the copy actually produced the destination file.
         If System.IO.File.Exists(strDestFolder) Then LaunchFile(strDestFolder)
