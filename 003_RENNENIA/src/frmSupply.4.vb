@@ -44,6 +44,7 @@ Partial Friend Class frmSupply
                 ' Versions below 9 are rejected before any workbook is opened.
                 If Val(excel.Version) < 9 Then
                     MsgBox("Excel import only works with Excel versions 2000 or later.")
+                    excel.Quit()
                     Exit Sub
                 End If
                 book = excel.Workbooks.Open(FileName)
@@ -61,18 +62,24 @@ Partial Friend Class frmSupply
                     Next
                     ' Drops the tab added after the last cell.
                     line = Trim(VB.Left(line, Len(line) - 1))
-                    If line <> "" Then
+                    If Trim(Replace(line, TB, "")) <> "" Then
                         frmNull.lstFile.Items.Add(line)
                     End If
                 Next
                 book.Close()
                 excel.Quit()
                 excel.Caption = Me.ProductName & " Import" & TimeOfDay
+                record = Nothing
+                sheet = Nothing
+                book = Nothing
+                excel = Nothing
+                GC.Collect()
+                GC.WaitForPendingFinalizers()
             ElseIf InStr(UCase(PDM1.GetFileExtension(FileName)), "CSV") > 0 Then
-                ' replace any commas in text with the tab code
+                ' replace commas outside quoted text with the tab code
                 PDM1.LoadfiletoList(FileName, frmNull.lstFile)
                 For I = 0 To frmNull.lstFile.Items.Count - 1
-                    line = PDM1.ReplaceChars(frmNull.lstFile.Items(I).ToString, ",", TB)
+                    line = CsvToTabs(frmNull.lstFile.Items(I).ToString)
                     VB6.SetItemString(frmNull.lstFile, I, line)
                 Next
             Else
@@ -189,9 +196,43 @@ Partial Friend Class frmSupply
                 If Not book Is Nothing Then book.Close()
                 excel.Quit()
                 excel.Caption = Me.ProductName & " Import" & TimeOfDay
+                record = Nothing
+                sheet = Nothing
+                book = Nothing
+                excel = Nothing
+                GC.Collect()
+                GC.WaitForPendingFinalizers()
             End If
         End Try
     End Sub
+
+    Private Function CsvToTabs(ByVal csvLine As String) As String
+        Dim result As New System.Text.StringBuilder
+        Dim inQuotes As Boolean = False
+        Dim K As Integer = 0
+        Dim ch As Char
+        Do While K < csvLine.Length
+            ch = csvLine.Chars(K)
+            If ch = """"c Then
+                If inQuotes AndAlso K + 1 < csvLine.Length AndAlso csvLine.Chars(K + 1) = """"c Then
+                    result.Append(ch)
+                    K = K + 1
+                ElseIf inQuotes Then
+                    inQuotes = False
+                ElseIf K = 0 OrElse csvLine.Chars(K - 1) = ","c Then
+                    inQuotes = True
+                Else
+                    result.Append(ch)
+                End If
+            ElseIf ch = ","c AndAlso Not inQuotes Then
+                result.Append(TB)
+            Else
+                result.Append(ch)
+            End If
+            K = K + 1
+        Loop
+        Return result.ToString
+    End Function
 
     Public Sub mnuSearch_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSearch.Click
         On Error Resume Next
