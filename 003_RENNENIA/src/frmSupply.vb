@@ -112,6 +112,7 @@ Partial Friend Class frmSupply
 		' Part files are matched on the supplier name, not the ID, so renaming a supplier hides
 		' its earlier uses from this check.
 		Dim cmpr As String = Text_Renamed(0).Text
+		Err.Clear()
 		For Each fil As String In My.Computer.FileSystem.GetFiles( _
 NetworkDrive & "parts\Supply\", FileIO.SearchOption.SearchTopLevelOnly, "*.DAT")
 			Call LoadfiletoList(fil, frmNull.lstTemp)
@@ -127,6 +128,10 @@ NetworkDrive & "parts\Supply\", FileIO.SearchOption.SearchTopLevelOnly, "*.DAT")
 				End Select
 			Next cntr
 		Next
+		If Err.Number <> 0 Then
+			MsgBox("Can't read parts folder.  Supplier '" & cmpr & "' not deleted.")
+			Exit Sub
+		End If
 		If frmNull.lstTemp2.Items.Count > 0 Then
 			Call ListtoTextViewer(frmNull.lstTemp2, (Me.ProductName & " - " & CmpnyNm & " - Where Supplier '" & cmpr & "' Used"))
 			If MsgBox("Supplier '" & Text_Renamed(0).Text & "' used for these part numbers.  Confirm deletion of supplier?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
@@ -284,13 +289,19 @@ NetworkDrive & "parts\Supply\", FileIO.SearchOption.SearchTopLevelOnly, "*.DAT")
 
 		' Existence is checked before writing, so the log tells a new supplier from an edited one;
 		' checking after the write would always log UPDATE.
-		If System.IO.File.Exists(NetworkDrive & "Suppliers\" & lblID.Text & ".DAT") Then
+		Dim supExists As Boolean = System.IO.File.Exists(NetworkDrive & "Suppliers\" & lblID.Text & ".DAT")
+
+		Err.Clear()
+		Call WriteFileList(NetworkDrive & "Suppliers\" & lblID.Text & ".DAT", lstFile, False)
+		If Err.Number <> 0 Then
+			MsgBox("Can't save supplier '" & Text_Renamed(0).Text & "'.  " & Err.Description)
+			Exit Sub
+		End If
+		If supExists Then
 			Call Logevent("UPDATE", "SUPPLIER", lblID.Text & "/" & Text_Renamed(0).Text)
 		Else
 			Call Logevent("NEW", "SUPPLIER", lblID.Text & "/" & Text_Renamed(0).Text)
 		End If
-
-		Call WriteFileList(NetworkDrive & "Suppliers\" & lblID.Text & ".DAT", lstFile, False)
 		clearallfields()
 		DisableAllFields()
 		cmdUpdate.Text = "Add"
@@ -327,7 +338,7 @@ NetworkDrive & "parts\Supply\", FileIO.SearchOption.SearchTopLevelOnly, "*.DAT")
 		Next ppid
 		
 		' The For loop leaves ppid at 10000 when every ID from 1 to 9999 is taken.
-		If ppid = 9999 Then
+		If ppid > 9999 Then
 			MsgBox("Can't create new supplier.  ID quantity at maximum of 9,999.")
 			clearallfields()
 			DisableAllFields()
