@@ -7,6 +7,8 @@ Partial Friend Class frmWatch
     ''' loop reads it to decide whether to stop waiting.
     ''' </summary>
     Dim timeout As Boolean
+    ' Key the form last loaded, so that reactivation for the same key keeps the current view.
+    Dim activeKey As String
 
     Private Sub Check1_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Check1.CheckStateChanged
         ' Changing any option reopens Submit and drops a typed minimum, because the min-stock
@@ -201,6 +203,8 @@ Partial Friend Class frmWatch
     Private Sub frmWatch_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Activated
         On Error Resume Next
         Dim i As Integer
+        If activeKey IsNot Nothing AndAlso activeKey = WatchKey Then Exit Sub
+        activeKey = WatchKey
         Me.Width = 321
         Me.Height = 276
 
@@ -216,7 +220,7 @@ Partial Friend Class frmWatch
         For i = 0 To List1.Items.Count - 1
             ' Entries read "key: text", so key P100 matches "P100: Notify when in stock". The
             ' first entry with that prefix wins.
-            If Microsoft.VisualBasic.Left(List1.Items(i).ToString, Len(WatchKey)) = WatchKey Then
+            If Microsoft.VisualBasic.Left(List1.Items(i).ToString, Len(WatchKey) + 1) = WatchKey & ":" Then
                 List1.SelectedIndex = i
                 Exit Sub
             End If
@@ -317,6 +321,7 @@ Partial Friend Class frmWatch
         On Error Resume Next
         ' The status answer is removed on close so that a later request cannot read a stale one.
         If System.IO.File.Exists(NetworkDrive & "Alliance6\" & WatchKey & ".TXT") Then Call PDM1.DeleteFile(NetworkDrive & "Alliance6\" & WatchKey & ".TXT", False)
+        activeKey = Nothing
     End Sub
 
     Private Sub Label1_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Label1.MouseMove
@@ -335,6 +340,7 @@ Partial Friend Class frmWatch
         ' The key is the text before the first ":". For example, "P100: Notify when in stock"
         ' gives P100.
         WatchKey = Microsoft.VisualBasic.Left(WatchKey, InStr(WatchKey, ":") - 1)
+        activeKey = WatchKey
 
         Call ShowWatch()
         Check1.Enabled = True
@@ -399,6 +405,8 @@ Partial Friend Class frmWatch
             cmdChkStat.Text = "All Watches"
 
         Else
+            Timer1.Enabled = False
+            Timer3.Enabled = False
             Call UpdateWatchList()
             cmdChkStat.Text = "Get Status"
         End If
@@ -579,10 +587,12 @@ Partial Friend Class frmWatch
 
     Private Sub Timer3_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Timer3.Tick
         On Error Resume Next
+        Timer3.Enabled = False
         'Wait
-        Do Until timeout Or System.IO.File.Exists(NetworkDrive & "Alliance6\" & WatchKey & ".TXT")
+        Do Until timeout Or Not Timer1.Enabled Or System.IO.File.Exists(NetworkDrive & "Alliance6\" & WatchKey & ".TXT")
             System.Windows.Forms.Application.DoEvents()
         Loop
+        If Not Timer1.Enabled Then Exit Sub
 
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 
@@ -637,6 +647,11 @@ Partial Friend Class frmWatch
 
     Private Sub chkMinStock_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkMinStock.MouseUp
         On Error Resume Next
+        If chkMinStock.CheckState = CheckState.Unchecked Then
+            Check1.CheckState = System.Windows.Forms.CheckState.Checked
+            txtMinStock.Enabled = False
+            Exit Sub
+        End If
         ' The min-stock watch is exclusive, so the other two options are cleared.
         Check1.CheckState = System.Windows.Forms.CheckState.Unchecked
         Check2.CheckState = System.Windows.Forms.CheckState.Unchecked
