@@ -65,7 +65,7 @@ Partial Friend Class frmWhere
                     ' Nothing to search when the range yields no P/Ns.
                     If lstRange.Items.Count = 0 Then
                         searchinprogress = False
-                        Exit Sub
+                        GoTo jumphere
                     End If
                 Else 'searching all BOMs within the single P/N
                     ' With the quantity option set, lstRange keeps its current contents for
@@ -91,7 +91,7 @@ Partial Friend Class frmWhere
                         GetPNRangeList(WhereKey, WhereKey2, lstRange, False)
                         If lstRange.Items.Count = 0 Then
                             searchinprogress = False
-                            Exit Sub
+                            GoTo jumphere
                         End If
                     Else    'searching just this P/N within a P/N of a BOM, NOT A RANGE
                         lstRange.Items.Clear()
@@ -246,7 +246,7 @@ Partial Friend Class frmWhere
                                         indent = GetIndents(skey)
                                         l = skey
                                         J = A
-                                        Do While indent2 > 0
+                                        Do While indent > 0
                                             J = J - 1
                                             If J < 0 Then Exit Do
                                             skey = lstSearch.Items(J).ToString
@@ -288,7 +288,7 @@ Partial Friend Class frmWhere
                                     vaData(4) = Desc
                                     vaData(5) = strt
                                     GridWhr.Rows.Add(vaData)
-                                    GridWhr.Item(1, GridWhr.Rows.Count - 1).Style.BackColor = GetStatColor(ReturnStatus(skey))
+                                    GridWhr.Item(1, GridWhr.Rows.Count - 1).Style.BackColor = GetStatColor(ReturnStatus(strt))
 
                                     num = num + 1
                                     skey = GetLineArg(l, num)
@@ -302,15 +302,15 @@ Partial Friend Class frmWhere
                     Next I
 
                     ' Bottom-up pass that fills column 3 with the second field of the BOM line
-                    ' whose first field equals ky. Each row's column-4 value is loaded as a BOM.
+                    ' whose first field equals ky. Each row's column-5 value is loaded as a BOM.
                     ' ky is the value from the row below, reset to WhereKey for the last row or
                     ' when the indent did not shrink.
                     For I = GridWhr.RowCount - 1 To 0 Step -1
-                        Fln = GridWhr.Rows(I).Cells(4).Value.ToString
+                        Fln = GridWhr.Rows(I).Cells(1).Value.ToString
 
                         indent = GetIndents(Fln)
 
-                        Fln = Trim(Fln)
+                        Fln = Trim(GridWhr.Rows(I).Cells(5).Value.ToString)
                         LoadBOMfile(Fln, lstBOM)
                         If I = GridWhr.RowCount - 1 Or indent >= indent2 Then ky = WhereKey
                         For p = 0 To lstBOM.Items.Count - 1
