@@ -284,11 +284,11 @@ Partial Friend Class frmWhere
         ' are.
         If ColQty.Visible Then
             For I = 0 To GridWhr.Rows.Count - 1
-                tempstr = tempstr & GridWhr.Rows.Item(I).Cells.Item(1).Value.ToString & TB & GridWhr.Rows.Item(I).Cells.Item(2).Value.ToString & TB & GridWhr.Rows.Item(I).Cells.Item(3).Value.ToString & TB & GridWhr.Rows.Item(I).Cells.Item(4).Value.ToString & CRLF
+                tempstr = tempstr & Convert.ToString(GridWhr.Rows.Item(I).Cells.Item(1).Value) & TB & Convert.ToString(GridWhr.Rows.Item(I).Cells.Item(2).Value) & TB & Convert.ToString(GridWhr.Rows.Item(I).Cells.Item(3).Value) & TB & Convert.ToString(GridWhr.Rows.Item(I).Cells.Item(4).Value) & CRLF
             Next I
         Else
             For I = 0 To GridWhr.Rows.Count - 1
-                tempstr = tempstr & GridWhr.Rows.Item(I).Cells.Item(1).Value.ToString & TB & GridWhr.Rows.Item(I).Cells.Item(4).Value.ToString & CRLF
+                tempstr = tempstr & Convert.ToString(GridWhr.Rows.Item(I).Cells.Item(1).Value) & TB & Convert.ToString(GridWhr.Rows.Item(I).Cells.Item(4).Value) & CRLF
             Next I
         End If
         ' Removes the last two characters, the line end after the final row.
@@ -322,7 +322,7 @@ Partial Friend Class frmWhere
                 frmNull.lstTemp.Items.Add("Report: Where used in all BOMs")
                 frmNull.lstTemp.Items.Add("-------------------------------------------------------------")
                 frmNull.lstTemp.Items.Add("Part number: " & Text1.Text)
-            ElseIf chkAllBOMs.CheckState = 3 Then
+            ElseIf Check3.CheckState = System.Windows.Forms.CheckState.Checked Then
                 frmNull.lstTemp.Items.Add(CmpnyNm & ", " & VB.Today & ", " & VB.TimeOfDay)
                 frmNull.lstTemp.Items.Add("Report: Where used in all BOMS of all Product Categories")
                 frmNull.lstTemp.Items.Add("-------------------------------------------------------------")
@@ -333,40 +333,40 @@ Partial Friend Class frmWhere
                 frmNull.lstTemp.Items.Add("-------------------------------------------------------------")
                 frmNull.lstTemp.Items.Add("Part number: " & Text1.Text)
             End If
-        ElseIf TabStrip1.SelectedTab.Name = TabPage2.Name Then
-            If chkAllBOMs.CheckState = 5 Then
+        ElseIf TabStrip1.SelectedTab.Name = TabPage3.Name Then
+            If Check5.CheckState = System.Windows.Forms.CheckState.Checked Then
                 frmNull.lstTemp.Items.Add(CmpnyNm & ", " & VB.Today & ", " & VB.TimeOfDay)
                 frmNull.lstTemp.Items.Add("Report: Text used in Part Number More-Info Fields")
                 frmNull.lstTemp.Items.Add("-------------------------------------------------------------")
                 frmNull.lstTemp.Items.Add("Text: " & Text2.Text)
-            ElseIf chkAllBOMs.CheckState = 6 Then
+            ElseIf Check6.CheckState = System.Windows.Forms.CheckState.Checked Then
                 frmNull.lstTemp.Items.Add(CmpnyNm & ", " & VB.Today & ", " & VB.TimeOfDay)
                 frmNull.lstTemp.Items.Add("Report: Text used in Part Number Supplier Info Fields")
                 frmNull.lstTemp.Items.Add("-------------------------------------------------------------")
                 frmNull.lstTemp.Items.Add("Text: " & Text2.Text)
-            ElseIf chkAllBOMs.CheckState = 7 Then
+            ElseIf Check7.CheckState = System.Windows.Forms.CheckState.Checked Then
                 frmNull.lstTemp.Items.Add(CmpnyNm & ", " & VB.Today & ", " & VB.TimeOfDay)
                 frmNull.lstTemp.Items.Add("Report: Text used in Supplier Data Fields")
                 frmNull.lstTemp.Items.Add("-------------------------------------------------------------")
                 frmNull.lstTemp.Items.Add("Text: " & Text2.Text)
             End If
-        ElseIf TabStrip1.SelectedTab.Name = TabPage3.Name Then
-            If chkAllBOMs.CheckState = 8 Then
+        ElseIf TabStrip1.SelectedTab.Name = TabPage2.Name Then
+            If Check8.CheckState = System.Windows.Forms.CheckState.Checked Then
                 frmNull.lstTemp.Items.Add(CmpnyNm & ", " & VB.Today & ", " & VB.TimeOfDay)
                 frmNull.lstTemp.Items.Add("Report: Search all Part Number Statuses")
                 frmNull.lstTemp.Items.Add("-------------------------------------------------------------")
                 frmNull.lstTemp.Items.Add("Status: " & cmbList.Text)
-            ElseIf chkAllBOMs.CheckState = 9 Then
+            ElseIf Check9.CheckState = System.Windows.Forms.CheckState.Checked Then
                 frmNull.lstTemp.Items.Add(CmpnyNm & ", " & VB.Today & ", " & VB.TimeOfDay)
                 frmNull.lstTemp.Items.Add("Report: Search all Part Number Source Codes")
                 frmNull.lstTemp.Items.Add("-------------------------------------------------------------")
                 frmNull.lstTemp.Items.Add("Source Code: " & cmbList.Text)
-            ElseIf chkAllBOMs.CheckState = 10 Then
+            ElseIf Check10.CheckState = System.Windows.Forms.CheckState.Checked Then
                 frmNull.lstTemp.Items.Add(CmpnyNm & ", " & VB.Today & ", " & VB.TimeOfDay)
                 frmNull.lstTemp.Items.Add("Report: Search all Part Number Compliences")
                 frmNull.lstTemp.Items.Add("-------------------------------------------------------------")
                 frmNull.lstTemp.Items.Add("Compliance: " & cmbList.Text)
-            ElseIf chkAllBOMs.CheckState = 11 Then
+            ElseIf Check11.CheckState = System.Windows.Forms.CheckState.Checked Then
                 frmNull.lstTemp.Items.Add(CmpnyNm & ", " & VB.Today & ", " & VB.TimeOfDay)
                 frmNull.lstTemp.Items.Add("Report: Search all Part Number Assignees")
                 frmNull.lstTemp.Items.Add("-------------------------------------------------------------")
@@ -376,12 +376,12 @@ Partial Friend Class frmWhere
         ' Rows are printed with the same column choice as the clipboard copy, joined by ", ".
         If ColQty.Visible Then
             For I = 0 To GridWhr.Rows.Count - 1
-                liststr = GridWhr.Rows.Item(I).Cells.Item(1).Value.ToString & ", " & GridWhr.Rows.Item(I).Cells.Item(2).Value.ToString & ", " & GridWhr.Rows.Item(I).Cells.Item(3).Value.ToString & ", " & GridWhr.Rows.Item(I).Cells.Item(4).Value.ToString
+                liststr = Convert.ToString(GridWhr.Rows.Item(I).Cells.Item(1).Value) & ", " & Convert.ToString(GridWhr.Rows.Item(I).Cells.Item(2).Value) & ", " & Convert.ToString(GridWhr.Rows.Item(I).Cells.Item(3).Value) & ", " & Convert.ToString(GridWhr.Rows.Item(I).Cells.Item(4).Value)
                 frmNull.lstTemp.Items.Add(liststr)
             Next I
         Else
             For I = 0 To GridWhr.Rows.Count - 1
-                liststr = GridWhr.Rows.Item(I).Cells.Item(1).Value.ToString & ", " & GridWhr.Rows.Item(I).Cells.Item(4).Value.ToString
+                liststr = Convert.ToString(GridWhr.Rows.Item(I).Cells.Item(1).Value) & ", " & Convert.ToString(GridWhr.Rows.Item(I).Cells.Item(4).Value)
                 frmNull.lstTemp.Items.Add(liststr)
             Next I
         End If
