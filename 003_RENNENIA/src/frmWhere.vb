@@ -92,6 +92,7 @@ Partial Friend Class frmWhere
             ' line of this BOM. Later matches add only indented child rows.
             boolFirstEntry = True
             ' Each element is one BOM line. Field 1 holds the child part and field 2 the quantity.
+            filenames = New String() {}
             filenames = IO.File.ReadAllLines(file1a)
             For i = 0 To filenames.GetLength(0) - 1
 
