@@ -127,11 +127,11 @@ Partial Friend Class frmMakeEdit
     Private Sub GridBom_CellMouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles GridBom.CellMouseClick
         On Error Resume Next
         If e.RowIndex = -1 Then Exit Sub
-        bomitem = GridBom.Rows(e.RowIndex).Cells(0).Value.ToString
-        bomqty = FormatBOMqty(GridBom.Rows(e.RowIndex).Cells(3).Value.ToString)
-        bomdesc = GridBom.Rows(e.RowIndex).Cells(4).Value.ToString
-        bomrefs = GridBom.Rows(e.RowIndex).Cells(5).Value.ToString
-        bomkey = GridBom.Rows(e.RowIndex).Cells(6).Value.ToString
+        bomitem = Convert.ToString(GridBom.Rows(e.RowIndex).Cells(0).Value)
+        bomqty = FormatBOMqty(Convert.ToString(GridBom.Rows(e.RowIndex).Cells(3).Value))
+        bomdesc = Convert.ToString(GridBom.Rows(e.RowIndex).Cells(4).Value)
+        bomrefs = Convert.ToString(GridBom.Rows(e.RowIndex).Cells(5).Value)
+        bomkey = Convert.ToString(GridBom.Rows(e.RowIndex).Cells(6).Value)
         CurSelKey = bomkey
         CurPart = GetPartAttribs(bomkey)
         firstflag = True
