@@ -70,6 +70,7 @@ Partial Module PDM1
             frmNull.lstExport.Items.Clear()
             tcnt = 1
             array = GetBOMItems(tkey)
+            If array Is Nothing Then array = New String() {}
             For i = 0 To array.Length - 1
                 tstr = array(i)
                 ' Only the text before the first space in the second field is kept.
