@@ -139,7 +139,7 @@ Partial Friend Class frmParts
             For i = 0 To lstPrint.Items.Count - 1
                 ' CSV commas become tabs so all three formats are parsed the same way by
                 ' GetLineArg.
-                impline = ReplaceChars(lstPrint.Items.Item(i).ToString, ",", TB)
+                impline = CsvLineToTabs(lstPrint.Items.Item(i).ToString)
                 VB6.SetItemString(lstPrint, i, impline)
             Next i
         Else

@@ -118,7 +118,7 @@ Partial Friend Class frmParts
                 For RC = 0 To (frmNull.lstFile.Items.Count - 1)
                     ' Commas become tabs so GetLineArg reads CSV, TXT and Excel rows by the same
                     ' field positions.
-                    TextLine = ReplaceChars(frmNull.lstFile.Items(RC).ToString, ",", TB)
+                    TextLine = CsvLineToTabs(frmNull.lstFile.Items(RC).ToString)
                     VB6.SetItemString((frmNull.lstFile), RC, TextLine)
                 Next RC
             Else
