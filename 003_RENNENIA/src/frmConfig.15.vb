@@ -166,7 +166,7 @@ Partial Friend Class frmConfig
             ' The by-reference, chkB9 and chkB10 options need a secondary label, a document
             ' directory and a path together. Here they are rechecked only while editable.
             If txtBButLbl.Text <> "" And cmbBDocDir.Text <> "" And txtBPath.Text <> "" Then
-                chkbyRefB.Enabled = True
+                If cmbBDocDir.Text <> "RPNdir" And cmbBDocDir.Text <> "FPNdir" Then chkbyRefB.Enabled = True
                 chkB9.Enabled = True
                 chkB10.Enabled = True
             Else
@@ -224,7 +224,7 @@ Partial Friend Class frmConfig
             Command4.Enabled = True
             ' Same rule as in txtBButLbl_KeyUp.
             If txtBButLbl.Text <> "" And cmbBDocDir.Text <> "" And txtBPath.Text <> "" Then
-                chkbyRefB.Enabled = True
+                If cmbBDocDir.Text <> "RPNdir" And cmbBDocDir.Text <> "FPNdir" Then chkbyRefB.Enabled = True
                 chkB9.Enabled = True
                 chkB10.Enabled = True
             Else
