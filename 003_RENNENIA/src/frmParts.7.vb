@@ -84,6 +84,7 @@ Partial Friend Class frmParts
                 Exit Sub
             End If
 
+            BOMStrArray = New String() {}
             BOMStrArray = File.ReadAllLines(Bfile)
             frmNull.ProgBar.Value = frmNull.ProgBar.Value + 1
             frmNull.lblBOM.Text = PN
