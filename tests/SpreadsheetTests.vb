@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports RENNENIA
 
 ''' <summary>
-''' Issue 7: the exports and imports that go through CreateObject("excel.application"), run from
+''' The exports and imports that go through CreateObject("excel.application"), run from
 ''' their menu items; the workbooks written are read back through the spreadsheet program.
 ''' </summary>
 Public Class SpreadsheetTests
