@@ -225,7 +225,7 @@ Partial Module PDM1
     Function IsEditingAssignee() As Boolean
         On Error Resume Next ' Set up error trap.
         Dim i As Integer
-        ' Unlike IsAssignee, an empty assignment list allows editing only when IsUserAllowed(2)
+        ' Unlike IsAssignee, an empty assignment list allows editing only when IsUserAllowed(EDIT_DOCS)
         ' also passes and NoAssNoEdit is False.
         IsEditingAssignee = True
         ' IF Eng Mgr, return true
@@ -233,7 +233,7 @@ Partial Module PDM1
         ' IF Administrator, return true
         If IsUserAllowed(ADMINISTER) Then Exit Function
         ' If OK to NOT Assign Engineers AND assignment list is zero length, then Assignee NOT ok
-        If IsUserAllowed(2) And NoAssNoEdit = False And (frmNull.lstAss.Items.Count = 0) Then Exit Function
+        If IsUserAllowed(EDIT_DOCS) And NoAssNoEdit = False And (frmNull.lstAss.Items.Count = 0) Then Exit Function
         'If Current user name is in the assignment list, return true
         For i = 0 To frmNull.lstAss.Items.Count - 1
             If frmNull.lstAss.Items.Item(i).ToString = UserName Then Exit Function

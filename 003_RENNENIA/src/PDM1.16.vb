@@ -446,7 +446,7 @@ Partial Module PDM1
         ' "New rev" is added after sorting so it stays last and becomes the default pick. It needs
         ' permission 8, ADMINISTER or ENG_MGR.
         If tnew And IncludeRev And IsNonRelPN(LoadRevs) Then
-            If IsUserAllowed(8) Or IsUserAllowed(ADMINISTER) Or IsUserAllowed(ENG_MGR) Then tctl.Items.Add("New rev")
+            If IsUserAllowed(EDIT_PARTS) Or IsUserAllowed(ADMINISTER) Or IsUserAllowed(ENG_MGR) Then tctl.Items.Add("New rev")
         End If
 
         ' The list is not empty here because at least one rev was added before the foundpn check

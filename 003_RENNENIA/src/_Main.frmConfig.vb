@@ -479,7 +479,7 @@ Partial Friend Class frmConfig
 		' This runs after the minimum-config check, so for a user without permission 16, tab 8
 		' replaces the configID tab chosen above. Users with that permission get a synthetic left
 		' click at (0,0), so TabStrip1_MouseClick sets up whichever tab is current.
-		If Not IsUserAllowed(16) Then ' only sys admins can edit company settings.
+		If Not IsUserAllowed(ADMINISTER) Then ' only sys admins can edit company settings.
 			TabStrip1.SelectedIndex = 7
 		Else
 			TabStrip1_MouseClick(TabStrip1, New System.Windows.Forms.MouseEventArgs(System.Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))

@@ -283,7 +283,7 @@ Partial Friend Class frmConfig
             Exit Sub
         End If
 
-        If Check1(14).CheckState = 1 And IsUserAllowed(16) = False Then
+        If Check1(14).CheckState = 1 And IsUserAllowed(ADMINISTER) = False Then
             MsgBox("Can't copy user with Administrative rights.")
             Exit Sub
         End If
@@ -316,7 +316,7 @@ Partial Friend Class frmConfig
             Exit Sub
         End If
         If Check1(14).CheckState = 1 Then
-            If IsUserAllowed(16) = False Then
+            If IsUserAllowed(ADMINISTER) = False Then
                 MsgBox("Can't delete administrative user.")
                 Exit Sub
             End If

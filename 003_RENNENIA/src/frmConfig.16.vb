@@ -113,7 +113,7 @@ Partial Friend Class frmConfig
 		cfgcurframe = TabStrip1.SelectedIndex + 1
 		' Users without right 16 may open only tabs 8, 11 and 12. Any other tab sends them back to
 		' tab 8.
-		If Not IsUserAllowed(16) Then
+		If Not IsUserAllowed(ADMINISTER) Then
 			If TabStrip1.SelectedTab.Name <> TabPage8.Name And TabStrip1.SelectedTab.Name <> TabPage11.Name And TabStrip1.SelectedTab.Name <> TabPage12.Name Then
 				TabStrip1.SelectedTab = TabPage8
 				Exit Sub

@@ -12,7 +12,7 @@ Partial Friend Class frmConfig
         checkmincfgs = False
         ' NetworkDrive is joined with no separator added, so it must end with a backslash.
         If Not (System.IO.File.Exists(NetworkDrive & "CONFIG\PN.CFG")) Then
-            If IsUserAllowed(16) Then
+            If IsUserAllowed(ADMINISTER) Then
                 configmsg = "Create configuration for part numbers..."
                 ' The caller uses configID and configmsg to pick which setup to open. The IDs do
                 ' not follow the order of the checks.
@@ -29,7 +29,7 @@ Partial Friend Class frmConfig
         ' result from fdir means none) and CAT.CFG. Or evaluates both sides.
         If fdir(NetworkDrive & "CONFIG\Categories\*.TXT") = "" _
         Or Not (System.IO.File.Exists(NetworkDrive & "CONFIG\CAT.CFG")) Then
-            If IsUserAllowed(16) Then
+            If IsUserAllowed(ADMINISTER) Then
                 configmsg = "Create at least one product category..."
                 configID = 11
                 Exit Function
@@ -39,7 +39,7 @@ Partial Friend Class frmConfig
             End If
         End If
         If Not (System.IO.File.Exists(NetworkDrive & "CONFIG\DOCS.CFG")) Then
-            If IsUserAllowed(16) Then
+            If IsUserAllowed(ADMINISTER) Then
                 configmsg = "Create configuration for documents..."
                 configID = 1
                 Exit Function
@@ -49,7 +49,7 @@ Partial Friend Class frmConfig
             End If
         End If
         If Not (System.IO.File.Exists(NetworkDrive & "CONFIG\ORG.CFG")) Then
-            If IsUserAllowed(16) Then
+            If IsUserAllowed(ADMINISTER) Then
                 configmsg = "Create configuration for organization..."
                 configID = 5
                 Exit Function
@@ -59,7 +59,7 @@ Partial Friend Class frmConfig
             End If
         End If
         If Not (System.IO.File.Exists(NetworkDrive & "CONFIG\ECOS.CFG")) Then
-            If IsUserAllowed(16) Then
+            If IsUserAllowed(ADMINISTER) Then
                 ' The ECO name comes from CmpnyECOname, and an "s" is appended to make it plural.
                 configmsg = "Create configuration for " & CmpnyECOname & "s..."
                 configID = 9

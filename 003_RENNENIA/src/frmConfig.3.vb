@@ -192,8 +192,8 @@ Partial Friend Class frmConfig
         ElseIf Index = 13 Then
         ElseIf Index = 14 Then
             Check1(16).CheckState = 0
-            ' Box 14 stays checked only while IsUserAllowed(16) is true.
-            If IsUserAllowed(16) Then
+            ' Box 14 stays checked only while IsUserAllowed(ADMINISTER) is true.
+            If IsUserAllowed(ADMINISTER) Then
                 Me.cmdUserApply.Enabled = True
             Else
                 Me.cmdUserApply.Enabled = False

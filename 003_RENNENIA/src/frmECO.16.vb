@@ -88,7 +88,7 @@ Partial Friend Class frmECO
         Else
             If UserName = lblOpenBy.Text Then isOpener = True
         End If
-        If IsUserAllowed(4096) Or IsUserAllowed(16) Or isOpener Then
+        If IsUserAllowed(ENG_MGR) Or IsUserAllowed(ADMINISTER) Or isOpener Then
             'If topeco or Root eco and approvals active eco
             If (ECOType = 1 And topeco(RootECO)) Or (ECOType = 2) Then
                 mnuUndo.Enabled = True

@@ -18,10 +18,10 @@ Partial Friend Class frmECO
         CEOapp = False
         ' Permission 16 lets the user approve for any group. The group-specific bit is checked
         ' below.
-        If PDM1.IsUserAllowed(16) Then CEOapp = True
+        If PDM1.IsUserAllowed(ADMINISTER) Then CEOapp = True
         Dim isadmin As Boolean
         isadmin = False
-        If PDM1.IsUserAllowed(4096) Then isadmin = True
+        If PDM1.IsUserAllowed(ENG_MGR) Then isadmin = True
 
         Dim Loudmouth As Boolean
         Loudmouth = False
@@ -33,19 +33,19 @@ Partial Friend Class frmECO
         Select Case ApproveCode
             Case "M"
                 PDM1.CurrentAprGrp = optAprvl1.Text
-                If PDM1.IsUserAllowed(256) Then Loudmouth = True
+                If PDM1.IsUserAllowed(ECO1_SIGNOFF) Then Loudmouth = True
             Case "F"
                 PDM1.CurrentAprGrp = optAprvl2.Text
-                If PDM1.IsUserAllowed(512) Then Loudmouth = True
+                If PDM1.IsUserAllowed(ECO2_SIGNOFF) Then Loudmouth = True
             Case "P"
                 PDM1.CurrentAprGrp = optAprvl3.Text
-                If PDM1.IsUserAllowed(1024) Then Loudmouth = True
+                If PDM1.IsUserAllowed(ECO3_SIGNOFF) Then Loudmouth = True
             Case "Q"
                 PDM1.CurrentAprGrp = optAprvl4.Text
-                If PDM1.IsUserAllowed(2048) Then Loudmouth = True
+                If PDM1.IsUserAllowed(ECO4_SIGNOFF) Then Loudmouth = True
             Case "T"
                 PDM1.CurrentAprGrp = optAprvl5.Text
-                If PDM1.IsUserAllowed(4096) Then Loudmouth = True
+                If PDM1.IsUserAllowed(ENG_MGR) Then Loudmouth = True
             Case Else
                 PDM1.CurrentAprGrp = ""
         End Select
@@ -102,7 +102,7 @@ Partial Friend Class frmECO
         ' A closed order takes no sign-offs. Users with permission 2 can still open the response
         ' form.
         If Not ECOOpen Then
-            If PDM1.IsUserAllowed(2) And updimgcmd Then
+            If PDM1.IsUserAllowed(EDIT_DOCS) And updimgcmd Then
                 frmECOresp.Show()
             ElseIf bcolor = RGB(0, 128, 0) Then
                 MsgBox(PDM1.currentapprover & " has Approved " & PDM1.CmpnyECOname & " for '" & PDM1.CurrentAprGrp & "' group.")

@@ -307,7 +307,7 @@ Partial Friend Class frmECO
 
         ' Editing is allowed for users with permission &H1000 or &H10, or whose name appears in
         ' lblOpenBy.
-        If IsUserAllowed(&H1000S) = True Or IsUserAllowed(&H10S) = True Or InStr(lblOpenBy.Text, UserName) <> 0 Then
+        If IsUserAllowed(ENG_MGR) = True Or IsUserAllowed(ADMINISTER) = True Or InStr(lblOpenBy.Text, UserName) <> 0 Then
             lblImpDate.Visible = False
             txtImpDate.Text = lblImpDate.Text
             txtImpDate.Visible = True
@@ -331,7 +331,7 @@ Partial Friend Class frmECO
         End If
 
         ' This uses the same permission rule as the date editor.
-        If IsUserAllowed(&H1000S) = True Or IsUserAllowed(&H10S) = True Or InStr(lblOpenBy.Text, UserName) <> 0 Then
+        If IsUserAllowed(ENG_MGR) = True Or IsUserAllowed(ADMINISTER) = True Or InStr(lblOpenBy.Text, UserName) <> 0 Then
             lblImpRef.Visible = False
             txtImpRef.Text = lblImpRef.Text
             txtImpRef.Visible = True

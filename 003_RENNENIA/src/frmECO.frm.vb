@@ -84,7 +84,7 @@ Partial Friend Class frmECO
         Dim i As Integer
         ' Refused when the ECO is closed, or when the user's name is not in lblOpenBy and neither
         ' permission flag 4096 nor 16 is granted.
-        If Not ECOOpen Or (InStr(lblOpenBy.Text, PDM1.UserName) = 0 And (Not PDM1.IsUserAllowed(4096)) And (Not PDM1.IsUserAllowed(16))) Then
+        If Not ECOOpen Or (InStr(lblOpenBy.Text, PDM1.UserName) = 0 And (Not PDM1.IsUserAllowed(ENG_MGR)) And (Not PDM1.IsUserAllowed(ADMINISTER))) Then
             ' Puts back the state captured on MouseDown, so a refused click leaves the sign-off
             ' unchanged.
             chkDone.Checked = DoneStat

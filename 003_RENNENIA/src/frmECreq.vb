@@ -416,7 +416,7 @@ Friend Class frmECreq
                     lblDesc.Text = GetLineArg(currentECR, 2)
 
                     ' Check if the right person is allowed to make an entry and enable the response part of the form
-                    If IsUserAllowed(16) Or IsUserAllowed(4096) Then
+                    If IsUserAllowed(ADMINISTER) Or IsUserAllowed(ENG_MGR) Then
                         txtRes.ReadOnly = False
                         txtResBy.ReadOnly = False
                         txtResDate.ReadOnly = False
@@ -857,7 +857,7 @@ Friend Class frmECreq
     ''' </summary>
     Private Sub txtRes_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtRes.TextChanged
         On Error Resume Next
-        If IsUserAllowed(16) Or IsUserAllowed(4096) Then
+        If IsUserAllowed(ADMINISTER) Or IsUserAllowed(ENG_MGR) Then
             cmdSubmit.Visible = True
             cmdNotify.Visible = True
             ' The caption names the requester who will be notified.
@@ -883,7 +883,7 @@ Friend Class frmECreq
 
     Private Sub txtResBy_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtResBy.TextChanged
         On Error Resume Next
-        If IsUserAllowed(16) Or IsUserAllowed(4096) Then
+        If IsUserAllowed(ADMINISTER) Or IsUserAllowed(ENG_MGR) Then
             cmdSubmit.Visible = True
             cmdNotify.Visible = True
             cmdNotify.Text = "Notify '" & txtUser.Text & "' and Submit"
@@ -903,7 +903,7 @@ Friend Class frmECreq
 
     Private Sub txtResDate_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtResDate.TextChanged
         On Error Resume Next
-        If IsUserAllowed(16) Or IsUserAllowed(4096) Then
+        If IsUserAllowed(ADMINISTER) Or IsUserAllowed(ENG_MGR) Then
             cmdSubmit.Visible = True
             cmdNotify.Visible = True
             cmdNotify.Text = "Notify '" & txtUser.Text & "' and Submit"
@@ -922,7 +922,7 @@ Friend Class frmECreq
 
     Private Sub txtResDept_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtResDept.TextChanged
         On Error Resume Next
-        If IsUserAllowed(16) Or IsUserAllowed(4096) Then
+        If IsUserAllowed(ADMINISTER) Or IsUserAllowed(ENG_MGR) Then
             cmdSubmit.Visible = True
             cmdNotify.Visible = True
             cmdNotify.Text = "Notify '" & txtUser.Text & "' and Submit"
@@ -933,7 +933,7 @@ Friend Class frmECreq
 
     Private Sub txtResTime_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtResTime.TextChanged
         On Error Resume Next
-        If IsUserAllowed(16) Or IsUserAllowed(4096) Then
+        If IsUserAllowed(ADMINISTER) Or IsUserAllowed(ENG_MGR) Then
             cmdSubmit.Visible = True
             cmdNotify.Visible = True
             cmdNotify.Text = "Notify '" & txtUser.Text & "' and Submit"
@@ -985,7 +985,7 @@ Friend Class frmECreq
         tspec = tspec & TB & GridECR.Rows(e.RowIndex).Cells(3).Value.ToString
         loadrequest(tspec)
 
-        If IsUserAllowed(16) Or IsUserAllowed(4096) Then
+        If IsUserAllowed(ADMINISTER) Or IsUserAllowed(ENG_MGR) Then
             txtResBy.ReadOnly = False
             txtResDept.ReadOnly = False
             txtResDate.ReadOnly = False

@@ -27,7 +27,7 @@ Friend Class frmLogin
                 UserDept = GetLineArg(UserCredentials, 5)
                 UserEmail = GetLineArg(UserCredentials, 6)
 				
-				If passdebug And IsUserAllowed(&H10) Then '16
+				If passdebug And IsUserAllowed(ADMINISTER) Then '16
 					debugmode = True
 				End If
                 Exit Sub
@@ -209,7 +209,7 @@ Friend Class frmLogin
         End If
         CheckComputer()
         If txtUser.Text <> "" Then
-            If PDM1.IsUserAllowed(16) Or PDM1.IsUserAllowed(4096) Then
+            If PDM1.IsUserAllowed(ADMINISTER) Or PDM1.IsUserAllowed(ENG_MGR) Then
                 FileCopy(PDM1.NetworkDrive & "CONFIG\REG.CFG", PDM1.LocalDrive & "register.txt")
                 temp = "notepad.exe """ & PDM1.LocalDrive & "register.txt"""
                 Shell(temp, AppWinStyle.NormalFocus)

@@ -139,7 +139,7 @@ AddKeyErr:
                 mnuLoad.Image = ImageList1.Images(2)
                 ' The destination button is disabled when the part already has a BOM. It is also
                 ' disabled when the part is revised and released and the user lacks permission 16.
-                If ffbomex Or (IsRevdPN(CurSelKey) And (IsRelPN(CurSelKey)) And (Not IsUserAllowed(16))) Then
+                If ffbomex Or (IsRevdPN(CurSelKey) And (IsRelPN(CurSelKey)) And (Not IsUserAllowed(ADMINISTER))) Then
                     Toolbar1.Items(1).Enabled = False
                     mnuLoad.Enabled = False
                 Else
@@ -164,7 +164,7 @@ AddKeyErr:
                         mnuLoad.Text = "Create New BOM"
                         mnuLoad.Image = ImageList1.Images(2)
                         ' only allow BOM creation if have add privs
-                        If Not IsUserAllowed(16) And Not IsUserAllowed(4) And Not IsUserAllowed(4096) Then
+                        If Not IsUserAllowed(ADMINISTER) And Not IsUserAllowed(EDIT_BOMS) And Not IsUserAllowed(ENG_MGR) Then
                             Toolbar1.Items(1).Enabled = False
                             mnuLoad.Enabled = False
                         End If

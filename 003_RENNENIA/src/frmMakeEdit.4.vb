@@ -34,11 +34,11 @@ Partial Friend Class frmMakeEdit
         ElseIf IsRelPN(OpenBOMKey) Then
             ' Right 16 alone grants editing. Right 4096 grants it only when no BOM exists yet for
             ' this key.
-            If (Not BOMexists(OpenBOMKey) And IsUserAllowed(4096)) Or IsUserAllowed(16) Then
+            If (Not BOMexists(OpenBOMKey) And IsUserAllowed(ENG_MGR)) Or IsUserAllowed(ADMINISTER) Then
                 iseditor = True
             Else
                 ' Otherwise editing needs right 4, assignee status and an open ECO, all three.
-                If IsUserAllowed(4) And IsAssignee() And opeco Then
+                If IsUserAllowed(EDIT_BOMS) And IsAssignee() And opeco Then
                     ' Compares the argument as passed, before the TB trimming above.
                     If bomtoload = newkey Then
                         If Not ECOWorkDone(newkey) Then
@@ -81,7 +81,7 @@ Partial Friend Class frmMakeEdit
         Else 'unreleased P/N
             ' For an unreleased P/N, the rights checked here grant editing of either key.
             ' Switching to newkey keeps edit mode.
-            If (IsUserAllowed(4) And IsAssignee()) Or IsUserAllowed(4096) Or IsUserAllowed(16) Then
+            If (IsUserAllowed(EDIT_BOMS) And IsAssignee()) Or IsUserAllowed(ENG_MGR) Or IsUserAllowed(ADMINISTER) Then
                 iseditor = True
                 If opeco And bomtoload = oldkey And BOMexists(newkey) Then
                     Dim testtwostr As MsgBoxResult
@@ -183,7 +183,7 @@ Partial Friend Class frmMakeEdit
         End If
 
         'Added 5-07-07 for export
-        If AllowAllBOMExports Or IsUserAllowed(16) Or IsUserAllowed(4) Then
+        If AllowAllBOMExports Or IsUserAllowed(ADMINISTER) Or IsUserAllowed(EDIT_BOMS) Then
             mnuEXPCurrentBOM.Enabled = True
             mnuExpIndent.Enabled = True
             mnuMultLvl.Enabled = True

@@ -88,7 +88,7 @@ Partial Friend Class frmMakeEdit
             If opeco = True Then
                 GoTo y101
             End If
-            If IsUserAllowed(4096) Or IsUserAllowed(16) Then
+            If IsUserAllowed(ENG_MGR) Or IsUserAllowed(ADMINISTER) Then
                 ' 4 + 256 is Yes/No with the second button as default, so Enter answers No.
                 i = MsgBox("Released BOM.  Confirm Edit...", 4 + 256)
                 If i = MsgBoxResult.No Then Exit Sub
@@ -222,7 +222,7 @@ y101:   If firstflag = False Then
         If cmdLoadBOM.Text = "Destination BOM" Then 'if field says "destination BOM"
             ' A copy destination is refused when it already has a BOM, or when it is revised and
             ' released and the user lacks permission 16.
-            If cancelflag Or (IsRevdPN(CurSelKey) And IsRelPN(CurSelKey) And (IsUserAllowed(16) = False)) Then
+            If cancelflag Or (IsRevdPN(CurSelKey) And IsRelPN(CurSelKey) And (IsUserAllowed(ADMINISTER) = False)) Then
                 Toolbar1.Items.Item(1).Enabled = False : mnuLoad.Enabled = False
             Else 'no BOM exists for this revision; enable the "Copy" command
                 Toolbar1.Items.Item(1).Enabled = True : mnuLoad.Enabled = True
@@ -241,7 +241,7 @@ y101:   If firstflag = False Then
                     mnuLoad.Text = "Create New BOM"
                     mnuLoad.Image = ImageList1.Images.Item(2)
                     ' Creating a new BOM requires permission 16, 4 or 4096.
-                    If IsUserAllowed(16) = False And IsUserAllowed(4) = False And IsUserAllowed(4096) = False Then
+                    If IsUserAllowed(ADMINISTER) = False And IsUserAllowed(EDIT_BOMS) = False And IsUserAllowed(ENG_MGR) = False Then
                         Toolbar1.Items.Item(1).Enabled = False : mnuLoad.Enabled = False 'disable "make new BOM"
                     End If
                 End If
@@ -289,7 +289,7 @@ y101:   If firstflag = False Then
         If opeco = False And ECOType = 0 Then
             If IsRevdPN(OpenBOMKey) Then
                 If IsRelPN(OpenBOMKey) Then
-                    If IsUserAllowed(4096) Or IsUserAllowed(16) Then
+                    If IsUserAllowed(ENG_MGR) Or IsUserAllowed(ADMINISTER) Then
                         i = MsgBox("Released BOM.  Confirm Edit...", 4 + 256)
                         If i = MsgBoxResult.No Then Exit Sub
                     Else
@@ -367,7 +367,7 @@ y101:   If firstflag = False Then
         If opeco = False And ECOType = 0 Then
             If IsRevdPN(OpenBOMKey) Then
                 If IsRelPN(OpenBOMKey) Then
-                    If IsUserAllowed(4096) Or IsUserAllowed(16) Then
+                    If IsUserAllowed(ENG_MGR) Or IsUserAllowed(ADMINISTER) Then
                         i = MsgBox("Released BOM.  Confirm Edit...", 4 + 256)
                         If i = MsgBoxResult.No Then Exit Sub
                     Else

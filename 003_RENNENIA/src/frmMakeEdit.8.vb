@@ -67,7 +67,7 @@ Partial Friend Class frmMakeEdit
 
         ' The supply menus and their separators are hidden if supply is excluded or the user lacks
         ' that permission bit.
-        If IncludeSupply = False Or IsUserAllowed(8) = False Then
+        If IncludeSupply = False Or IsUserAllowed(EDIT_PARTS) = False Then
 
             mnuAprMfg.Visible = False
             mnuSource.Visible = False
@@ -108,7 +108,7 @@ Partial Friend Class frmMakeEdit
         mnuExpAll.Enabled = False
         mnuImportBOMs.Enabled = False
         MnuExpAllBOMsTDF.Enabled = False
-        If IsUserAllowed(16) = True Or IsUserAllowed(4) = True Then
+        If IsUserAllowed(ADMINISTER) = True Or IsUserAllowed(EDIT_BOMS) = True Then
             mnuEXPCurrentBOM.Enabled = True
             mnuMultiPicklist.Enabled = True
             mnuSinglePicklist.Enabled = True
@@ -133,7 +133,7 @@ Partial Friend Class frmMakeEdit
 
         ' VB's And and Or do not short-circuit, so all three permission checks run even when
         ' IncludeSupply is False.
-        If IncludeSupply And (IsUserAllowed(16) Or IsUserAllowed(4096) Or IsUserAllowed(65536)) Then mnuCost.Enabled = True _
+        If IncludeSupply And (IsUserAllowed(ADMINISTER) Or IsUserAllowed(ENG_MGR) Or IsUserAllowed(EDIT_SUPPLY)) Then mnuCost.Enabled = True _
             Else mnuCost.Enabled = False
 
         ' This case-insensitive name match runs after the permission block, so it overrides any

@@ -116,7 +116,7 @@ Friend Class frmMyECOs
         testforeco(sPN)
         ' Reset first so that view-only is the default unless the user answers Yes.
         ECOeditMode = False
-        If opeco And (IsAssignee() Or IsUserAllowed(16) Or IsUserAllowed(4096)) Then
+        If opeco And (IsAssignee() Or IsUserAllowed(ADMINISTER) Or IsUserAllowed(ENG_MGR)) Then
             ans = MsgBox("Open in 'EDIT MODE'?  (NO for 'VIEW ONLY').", MsgBoxStyle.YesNo)
 
             If ans = MsgBoxResult.Yes Then

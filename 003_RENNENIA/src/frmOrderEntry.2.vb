@@ -11,7 +11,7 @@ Partial Friend Class frmOrderEntry
         Dim iTotal As Integer
         Dim iStart, iEnd As Integer
 
-        If IsUserAllowed(1) = False Then
+        If IsUserAllowed(ORDER_ENTRY) = False Then
             Exit Sub
         End If
         iTotal = 0
@@ -47,7 +47,7 @@ Partial Friend Class frmOrderEntry
                 End If
             Next j
         Next i
-        If IsUserAllowed(1) = True And mnuHistory.Checked = False Then
+        If IsUserAllowed(ORDER_ENTRY) = True And mnuHistory.Checked = False Then
             mnuClose.Enabled = True
         End If
     End Sub
@@ -248,7 +248,7 @@ Partial Friend Class frmOrderEntry
         If OrderToLoad <> "" Then
             LoadOrder()
         Else
-            If IsUserAllowed(1) = True Then
+            If IsUserAllowed(ORDER_ENTRY) = True Then
                 mnuNew.Enabled = True
                 mnuNew_Click(mnuNew, New System.EventArgs())
             End If
@@ -312,7 +312,7 @@ Partial Friend Class frmOrderEntry
             mnuSave.Enabled = False
             mnuClose.Enabled = False
         Else
-            If IsUserAllowed(1) = True Then
+            If IsUserAllowed(ORDER_ENTRY) = True Then
                 mnuSave.Enabled = True
                 mnuDelete.Enabled = True
             End If

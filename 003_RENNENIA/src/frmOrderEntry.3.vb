@@ -119,7 +119,7 @@ Partial Friend Class frmOrderEntry
 		cmdShip.Visible = True
 		Label26.Visible = True
 		For j = 0 To 11
-			If IsUserAllowed(1) Then
+			If IsUserAllowed(ORDER_ENTRY) Then
 				' lstDetails holds 12 entries per item, so field j of item n sits at n * 12 + j.
 				' For example, item 2's unit price (field 10) is entry 34.
 				lstItem.Items.Add(lstDetails.Items.Item(lstViewAllItems.SelectedIndex * 12 + j))
@@ -179,7 +179,7 @@ Partial Friend Class frmOrderEntry
 			End If
 		End If
 		
-		If IsUserAllowed(1) = True Then cmdRemoveItem.Visible = True
+		If IsUserAllowed(ORDER_ENTRY) = True Then cmdRemoveItem.Visible = True
 		cmdNewItem.Visible = False
 		Item = lstViewAllItems.SelectedIndex
 		
@@ -296,7 +296,7 @@ Partial Friend Class frmOrderEntry
 		
 		On Error Resume Next
 		' The save prompt is shown only to users with permission 1 who have an unsaved order.
-		If OrderSaved = False And IsUserAllowed(1) = True Then
+		If OrderSaved = False And IsUserAllowed(ORDER_ENTRY) = True Then
 			Select Case MsgBox("Save Order ?", CShort(MsgBoxStyle.Exclamation) + MsgBoxStyle.YesNo)
 				Case MsgBoxResult.Yes
 					mnuSave_Click(mnuSave, New System.EventArgs())
@@ -329,7 +329,7 @@ Partial Friend Class frmOrderEntry
 		Else
 			Me.Text = TitleText & " - " & "Order Entry"
 			mnuHistory.Checked = False
-			If IsUserAllowed(1) Then
+			If IsUserAllowed(ORDER_ENTRY) Then
 				mnuSave.Enabled = True
 				mnuNew.Enabled = True
 			End If
@@ -343,7 +343,7 @@ Partial Friend Class frmOrderEntry
 		
 		Dim j As Short
 		On Error Resume Next
-		If IsUserAllowed(1) Then
+		If IsUserAllowed(ORDER_ENTRY) Then
 			mnuSave.Enabled = True
 		End If
 		mnuClose.Enabled = False

@@ -387,9 +387,9 @@ Partial Friend Class frmPDM
 		If cmdBacklog.CheckState = System.Windows.Forms.CheckState.Checked Then
 			cmdBacklog.CheckState = System.Windows.Forms.CheckState.Unchecked
 		Else
-			' The report opens only when IsUserAllowed(32) returns True. Otherwise this handler
+			' The report opens only when IsUserAllowed(VIEW_BACKLOG) returns True. Otherwise this handler
 			' does nothing more.
-			If IsUserAllowed(32) Then
+			If IsUserAllowed(VIEW_BACKLOG) Then
 				FlattenButton(cmdBacklog)
 				System.Diagnostics.Process.Start("IExplore.exe", "http://reports.example/Reports/Pages/Report.aspx?ItemPath=%2fCompany+Reports%2fBacklog1")
 			End If
@@ -411,7 +411,7 @@ Partial Friend Class frmPDM
 			RegSetValueNum("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "CurrentLevel", level)
 			' The registry values above are written before this permission check, so they change
 			' even for a user who is then refused.
-			If IsUserAllowed(1) Then
+			If IsUserAllowed(ORDER_ENTRY) Then
 				ConfigFile = ""
 				' The configuration tool starts only when PRODCONFIG_VIEW is set and a matching
 				' file exists. When the file is missing, nothing is shown and order entry still
@@ -441,7 +441,7 @@ Partial Friend Class frmPDM
 		Else
 			' VB's Or evaluates both operands, so IsUserAllowed runs for 16 and for 4096 whatever
 			' the first call returns.
-			If IsUserAllowed(16) Or IsUserAllowed(4096) Then
+			If IsUserAllowed(ADMINISTER) Or IsUserAllowed(ENG_MGR) Then
 				System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 				
 				System.Windows.Forms.Application.DoEvents()
@@ -627,7 +627,7 @@ Partial Friend Class frmPDM
 			System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 			' The wait cursor is set before the permission check, so it is set even for a refused
 			' user.
-			If IsUserAllowed(65536) Or IsUserAllowed(16) Then
+			If IsUserAllowed(EDIT_SUPPLY) Or IsUserAllowed(ADMINISTER) Then
 				FlattenButton(cmdSupply)
 				cmdSupply.BackColor = System.Drawing.ColorTranslator.FromOle(&HA8FFE2)
 				

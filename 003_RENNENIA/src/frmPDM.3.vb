@@ -141,7 +141,7 @@ Partial Friend Class frmPDM
 			cmdGuide.Visible = False
 			cmdGuide.Tag = 0
 		End If
-		If IncludeSupply = True And (IsUserAllowed(65536) = True Or IsUserAllowed(lmsDBguide) = True) Then
+		If IncludeSupply = True And (IsUserAllowed(EDIT_SUPPLY) = True Or IsUserAllowed(lmsDBguide) = True) Then
 			buttoncount = buttoncount + 1
 			cmdSupply.Visible = True
 			cmdSupply.Tag = 1
@@ -149,7 +149,7 @@ Partial Friend Class frmPDM
 			cmdSupply.Visible = False
 			cmdSupply.Tag = 0
 		End If
-		If (IsUserAllowed(8) = True) Or (IsUserAllowed(lmsDBguide) = True) Or (IsUserAllowed(lmsKBguide) = True) Or AllowAllPMgr = True Then
+		If (IsUserAllowed(EDIT_PARTS) = True) Or (IsUserAllowed(lmsDBguide) = True) Or (IsUserAllowed(lmsKBguide) = True) Or AllowAllPMgr = True Then
 			buttoncount = buttoncount + 1
 			cmdParts.Visible = True
 			cmdParts.Tag = 1
@@ -157,7 +157,7 @@ Partial Friend Class frmPDM
 			cmdParts.Visible = False
 			cmdParts.Tag = 0
 		End If
-		If (IsUserAllowed(4) = True) Or (IsUserAllowed(lmsDBguide) = True) Or (IsUserAllowed(lmsKBguide) = True) Or AllowAllBMgr = True Then
+		If (IsUserAllowed(EDIT_BOMS) = True) Or (IsUserAllowed(lmsDBguide) = True) Or (IsUserAllowed(lmsKBguide) = True) Or AllowAllBMgr = True Then
 			buttoncount = buttoncount + 1
 			cmdBOMs.Visible = True
 			cmdBOMs.Tag = 1
@@ -213,7 +213,7 @@ Partial Friend Class frmPDM
 			cmdService.Visible = False
 			cmdService.Tag = 0
 		End If
-		If IncludeQuikSpec = True And (IsUserAllowed(2) = True Or IsUserAllowed(lmsDBguide) = True Or IsUserAllowed(lmsKBguide) = True Or IsUserAllowed(lmsSales) = True Or IsUserAllowed(1) = True) Then
+		If IncludeQuikSpec = True And (IsUserAllowed(EDIT_DOCS) = True Or IsUserAllowed(lmsDBguide) = True Or IsUserAllowed(lmsKBguide) = True Or IsUserAllowed(lmsSales) = True Or IsUserAllowed(ORDER_ENTRY) = True) Then
 			buttoncount = buttoncount + 1
 			cmdQuikSpec.Visible = True
 			cmdQuikSpec.Tag = 1

@@ -146,13 +146,13 @@ Partial Friend Class frmPDM
         ' mark. Only then is the watch file rewritten.
         If emailsent = True Then WriteNotifFile(UserName, lstWatch, False)
         'ensure that each file is not already in the Gridview before adding.
-        If IsUserAllowed(256) = True Then recentcount = AddNotifFileLines("ECO1NOTFILE", recentcount)
-        If IsUserAllowed(512) = True Then recentcount = AddNotifFileLines("ECO2NOTFILE", recentcount)
-        If IsUserAllowed(1024) = True Then recentcount = AddNotifFileLines("ECO3NOTFILE", recentcount)
-        If IsUserAllowed(2048) = True Then recentcount = AddNotifFileLines("ECO4NOTFILE", recentcount)
-        If IsUserAllowed(4096) = True Then recentcount = AddNotifFileLines("ENGMGR", recentcount)
-        If IsUserAllowed(8192) = True Then recentcount = AddNotifFileLines("ENGS", recentcount)
-        If IsUserAllowed(16384) = True Then recentcount = AddNotifFileLines("INVOICE", recentcount)
+        If IsUserAllowed(ECO1_SIGNOFF) = True Then recentcount = AddNotifFileLines("ECO1NOTFILE", recentcount)
+        If IsUserAllowed(ECO2_SIGNOFF) = True Then recentcount = AddNotifFileLines("ECO2NOTFILE", recentcount)
+        If IsUserAllowed(ECO3_SIGNOFF) = True Then recentcount = AddNotifFileLines("ECO3NOTFILE", recentcount)
+        If IsUserAllowed(ECO4_SIGNOFF) = True Then recentcount = AddNotifFileLines("ECO4NOTFILE", recentcount)
+        If IsUserAllowed(ENG_MGR) = True Then recentcount = AddNotifFileLines("ENGMGR", recentcount)
+        If IsUserAllowed(EDIT_ECOS) = True Then recentcount = AddNotifFileLines("ENGS", recentcount)
+        If IsUserAllowed(RMA_INVOICES) = True Then recentcount = AddNotifFileLines("INVOICE", recentcount)
         ' Drops rows left over from a longer previous list, so the grid holds exactly the rows
         ' filled this tick.
         While GridNotif.Rows.Count > recentcount

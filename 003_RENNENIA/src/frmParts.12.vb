@@ -330,7 +330,7 @@ Partial Friend Class frmParts
 		Dim strOld As String = ""
 
 		' Needs at least one of permissions 8, 16 or 4096.
-		If Not IsUserAllowed(8) And Not IsUserAllowed(16) And Not IsUserAllowed(4096) Then Exit Sub
+		If Not IsUserAllowed(EDIT_PARTS) And Not IsUserAllowed(ADMINISTER) And Not IsUserAllowed(ENG_MGR) Then Exit Sub
 
 		strDest = NetworkDrive & "parts\Datasheets\" & ConverToDocPN(CurrentPartKey)
 		' The wildcard finds an existing datasheet whatever its extension; the result is a bare

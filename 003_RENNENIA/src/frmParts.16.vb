@@ -192,7 +192,7 @@ Partial Friend Class frmParts
 		cmdChange.Text = "Edit P/N Suppliers"
 		' Without any of these rights, cmdChange and cmdAllSup keep whatever enabled state they
 		' had.
-		If IsUserAllowed(65536) Or IsUserAllowed(8) Or IsUserAllowed(16) Or IsUserAllowed(4096) Then
+		If IsUserAllowed(EDIT_SUPPLY) Or IsUserAllowed(EDIT_PARTS) Or IsUserAllowed(ADMINISTER) Or IsUserAllowed(ENG_MGR) Then
 			cmdChange.Enabled = True
 			cmdAllSup.Enabled = True
 		End If

@@ -373,7 +373,7 @@ Partial Friend Class frmParts
                     ' A valid, long-enough number, typed by a user holding one of these three
                     ' rights, presets the fields for a new part. The defaults are DefaultStatus,
                     ' BUY, EA and the beginning revision.
-                    If IsPN(CompletePN(txtPN.Text, cmbRevs.Text)) And Len(CompletePN(txtPN.Text, cmbRevs.Text)) >= minpnlen And (IsUserAllowed(8) Or IsUserAllowed(16) Or IsUserAllowed(4096)) Then
+                    If IsPN(CompletePN(txtPN.Text, cmbRevs.Text)) And Len(CompletePN(txtPN.Text, cmbRevs.Text)) >= minpnlen And (IsUserAllowed(EDIT_PARTS) Or IsUserAllowed(ADMINISTER) Or IsUserAllowed(ENG_MGR)) Then
 
                         cmbStat.Text = DefaultStatus
                         cmbStat.BackColor = GetStatColor(DefaultStatus)
@@ -630,7 +630,7 @@ Partial Friend Class frmParts
                 
             End If
 
-            If IsUserAllowed(8) Or IsUserAllowed(16) Or IsUserAllowed(4096) Then
+            If IsUserAllowed(EDIT_PARTS) Or IsUserAllowed(ADMINISTER) Or IsUserAllowed(ENG_MGR) Then
                 mnuEditGuide.Enabled = True
             End If
 
@@ -646,7 +646,7 @@ Partial Friend Class frmParts
 
             LoadPrefixtoGridData(partprfxstr, GridParts, chkLatRev.CheckState)
 
-            If IsUserAllowed(8) Or IsUserAllowed(16) Or IsUserAllowed(4096) Then
+            If IsUserAllowed(EDIT_PARTS) Or IsUserAllowed(ADMINISTER) Or IsUserAllowed(ENG_MGR) Then
                 mnuEditGuide.Enabled = True
                 If GridParts.Rows.Count > 0 Then
                     Toolbar1.Items(14).Enabled = True

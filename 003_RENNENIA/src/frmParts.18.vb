@@ -353,12 +353,12 @@ Partial Friend Class frmParts
         On Error Resume Next
         getstatuspermission = False
         ' Any one of rights 8, 16 or 4096 grants the change whatever the status is.
-        If IsUserAllowed(8) Or IsUserAllowed(16) Or IsUserAllowed(4096) Then
+        If IsUserAllowed(EDIT_PARTS) Or IsUserAllowed(ADMINISTER) Or IsUserAllowed(ENG_MGR) Then
             getstatuspermission = True
         Else
             ' Right 2 grants it only if the status is not LOCKED and either the user is the one
             ' shown in lblStat, the status is OK or empty, or the label is empty.
-            If IsUserAllowed(2) And currentstatus <> "LOCKED" And (UserName = lblStat.Text Or currentstatus = "OK" Or currentstatus = "" Or lblStat.Text = "") Then
+            If IsUserAllowed(EDIT_DOCS) And currentstatus <> "LOCKED" And (UserName = lblStat.Text Or currentstatus = "OK" Or currentstatus = "" Or lblStat.Text = "") Then
                 getstatuspermission = True
             Else
                 ' Otherwise the user must be listed in frmNull.lstAss; the result defaults to

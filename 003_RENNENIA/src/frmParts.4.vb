@@ -216,7 +216,7 @@ Partial Friend Class frmParts
         cmdChange.Enabled = False
         cmdAllSup.Enabled = False
         ' Change and all-suppliers are enabled by right 8, 65536, 16 or 4096.
-        If IsUserAllowed(8) Or IsUserAllowed(65536) Or IsUserAllowed(16) Or IsUserAllowed(4096) Then
+        If IsUserAllowed(EDIT_PARTS) Or IsUserAllowed(EDIT_SUPPLY) Or IsUserAllowed(ADMINISTER) Or IsUserAllowed(ENG_MGR) Then
             cmdChange.Enabled = True
             cmdAllSup.Enabled = True
         End If
@@ -232,8 +232,8 @@ Partial Friend Class frmParts
         mnuwhere.Enabled = False
         ' The watch menu is only ever enabled here, never disabled. Info is enabled only with
         ' EXTDATA and without right 32768.
-        If Not IsUserAllowed(32768) And EXTDATA Then mnuWatch.Enabled = True
-        If EXTDATA And Not IsUserAllowed(32768) Then
+        If Not IsUserAllowed(LIMITED_ACCESS) And EXTDATA Then mnuWatch.Enabled = True
+        If EXTDATA And Not IsUserAllowed(LIMITED_ACCESS) Then
             mnuInfo.Enabled = True
         Else
             mnuInfo.Enabled = False
@@ -291,12 +291,12 @@ Partial Friend Class frmParts
         On Error Resume Next
         ' New-part mode needs right 8, 16 or 4096. Without one of them the form is left exactly as
         ' it was.
-        If Not IsUserAllowed(8) And Not IsUserAllowed(16) And Not IsUserAllowed(4096) Then
+        If Not IsUserAllowed(EDIT_PARTS) And Not IsUserAllowed(ADMINISTER) And Not IsUserAllowed(ENG_MGR) Then
             Exit Sub
         End If
         ' Toolbar item 9 needs right 4096 or 16. Item 10 also accepts right 8.
-        If IsUserAllowed(4096) Or IsUserAllowed(16) Then Toolbar1.Items(9).Enabled = True
-        If IsUserAllowed(8) Or IsUserAllowed(4096) Or IsUserAllowed(16) Then Toolbar1.Items(10).Enabled = True
+        If IsUserAllowed(ENG_MGR) Or IsUserAllowed(ADMINISTER) Then Toolbar1.Items(9).Enabled = True
+        If IsUserAllowed(EDIT_PARTS) Or IsUserAllowed(ENG_MGR) Or IsUserAllowed(ADMINISTER) Then Toolbar1.Items(10).Enabled = True
         clearallsupfields()
         cmdEditDesc.Visible = False
         Toolbar1.Items(3).Enabled = False
@@ -338,7 +338,7 @@ Partial Friend Class frmParts
     Sub setforeditpart()
         On Error Resume Next
         ' Edit mode also accepts right 2, which new-part mode does not.
-        If Not IsUserAllowed(8) And Not IsUserAllowed(2) And Not IsUserAllowed(16) And Not IsUserAllowed(4096) Then
+        If Not IsUserAllowed(EDIT_PARTS) And Not IsUserAllowed(EDIT_DOCS) And Not IsUserAllowed(ADMINISTER) And Not IsUserAllowed(ENG_MGR) Then
             Exit Sub
         End If
         ' newpart is set in edit mode too, so chkCritical_MouseUp keeps the user's click instead
@@ -451,7 +451,7 @@ Partial Friend Class frmParts
                 mnuDatasheet.Image = ImageList1.Images(4)
             End If
             ' Attaching or removing a datasheet needs right 8 or 2 and a key that IsPN accepts.
-            If (IsUserAllowed(8) = True Or IsUserAllowed(2) = True) And IsPN(CurrentPartKey) Then
+            If (IsUserAllowed(EDIT_PARTS) = True Or IsUserAllowed(EDIT_DOCS) = True) And IsPN(CurrentPartKey) Then
                 mnuDatasheet.Enabled = True
                 Toolbar1.Items(6).Enabled = True
             Else
@@ -496,7 +496,7 @@ Partial Friend Class frmParts
                 Toolbar1.Items(9).Enabled = False
                 cmdComp.Enabled = False
                 Toolbar1.Items(10).Enabled = False
-                If IsUserAllowed(4096) Or IsUserAllowed(16) Then
+                If IsUserAllowed(ENG_MGR) Or IsUserAllowed(ADMINISTER) Then
                     Toolbar1.Items(4).Enabled = True
                     Toolbar1.Items(9).Enabled = True
                 End If
@@ -508,7 +508,7 @@ Partial Friend Class frmParts
                 Else
                     Label22.Text = DisplayPN(CurrentPartKey) & " Suppliers"
                 End If
-                If IsUserAllowed(8) Or IsUserAllowed(4096) Or IsUserAllowed(16) Then
+                If IsUserAllowed(EDIT_PARTS) Or IsUserAllowed(ENG_MGR) Or IsUserAllowed(ADMINISTER) Then
                     cmdComp.Enabled = True
                     Toolbar1.Items(10).Enabled = True
                     Label22.Text = Label22.Text & " - d'click to edit"

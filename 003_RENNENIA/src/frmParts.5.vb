@@ -101,7 +101,7 @@ Partial Friend Class frmParts
         If CurPart.status = "OBSOLETE" Then
             If cmbStat.Text <> "OBSOLETE" And CurPart.status = "OBSOLETE" Then
                 If IsRelPN(CurPart.pn) Then
-                    If IsUserAllowed(4096) = False And IsUserAllowed(16) = False Then
+                    If IsUserAllowed(ENG_MGR) = False And IsUserAllowed(ADMINISTER) = False Then
                         MsgBox("Only administrator or engineering manager can change a released part number's status from 'OBSOLETE' to anything else.")
                         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
                         cmbStat.Text = "OBSOLETE"
@@ -454,7 +454,7 @@ Partial Friend Class frmParts
 
         ' The supplier editor opens only for either permission bit, but the supplier list is
         ' reloaded either way.
-        If IsUserAllowed(65536) Or IsUserAllowed(16) Then
+        If IsUserAllowed(EDIT_SUPPLY) Or IsUserAllowed(ADMINISTER) Then
             frmSupply.ShowDialog()
         End If
 
@@ -473,7 +473,7 @@ Partial Friend Class frmParts
         'Assign people to P/N
         AssWindowFunction = "Assign"
 
-        If IsUserAllowed(4096) Or IsUserAllowed(16) Then
+        If IsUserAllowed(ENG_MGR) Or IsUserAllowed(ADMINISTER) Then
             frmAssPN = CompletePN(txtPN.Text, cmbRevs.Text)
             ' Show is modeless, so the assignments below load as soon as the window opens, not
             ' after it closes.

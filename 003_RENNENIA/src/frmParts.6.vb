@@ -153,7 +153,7 @@ Partial Friend Class frmParts
 		AssWindowFunction = "Compliance"
         ' Only users holding any of permissions 8, 4096 or 16 get the editor; the list below is
         ' refreshed for everyone.
-        If IsUserAllowed(8) Or IsUserAllowed(4096) Or IsUserAllowed(16) Then
+        If IsUserAllowed(EDIT_PARTS) Or IsUserAllowed(ENG_MGR) Or IsUserAllowed(ADMINISTER) Then
             frmAssPN = CompletePN(txtPN.Text, cmbRevs.Text)
             frmAss.Show()
         End If

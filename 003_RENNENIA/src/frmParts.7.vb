@@ -364,7 +364,7 @@ SkipExp:
 
         'Refresh Parts grid
         LoadPrefixtoGridData(prfx, GridParts, chkLatRev.CheckState)
-        If IsUserAllowed(8) = True Or IsUserAllowed(16) = True Or IsUserAllowed(4096) = True Then
+        If IsUserAllowed(EDIT_PARTS) = True Or IsUserAllowed(ADMINISTER) = True Or IsUserAllowed(ENG_MGR) = True Then
             mnuEditGuide.Enabled = True
             ' Toolbar item 14 is enabled only when the reloaded grid has rows.
             If GridParts.Rows.Count > 0 Then Toolbar1.Items(14).Enabled = True

@@ -241,12 +241,12 @@ SaveErr:
         cmdEditDesc.Left = cmdDelete.Left
 
 
-        If IsUserAllowed(32768) = False Then
+        If IsUserAllowed(LIMITED_ACCESS) = False Then
             mnuWatchAll.Enabled = True
         Else
             mnuWatchAll.Enabled = False
         End If
-        If IsUserAllowed(16) = False And IsUserAllowed(8) = False Then
+        If IsUserAllowed(ADMINISTER) = False And IsUserAllowed(EDIT_PARTS) = False Then
             mnuExcel.Enabled = False
             mnuImpMPL.Enabled = False
             mnuImpPref.Enabled = False
@@ -274,7 +274,7 @@ SaveErr:
         If IncludeSupply = True Then
             mnuImpSup.Visible = True
         End If
-        If IsUserAllowed(8) Or IsUserAllowed(16) Or IsUserAllowed(4096) Then
+        If IsUserAllowed(EDIT_PARTS) Or IsUserAllowed(ADMINISTER) Or IsUserAllowed(ENG_MGR) Then
             lblEdit.Visible = True
             mnuPrfx.Enabled = True
             mnuAprMfg.Enabled = True
@@ -284,7 +284,7 @@ SaveErr:
             mnuPrfx.Enabled = False
 
         End If
-        If IsUserAllowed(8) Or IsUserAllowed(65536) Or IsUserAllowed(16) Or IsUserAllowed(4096) Then
+        If IsUserAllowed(EDIT_PARTS) Or IsUserAllowed(EDIT_SUPPLY) Or IsUserAllowed(ADMINISTER) Or IsUserAllowed(ENG_MGR) Then
             cmdChange.Enabled = True
             cmdAllSup.Enabled = True
             mnuImpSup.Enabled = True

@@ -63,7 +63,7 @@ Partial Friend Class frmParts
             End If
             ' Datasheet editing needs permission 8 or 2 and a key accepted by IsPN. VB Or/And do
             ' not short-circuit, so every IsUserAllowed call is made.
-            If (IsUserAllowed(8) Or IsUserAllowed(2)) And IsPN(CurrentPartKey) Then
+            If (IsUserAllowed(EDIT_PARTS) Or IsUserAllowed(EDIT_DOCS)) And IsPN(CurrentPartKey) Then
                 mnuDatasheet.Enabled = True
                 Toolbar1.Items(6).Enabled = True
             Else
@@ -109,16 +109,16 @@ Partial Friend Class frmParts
         cmdComp.Enabled = False
         Toolbar1.Items(10).Enabled = False
 
-        If IsUserAllowed(4096) Or IsUserAllowed(16) Then
+        If IsUserAllowed(ENG_MGR) Or IsUserAllowed(ADMINISTER) Then
             Toolbar1.Items(4).Enabled = True
             Toolbar1.Items(9).Enabled = True
         End If
-        If IsUserAllowed(8) Or IsUserAllowed(4096) Or IsUserAllowed(16) Then
+        If IsUserAllowed(EDIT_PARTS) Or IsUserAllowed(ENG_MGR) Or IsUserAllowed(ADMINISTER) Then
             Toolbar1.Items(10).Enabled = True
         End If
 
         Label22.Text = CurrentPartKey & " Suppliers"
-        If IsUserAllowed(8) Or IsUserAllowed(4096) Or IsUserAllowed(16) Then
+        If IsUserAllowed(EDIT_PARTS) Or IsUserAllowed(ENG_MGR) Or IsUserAllowed(ADMINISTER) Then
             cmdComp.Enabled = True
             Toolbar1.Items(10).Enabled = True
             Label22.Text = Label22.Text & " - d'click to edit"
@@ -475,7 +475,7 @@ Partial Friend Class frmParts
         ' No editing is offered while lstSuppliers is shown. The permission set here matches the
         ' one that adds "d'click to edit" to Label22.
         If lstSuppliers.Visible Then Exit Sub
-        If IsUserAllowed(8) Or IsUserAllowed(16) Or IsUserAllowed(4096) Then
+        If IsUserAllowed(EDIT_PARTS) Or IsUserAllowed(ADMINISTER) Or IsUserAllowed(ENG_MGR) Then
             Call enablesupdetails()
             cmdSupCancel.Enabled = True
         End If

@@ -20,7 +20,7 @@ Friend Class frmPrice
 		Me.Text = "Unit Prices " & Model
 		lvPrice.Items.Clear()
 		' Prices are shown only to users with permission 1, as on the order form.
-		If Not IsUserAllowed(1) Then Exit Sub
+		If Not IsUserAllowed(ORDER_ENTRY) Then Exit Sub
 		For Each OrderFile In My.Computer.FileSystem.GetFiles(NetworkDrive & "Orders\", FileIO.SearchOption.SearchAllSubDirectories, "*.ORD")
 			LoadfiletoList(OrderFile, frmNull.lstFile)
 			OrderDate = ""

@@ -177,7 +177,7 @@ Partial Friend Class frmSupply
         Dim NewDocument As String
 
         ' Any one of the three permissions is enough to change a supplier's document.
-        If Not (IsUserAllowed(8) Or IsUserAllowed(16) Or IsUserAllowed(4096)) Then Exit Sub
+        If Not (IsUserAllowed(EDIT_PARTS) Or IsUserAllowed(ADMINISTER) Or IsUserAllowed(ENG_MGR)) Then Exit Sub
 
         ' This is a file path without an extension, not a folder. fdir with ".*" finds the
         ' supplier's document whatever its type. For ID 42 the pattern is NetworkDrive &
