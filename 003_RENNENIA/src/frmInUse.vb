@@ -90,9 +90,9 @@ Public Class frmInUse
                                 frmNull.lstInUse.Items.RemoveAt(X)
                                 PDM1.WriteFileList(PDM1.NetworkDrive & "CONFIG\docinuse.dat", frmNull.lstInUse, False)
                                 ans = MsgBox("Document reservation has been removed.  WARNING! - The file is open for viewing on your workstation.  Close your viewing application for this document as well?", MsgBoxStyle.YesNoCancel)
-                                ' 6 is MsgBoxResult.Yes. The reservation is already gone whatever
-                                ' is answered here; only the window close depends on it.
-                                If ans = 6 Then
+                                ' The reservation is already gone whatever is answered here; only the
+                                ' window close depends on it.
+                                If ans = MsgBoxResult.Yes Then
                                     ADVAPI32.PostMessage(Temp, 16, CType(0, IntPtr), CType(0, IntPtr))
                                 End If
                             Else
@@ -100,7 +100,7 @@ Public Class frmInUse
                                 ' The editing window is brought forward whatever the answer, so
                                 ' the user can save their work.
                                 ADVAPI32.AppToForeground(CurrentProcHWND, 1)
-                                If ans = 6 Then
+                                If ans = MsgBoxResult.Yes Then
                                     frmNull.lstInUse.Items.RemoveAt(X)
                                     PDM1.WriteFileList(PDM1.NetworkDrive & "CONFIG\docinuse.dat", frmNull.lstInUse, False)
                                 Else
@@ -118,7 +118,7 @@ Public Class frmInUse
                             ' editing warning.
                             If Strings.Right(CurrentFileName, 1) <> "\" Then
                                 ans = MsgBox("WARNING!  Document file may be in use for editing by " & CurrentUser & " on computer " & CurrentComputerName & ".  Removing this document's reservation while an editing application is running may cause loss of " & CurrentUser & "'s work.  Continue to remove document's reservation?", MsgBoxStyle.YesNoCancel)
-                                If ans = 6 Then
+                                If ans = MsgBoxResult.Yes Then
                                     MsgBox(CurrentUser & " will be warned of the removal of their document reservation.")
                                     'WARN PROCESS to remove document from list
                                     frmNull.lstInUse.Items(X) = PDM1.GetLineArg(tempstring, 1) & PDM1.TB & PDM1.GetLineArg(tempstring, 2) & PDM1.TB & PDM1.GetLineArg(tempstring, 3) & PDM1.TB & PDM1.GetLineArg(tempstring, 4) & PDM1.TB & PDM1.GetLineArg(tempstring, 5) & PDM1.TB & PDM1.GetLineArg(tempstring, 6) & PDM1.TB & PDM1.GetLineArg(tempstring, 7) & PDM1.TB & "WARN" & PDM1.TB & PDM1.GetLineArg(tempstring, 9)
