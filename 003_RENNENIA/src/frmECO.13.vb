@@ -421,7 +421,9 @@ Partial Friend Class frmECO
         Next idex
 
         ' The shortened list is written back and then reloaded for the given change order.
+        Err.Clear()
         WriteFileList(currentaprvlfile, lstApprovals, False)
+        If Err.Number <> 0 Then MsgBox("Unable to remove approval: " & Err.Description)
         LoadApprovalFile(ECOApprovalToSave)
         System.Windows.Forms.Application.DoEvents()
         System.Windows.Forms.Cursor.Current = Cursors.Default
