@@ -430,8 +430,9 @@ Partial Friend Class frmConfig
 		For i = 0 To lstCategory.Items.Count - 1
 			tmpstring = lstCategory.Items(i).ToString
 			' An entry of the form "old~new" marks a pending rename. The file old.TXT becomes
-			' new.TXT and the list entry is cut down to "new". If the rename does not succeed the
-			' entry goes back to "old".
+			' new.TXT and the list entry is cut down to "new". If an existing old.TXT can't be
+			' renamed, the entry goes back to "old"; a category added since the last Apply has no
+			' file yet and simply takes the new name.
 			If InStr(tmpstring, "~") Then
 				Err.Clear()
 				Rename(NetworkDrive & "CONFIG\Categories\" & VB.Left(tmpstring, InStr(tmpstring, "~") - 1) & ".TXT", NetworkDrive & "CONFIG\Categories\" & VB.Right(tmpstring, Len(tmpstring) - InStr(tmpstring, "~")) & ".TXT")
