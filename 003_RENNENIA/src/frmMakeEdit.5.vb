@@ -581,7 +581,7 @@ Partial Friend Class frmMakeEdit
 
                 'qty and rev characteristic boxes
                 txtQty.Enabled = False
-                Toolbar1.Items.Item(4).Enabled = False 'updt button
+                Toolbar1.Items.Item(4).Enabled = False 'add button
 
                 ' In destination mode the load buttons keep their current state.
                 If Not cmdLoadBOM.Text = "Destination BOM" Then
