@@ -450,6 +450,37 @@ Partial Module PDM1
 		ReplaceChars = tstr2
 	End Function
 	
+	' A CSV line with its field separators turned into tabs. A quote opens a quoted field only at
+	' the start of a field; inside one, commas are kept and a doubled quote stands for one quote.
+	Public Function CsvLineToTabs(ByVal line As String) As String
+		Dim sb As New System.Text.StringBuilder()
+		Dim inQuotes As Boolean = False
+		Dim c As Char
+		Dim p As Integer
+		For p = 0 To line.Length - 1
+			c = line.Chars(p)
+			If inQuotes Then
+				If c = """"c Then
+					If p + 1 < line.Length AndAlso line.Chars(p + 1) = """"c Then
+						sb.Append(c)
+						p += 1
+					Else
+						inQuotes = False
+					End If
+				Else
+					sb.Append(c)
+				End If
+			ElseIf c = """"c AndAlso (p = 0 OrElse line.Chars(p - 1) = ","c) Then
+				inQuotes = True
+			ElseIf c = ","c Then
+				sb.Append(TB)
+			Else
+				sb.Append(c)
+			End If
+		Next p
+		Return sb.ToString()
+	End Function
+	
 	Public Function MakeStringLength(ByVal tstr As String, ByVal tlen As Integer, ByVal prepad As Boolean) As String
 		'add specified # of spaces to string so it is as long as specified
 		

@@ -200,35 +200,6 @@ Partial Friend Class frmMakeEdit
         End Try
     End Sub
 
-    Private Function CsvLineToTabs(ByVal line As String) As String
-        Dim sb As New System.Text.StringBuilder()
-        Dim inQuotes As Boolean = False
-        Dim c As Char
-        Dim p As Integer
-        For p = 0 To line.Length - 1
-            c = line.Chars(p)
-            If inQuotes Then
-                If c = """"c Then
-                    If p + 1 < line.Length AndAlso line.Chars(p + 1) = """"c Then
-                        sb.Append(c)
-                        p += 1
-                    Else
-                        inQuotes = False
-                    End If
-                Else
-                    sb.Append(c)
-                End If
-            ElseIf c = """"c AndAlso (p = 0 OrElse line.Chars(p - 1) = ","c) Then
-                inQuotes = True
-            ElseIf c = ","c Then
-                sb.Append(TB)
-            Else
-                sb.Append(c)
-            End If
-        Next p
-        Return sb.ToString()
-    End Function
-
     Public Sub mnuOpt1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuOpt1.Click
 
         ' Any error raised while printing is ignored, and no message is shown.

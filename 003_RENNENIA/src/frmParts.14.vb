@@ -122,31 +122,4 @@ Partial Friend Class frmParts
         End Try
     End Sub
 
-    Private Function CsvLineToTabs(ByVal Line As String) As String
-        Dim sb As New System.Text.StringBuilder
-        Dim InQuotes As Boolean = False
-        Dim k As Integer = 0
-        Do While k < Line.Length
-            Dim c As Char = Line.Chars(k)
-            If c = """"c Then
-                If InQuotes AndAlso k + 1 < Line.Length AndAlso Line.Chars(k + 1) = """"c Then
-                    sb.Append(""""c)
-                    k += 1
-                ElseIf InQuotes Then
-                    InQuotes = False
-                ElseIf k = 0 OrElse Line.Chars(k - 1) = ","c Then
-                    InQuotes = True
-                Else
-                    sb.Append(c)
-                End If
-            ElseIf c = ","c AndAlso Not InQuotes Then
-                sb.Append(TB)
-            Else
-                sb.Append(c)
-            End If
-            k += 1
-        Loop
-        Return sb.ToString
-    End Function
-
 End Class

@@ -79,7 +79,7 @@ Partial Friend Class frmSupply
                 ' replace commas outside quoted text with the tab code
                 PDM1.LoadfiletoList(FileName, frmNull.lstFile)
                 For I = 0 To frmNull.lstFile.Items.Count - 1
-                    line = CsvToTabs(frmNull.lstFile.Items(I).ToString)
+                    line = PDM1.CsvLineToTabs(frmNull.lstFile.Items(I).ToString)
                     VB6.SetItemString(frmNull.lstFile, I, line)
                 Next
             Else
@@ -205,34 +205,6 @@ Partial Friend Class frmSupply
             End If
         End Try
     End Sub
-
-    Private Function CsvToTabs(ByVal csvLine As String) As String
-        Dim result As New System.Text.StringBuilder
-        Dim inQuotes As Boolean = False
-        Dim K As Integer = 0
-        Dim ch As Char
-        Do While K < csvLine.Length
-            ch = csvLine.Chars(K)
-            If ch = """"c Then
-                If inQuotes AndAlso K + 1 < csvLine.Length AndAlso csvLine.Chars(K + 1) = """"c Then
-                    result.Append(ch)
-                    K = K + 1
-                ElseIf inQuotes Then
-                    inQuotes = False
-                ElseIf K = 0 OrElse csvLine.Chars(K - 1) = ","c Then
-                    inQuotes = True
-                Else
-                    result.Append(ch)
-                End If
-            ElseIf ch = ","c AndAlso Not inQuotes Then
-                result.Append(TB)
-            Else
-                result.Append(ch)
-            End If
-            K = K + 1
-        Loop
-        Return result.ToString
-    End Function
 
     Public Sub mnuSearch_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSearch.Click
         On Error Resume Next
