@@ -149,13 +149,9 @@ Partial Module PDM1
         Do Until frmNull.lstTemp4.Items.Count <= 1
             t = GetLatestRevIndexFromList(frmNull.lstTemp4)
             If t < 0 Then t = 0
-            If t > -1 Then
-                inctl.Items.Insert(0, frmNull.lstTemp3.Items(t))
-                frmNull.lstTemp4.Items.RemoveAt(t)
-                frmNull.lstTemp3.Items.RemoveAt(t)
-            Else
-                Exit Sub
-            End If
+            inctl.Items.Insert(0, frmNull.lstTemp3.Items(t))
+            frmNull.lstTemp4.Items.RemoveAt(t)
+            frmNull.lstTemp3.Items.RemoveAt(t)
         Loop
         inctl.Items.Insert(0, frmNull.lstTemp3.Items(0))
     End Sub
