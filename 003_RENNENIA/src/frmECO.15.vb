@@ -416,13 +416,7 @@ Partial Friend Class frmECO
     End Sub
     Private Function BOMFilesMatch(ByVal fn1 As String, ByVal fn2 As String) As Boolean
         Try
-            Dim b1 As Byte() = System.IO.File.ReadAllBytes(fn1)
-            Dim b2 As Byte() = System.IO.File.ReadAllBytes(fn2)
-            If b1.Length <> b2.Length Then Return False
-            For j As Integer = 0 To b1.Length - 1
-                If b1(j) <> b2(j) Then Return False
-            Next
-            Return True
+            Return System.Linq.Enumerable.SequenceEqual(System.IO.File.ReadAllBytes(fn1), System.IO.File.ReadAllBytes(fn2))
         Catch
             Return False
         End Try
