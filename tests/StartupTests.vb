@@ -190,6 +190,12 @@ Public Class StartupTests
         CustCfg.UpdateDBConfigFiles()
         CustCfg.UpdateDBConfigFiles()
         Assert.Equal({"OK", "ON HOLD", "ECO pending", "LOCKED", "INACTIVE" & vbTab & "16777215", "OBSOLETE", "RELEASED"}, Lines(dir & "CONFIG/STAT2.CFG"))
+        ' A log that lacks only the status step runs that step alone: the later ones are not logged again.
+        Dim logged As String() = Lines(dir & "CONFIG/filecvt1.dat").Where(Function(l) Not l.Contains("INACTIVE")).ToArray()
+        File.Delete(dir & "CONFIG/filecvt1.dat")
+        For Each l As String In logged : PDM1.WriteFileLine(PDM1.NetworkDrive & "CONFIG\filecvt1.dat", l, True) : Next
+        CustCfg.UpdateDBConfigFiles()
+        Assert.Equal(logged.Length + 1, Lines(dir & "CONFIG/filecvt1.dat").Length)
     End Sub
 
     ''' <summary>First-time setup as a new user runs it: a new data folder, then the limited-time licence.</summary>

@@ -89,7 +89,8 @@ Module CustCfg
 
         ' filecvt1.dat is a log of finished one-time conversions. Each block below runs only while
         ' its phrase is missing from the loaded list, and appends a dated line when done. A
-        ' changed phrase on either side makes that conversion run on every startup.
+        ' changed phrase on either side makes that conversion run on every startup. The blocks use
+        ' the same list as a buffer, so the log is loaded again before each check.
         actualfileversion = NetworkDrive & "CONFIG\filecvt1.dat"
         Call LoadfiletoList(actualfileversion, frmNull.lstFile)
         If StringInList(frmNull.lstFile, "PASSWORD FILES CONVERTED TO UNICODE", True, 0) = -1 Then
@@ -119,6 +120,7 @@ Module CustCfg
             Call WriteFileLine(NetworkDrive & "CONFIG\filecvt1.dat", Today & ", Password files converted to unicode", True)
         End If
 
+        Call LoadfiletoList(actualfileversion, frmNull.lstFile)
         If StringInList(frmNull.lstFile, "'INACTIVE' ADDED TO STATUS LIST", True, 0) = -1 Then
 
             Call AlertMode("Updating", 49152)
@@ -188,6 +190,7 @@ Module CustCfg
             End If
         End If
 
+        Call LoadfiletoList(actualfileversion, frmNull.lstFile)
         If StringInList(frmNull.lstFile, "CATEGORY FILES UPDATED", True, 0) = -1 Then
 
             Call AlertMode("Updating", 49152)
@@ -227,6 +230,7 @@ Module CustCfg
             Call WriteFileLine(NetworkDrive & "CONFIG\filecvt1.dat", Today & ", Category files updated", True)
         End If
 
+        Call LoadfiletoList(actualfileversion, frmNull.lstFile)
         If StringInList(frmNull.lstFile, "NOTIFICATION FILES UPDATED", True, 0) = -1 Then
             Call AlertMode("Updating", 49152)
             Windows.Forms.Application.DoEvents()
