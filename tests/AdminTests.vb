@@ -161,13 +161,16 @@ Public Class AdminTests
 
     <Fact>
     Public Sub ConversionMakesACopyWithStandardPartNumbers()
-        PNFormat(3, "FIXED 2")
+        PNFormat(3, "FIXED 2", prefixSeparator:="N")
         PDM1.WriteFileLine(PDM1.NetworkDrive & "parts\ABC.DAT", "ABC-0001-01" & vbTab & "Bracket", False)
+        ' A BOM whose name needs no conversion (no prefix separator, no revision) still gets its lines converted.
+        PDM1.WriteFileLine(PDM1.NetworkDrive & "boms\ABC0002.BOM", "ABC-0001-01" & vbTab & "2", False)
         Dim f As frmConfig = Open(1)
         If Directory.Exists(AppDir & "H13ADMNEW") Then Directory.Delete(AppDir & "H13ADMNEW", True)
         Run(f, "cmdConvert_Click")
         Assert.Equal("Click on 'APPLY' to finish this operation.", seen.Last())
         Assert.Equal({"ABC_0001_01" & vbTab & "Bracket"}, Lines(AppDir & "H13ADMNEW/parts/ABC.DAT"))
+        Assert.Equal({"ABC_0001_01" & vbTab & "2"}, Lines(AppDir & "H13ADMNEW/boms/ABC0002.BOM"))
         Assert.True(File.Exists(AppDir & "H13ADMNEW/CONFIG/PN.CFG"))
         Assert.Equal(WinPath(AppDir & "H13ADMNEW/"), f.txtNetDrv.Text)
     End Sub
@@ -517,10 +520,11 @@ Public Class AdminTests
         Return f
     End Function
 
-    ''' <summary>The Part Numbers tab applied: prefix length, one "-" separator, revisions in the number unless includeRev is off.</summary>
-    Private Sub PNFormat(ByVal prefix As Integer, ByVal revlen As String, Optional ByVal includeRev As Boolean = True)
+    ''' <summary>The Part Numbers tab applied: prefix length, one "-" separator (or prefixSeparator, "N" for none), revisions in the number unless includeRev is off.</summary>
+    Private Sub PNFormat(ByVal prefix As Integer, ByVal revlen As String, Optional ByVal includeRev As Boolean = True, Optional ByVal prefixSeparator As String = Nothing)
         Dim f As frmConfig = Open(3)
         f.txtPrfxLen.Text = CStr(prefix) : f.cmbRevLen.Text = revlen
+        If prefixSeparator IsNot Nothing Then f.txtPrfxSep.Text = prefixSeparator
         f.chkPN(2).CheckState = CheckState.Checked
         ' Unticked after the tick, so that the box's own handler runs, as on a user's click.
         If Not includeRev Then f.chkPN(2).CheckState = CheckState.Unchecked

@@ -316,31 +316,30 @@ Partial Friend Class frmConfig
                 If Not ext = ".SLDASM" And Not ext = ".SLDPRT" And Not ext = ".SLDDRW" Then
                     pfn = getpathfromfile(dbfile) & ConvertPN(pfn) & ext
 
-                    ' A name that converts to itself is left alone, so running this twice on the
-                    ' same folder does nothing more.
-                    If pfn <> dbfile Then
+                    ' A name that converts to itself, letter case aside, is not copied (on a
+                    ' case-blind drive the copy would be the file itself, which is then deleted).
+                    If UCase(pfn) <> UCase(dbfile) Then
                         ' This is a rename by copy then delete. The original is deleted only if
                         ' the copy exists, so a failed copy leaves the old file in place.
                         FileCopy(dbfile, pfn)
                         Application.DoEvents()
-                        If IO.File.Exists(pfn) Then
-                            IO.File.Delete(dbfile)
+                        If IO.File.Exists(pfn) Then IO.File.Delete(dbfile)
+                    Else
+                        pfn = dbfile
+                    End If
 
-                            ' Part-list files also get the first tab-separated field of each line
-                            ' converted, after the rename. The rest of each line is kept as is.
-                            If includefirstargs Then
-                                'Update ItemNumbers in part lists
-                                Call LoadfiletoList(pfn, lstFile)
-                                For CurrentItem = 0 To lstFile.Items.Count - 1
-                                    tpn = lstFile.Items.Item(CurrentItem).ToString
-                                    pn = GetLineArg(tpn, 1)
-                                    tpn = GetRightOf(tpn, TB)
-                                    lstFile.Items.Item(CurrentItem) = ConvertPN(pn) & TB & tpn
-                                Next CurrentItem
-                                Call WriteFileList(pfn, lstFile, False)
-
-                            End If
-                        End If
+                    ' Part-list files also get the first tab-separated field of each line
+                    ' converted, renamed or not. The rest of each line is kept as is.
+                    If includefirstargs And IO.File.Exists(pfn) Then
+                        'Update ItemNumbers in part lists
+                        Call LoadfiletoList(pfn, lstFile)
+                        For CurrentItem = 0 To lstFile.Items.Count - 1
+                            tpn = lstFile.Items.Item(CurrentItem).ToString
+                            pn = GetLineArg(tpn, 1)
+                            tpn = GetRightOf(tpn, TB)
+                            lstFile.Items.Item(CurrentItem) = ConvertPN(pn) & TB & tpn
+                        Next CurrentItem
+                        Call WriteFileList(pfn, lstFile, False)
                     End If
                 End If
             End If
