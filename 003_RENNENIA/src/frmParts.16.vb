@@ -265,6 +265,10 @@ Partial Friend Class frmParts
 		
 		On Error Resume Next
 		
+		' Disabled before the work, so a save prompt opened inside it doesn't let the timer run
+		' this again, and each start of Timer2 runs it only once.
+		Timer2.Enabled = False
+		
 		searchinprogress = False
 		
 		curprfx = ""
@@ -275,9 +279,6 @@ Partial Friend Class frmParts
 		txtPN_KeyUp(txtPN, New System.Windows.Forms.KeyEventArgs(System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.V))
 		
 		cmdComp_CheckStateChanged(cmdComp, New System.EventArgs())
-		
-		' Disabled after the work is done, so each start of Timer2 runs this only once.
-		Timer2.Enabled = False
 	End Sub
 	
 	Private Sub Timer3_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Timer3.Tick
