@@ -377,6 +377,11 @@ Public Class AdminTests
         Assert.Equal("TOOLA101.EXE", File.ReadAllText(dir & "CONFIG/NVCURRENT/TOOLA101.EXE"))
         Assert.False(File.Exists(dir & "CONFIG/NVCURRENT/TOOLA102.EXE"))
         Assert.Equal({"TOOLA101.EXE"}, f.lstCurVer.Items.Cast(Of Object).Select(Function(x) x.ToString()))
+        ' A current version that can't be copied to the history (its folder is gone) stays current.
+        f.lstOldVer.SelectedItem = "TOOLA102.EXE"
+        Directory.Delete(dir & "CONFIG/NVHISTORY", True)
+        f.cmdOldVersion.CheckState = CheckState.Checked
+        Assert.Equal("TOOLA101.EXE", File.ReadAllText(dir & "CONFIG/NVCURRENT/TOOLA101.EXE"))
     End Sub
 
     <Fact>

@@ -99,7 +99,10 @@ Partial Friend Class frmConfig
 			tfile = foundFile
 			h = getfilefrompath(tfile)
 			If this_doc <> h Then
+				Err.Clear()
 				System.IO.File.Copy(tfile, NetworkDrive & "CONFIG\NVHISTORY\" & h, True)
+				' A file that could not be copied to the history stays current, so it is not lost.
+				If Err.Number <> 0 Then Continue For
 				' Keeps the form repainting while many files are copied.
 				System.Windows.Forms.Application.DoEvents()
 			End If
@@ -135,7 +138,9 @@ Partial Friend Class frmConfig
 							tfile = foundFile
 							h = getfilefrompath(tfile)
 							If this_doc <> h Then
+								Err.Clear()
 								System.IO.File.Copy(tfile, dblocalpath & "CONFIG\NVHISTORY\" & h, True)
+								If Err.Number <> 0 Then Continue For
 								System.Windows.Forms.Application.DoEvents()
 							End If
 							DeleteFile(tfile, False)
