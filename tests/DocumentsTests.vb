@@ -162,6 +162,11 @@ Public Class DocumentsTests
         Click(f, Expand(f.TreeView1.Nodes(0).Nodes("GADGETS")).Nodes("WID-0002"))
         f.mnuNewDoc.PerformClick()
         Assert.True(f.cmdDoc(0).Enabled)
+        ' Closed by its close box after a way was picked, the choice window creates nothing.
+        dialogs("frmNewChoice") = Sub(nc) Choose(nc, "Option4", "Option1", proceed:=False)
+        f.cmdDoc(0).CheckState = CheckState.Checked
+        Assert.Empty(InUse())
+        f.mnuNewDoc.PerformClick()
         dialogs("frmNewChoice") = Sub(nc) Choose(nc, "Option4", "Option1")
         f.cmdDoc(0).CheckState = CheckState.Checked
         Assert.True(WaitFor(Function() File.Exists(dir & "EDIT.SH.arg")))
@@ -313,13 +318,13 @@ Public Class DocumentsTests
         Return nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray()
     End Function
 
-    ''' <summary>Picks a document kind and a way in frmNewChoice, then proceeds.</summary>
-    Private Shared Sub Choose(ByVal nc As Form, ByVal kind As String, ByVal way As String)
+    ''' <summary>Picks a document kind and a way in frmNewChoice, then proceeds (or closes the window).</summary>
+    Private Shared Sub Choose(ByVal nc As Form, ByVal kind As String, ByVal way As String, Optional ByVal proceed As Boolean = True)
         For Each opt As String In {kind, way}
             CType(nc.GetType().GetField("_" & opt, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(nc), RadioButton).Checked = True
             Handle(nc, opt & "_Click", EventArgs.Empty)
         Next
-        Handle(nc, "cmdProceed_Click", EventArgs.Empty)
+        If proceed Then Handle(nc, "cmdProceed_Click", EventArgs.Empty) Else nc.Close()
     End Sub
 
     ''' <summary>Runs a form's event handler, as its control's event would.</summary>

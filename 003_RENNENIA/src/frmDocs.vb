@@ -307,7 +307,7 @@ Friend Class frmDocs
 		mnuNewDoc.Checked = False
 		newdocindex = Index
 		newdocappid = 0
-		frmNewChoice.ShowDialog()
+		If frmNewChoice.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then newdocoutstat = "CANCEL"
 		If newdocoutstat = "BROWSE" Then
 			If dlg.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then newdocoutstat = "CANCEL"
 			' In the program's own path form, which the copy executable takes (a Mono dialog gives "/").

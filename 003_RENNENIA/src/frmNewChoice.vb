@@ -220,8 +220,10 @@ Friend Class frmNewChoice
             chkByRef.Visible = False
         End If
         ' Set last, so only an option click changes it. Closing the window with the title-bar
-        ' close box therefore counts as a cancel.
+        ' close box counts as a cancel whatever was clicked: only Proceed answers OK, and the
+        ' answer of an earlier showing is cleared here.
         newdocoutstat = "CANCEL"
+        Me.DialogResult = System.Windows.Forms.DialogResult.None
 
     End Sub
     Private Sub Label2_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Label2.MouseMove
@@ -529,6 +531,7 @@ Friend Class frmNewChoice
         Else
             RegSetValue("HKEY_CURRENT_USER\SOFTWARE\Belvofen\rennenia", "CheckbyRef", "NO")
         End If
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
     Private Sub cmdCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
