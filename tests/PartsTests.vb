@@ -153,6 +153,12 @@ Public Class PartsTests
         Fire(App.frmAss.Command1, "OnClick", EventArgs.Empty)
         Fire(App.frmAss.Command3, "OnClick", EventArgs.Empty)
         Assert.Equal({"REACH"}, Lines("CONFIG/Compliances/EL_1006_01.DAT"))
+        ' A list that can't be written (its folder is gone) is reported on closing.
+        Toolbar(f, 10)
+        Directory.Delete(dir & "CONFIG/Compliances", True)
+        Dim shown As Integer = seen.Count
+        Fire(App.frmAss.Command3, "OnClick", EventArgs.Empty)
+        Assert.Equal(shown + 1, seen.Count)
     End Sub
 
     <Fact>

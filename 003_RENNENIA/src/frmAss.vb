@@ -80,10 +80,10 @@ Friend Class frmAss
 		If AssWindowFunction = "Assign" Then
 			
 			' An empty list deletes the file instead of writing an empty one, so a missing file
-			' means no entries.
+			' means no entries. A failed write is reported, as the window is closing.
 			If lstAss.Items.Count > 0 Then
 				temppn = NetworkDrive & "CONFIG\Assignments\" & ConverToDocPN(frmAssPN) & ".DAT"
-				WriteFileList(temppn, lstAss, False)
+				WriteFileListVerbose(temppn, lstAss, False)
 			Else
 				temppn = NetworkDrive & "CONFIG\Assignments\" & ConverToDocPN(frmAssPN) & ".DAT"
 				DeleteFile(temppn, False)
@@ -93,7 +93,7 @@ Friend Class frmAss
 			
 			If lstAss.Items.Count > 0 Then
 				temppn = NetworkDrive & "CONFIG\Compliances\" & ConverToDocPN(frmAssPN) & ".DAT"
-				WriteFileList(temppn, lstAss, False)
+				WriteFileListVerbose(temppn, lstAss, False)
 			Else
 				temppn = NetworkDrive & "CONFIG\Compliances\" & ConverToDocPN(frmAssPN) & ".DAT"
 				DeleteFile(temppn, False)
