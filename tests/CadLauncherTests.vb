@@ -42,6 +42,29 @@ Public Class CadLauncherTests
         Assert.Equal("part A100", File.ReadAllText(data & "nvtemp/TESTER~1.SLDPRT"))
         Assert.Equal("drawing A100", File.ReadAllText(data & "nvtemp/TESTER~1.SLDDRW"))
         Assert.Equal({"OPEN" & vbTab & data & "nvtemp/TESTER~1.SLDPRT", "OPEN" & vbTab & data & "nvtemp/TESTER~1.SLDDRW"}, Journal())
+        ' A base name with a dot of its own: its copy is found and opened too.
+        File.Delete(journalFile)
+        File.WriteAllText(docs & "B200.1.SLDPRT", "part B200.1")
+        Assert.True(RunProgram("swviw.exe", """" & WinPath(docs & "B200.1.SLDPRT") & """"))
+        Assert.Equal({"OPEN" & vbTab & data & "nvtemp/TESTER~2.SLDPRT"}, Journal())
+    End Sub
+
+    <Fact>
+    Public Sub ViewerStartsTheViewerThatTheDocumentTypeIsAssociatedWith()
+        Directory.CreateDirectory(AppDir & "SWVIEWER")
+        OutsideProgram("SWVIEWER/viewer")
+        Using key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.CreateSubKey("SldWorks.Document\shell\open\command")
+            key.SetValue("", """" & AppDir & "SWVIEWER/viewer"" ""%1""")
+            key.Flush()
+        End Using
+        Try
+            Assert.True(RunProgram("swviw.exe", """" & WinPath(docs & "A100.SLDPRT") & """"))
+            ' (Mono parses the unquoted argument as a shell would, dropping its backslashes.)
+            Assert.EndsWith("DOCSA100.SLDDRW", Started("SWVIEWER/viewer"))
+            Assert.Empty(Journal())
+        Finally
+            RunProgram("SLDWORKS.exe", "/regserver")
+        End Try
     End Sub
 
     <Fact>

@@ -371,9 +371,10 @@ Public Class Form2
             Return r
         End If
 
-        sw = My.Computer.FileSystem.GetParentPath(sw)
-        ' Any other associated program is left to the full-application path in Load.
-        If InStr(UCase(sw), "EMODELVIEWER") = 0 And InStr(UCase(sw), "SWVIEWER") = 0 Then
+        ' The program's folder names the viewer; the program itself is started below. Any other
+        ' associated program is left to the full-application path in Load.
+        Dim swdir As String = My.Computer.FileSystem.GetParentPath(sw)
+        If InStr(UCase(swdir), "EMODELVIEWER") = 0 And InStr(UCase(swdir), "SWVIEWER") = 0 Then
             Return r
         End If
 
@@ -570,7 +571,9 @@ Public Class Form2
         'copy the original filename w/o extension as a file in the prime .temp dir
 
         dx = ""
-        If InStr(targetpathfile, ".") Then dx = System.IO.Path.GetExtension(targetpathfile)
+        ' Only a name given with its extension (a file itself) passes it on: the base name of a
+        ' document set may hold a dot of its own, as in A100.B.
+        If System.IO.File.Exists(targetpathfile) Then dx = System.IO.Path.GetExtension(targetpathfile)
         If dx <> "" Then
             sx = sx & dx
         End If
