@@ -71,6 +71,19 @@ Public Class WhereSupplyTests
     End Sub
 
     <Fact>
+    Public Sub WhereUsedAfterRangeModeStillSearchesTheRevision()
+        ' With down-revisions allowed the revision decides: AS-1000 rev A is used in AS-2000-A.
+        PDM1.AllowDownrev = True
+        Bom("AS-2000-A", "AS-1000-A" & T & "1" & T)
+        Dim where As frmWhere = OpenWhereUsed("AS-1000", "A")
+        where.chkRange.CheckState = CheckState.Checked
+        where.chkRange.CheckState = CheckState.Unchecked
+        Assert.True(where.cmdSearch.Enabled)
+        Search(where)
+        Assert.Equal({"AS-2000, Rev A|1|Sub assembly"}, Rows(where))
+    End Sub
+
+    <Fact>
     Public Sub PartNumberRangeListsEachBomWithItsMatchingLines()
         Dim where As frmWhere = OpenWhereUsed("CP-0001", "A")
         where.chkRange.CheckState = CheckState.Checked

@@ -350,9 +350,10 @@ Partial Friend Class frmWhere
         If chkRange.CheckState = System.Windows.Forms.CheckState.Unchecked Then
             txtPNrange.Visible = False
             txtRevrange.Visible = False
-            If IsListedPN(Text1.text) = True And CInt(chkAllBOMs.CheckState) + CInt(Check2.CheckState) + CInt(Check3.CheckState) + CInt(Check4.CheckState) > 0 Then
+            ' The key takes the revision box, as in the part and revision boxes' own handlers.
+            If IsListedPN(CompletePN(Text1.Text, txtRev.Text)) = True And CInt(chkAllBOMs.CheckState) + CInt(Check2.CheckState) + CInt(Check3.CheckState) + CInt(Check4.CheckState) > 0 Then
                 cmdSearch.Enabled = True
-                WhereKey = Text1.Text
+                WhereKey = CompletePN(Text1.Text, txtRev.Text)
             Else
                 cmdSearch.Enabled = False
             End If
