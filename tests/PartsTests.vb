@@ -77,6 +77,14 @@ Public Class PartsTests
         Assert.Contains("STATUS CHG" & vbTab & "ON HOLD" & vbTab & "EL-1007-01", log)
         Assert.Contains("ADMIN" & vbTab & "NEW" & vbTab & "PART" & vbTab & "EL-1007-01", log)
         Assert.Equal("EL-", f.txtPN.Text)
+        ' A part whose parts file can't be written is reported, and not logged as new.
+        File.Delete(dir & "parts/ME.DAT") : Directory.CreateDirectory(dir & "parts/ME.DAT")
+        TypeNumber(f, "ME-2003-01")
+        ChangeStatus(f, "OK")
+        f.txtDesc.Text = "NUT M3"
+        Toolbar(f, 1)
+        Assert.Contains(seen, Function(m) m.Contains("ME.DAT"))
+        Assert.DoesNotContain("NEW" & vbTab & "PART" & vbTab & "ME-2003-01", File.ReadAllText(dir & "CONFIG/logs/log.DAT"))
     End Sub
 
     <Fact>

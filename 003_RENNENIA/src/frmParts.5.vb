@@ -402,7 +402,8 @@ Partial Friend Class frmParts
 
         SetPartAttribs(CurPart, rev)
 
-        Logevent("NEW", "PART", newpartkey)
+        ' Logged only once stored: a parts file that can't be written has shown its message.
+        If IsListedPN(newpartkey) Then Logevent("NEW", "PART", newpartkey)
 
         cmbRevs.Items.Clear()
         cmbRevs.Text = ""
