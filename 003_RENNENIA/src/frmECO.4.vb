@@ -36,6 +36,7 @@ Partial Friend Class frmECO
         Dim bomfilename As String
         Dim devPN As String
         Dim fname As String
+        Dim partfileread As Boolean
 
         ' Errors are ignored and the next statement runs, so a failed step does not stop the later
         ' steps and the undo can finish partly applied.
@@ -53,13 +54,16 @@ Partial Friend Class frmECO
         If keepECOrecord Then
             'Get aprovals from attached file, hang on to a copy in frmNull
             aprvlfilename = NetworkDrive & "ECO\" & ConverRootToDocPN(GetPNRoot(currevpn)) & ".ECO"
+            Err.Clear()
             LoadfiletoList(aprvlfilename, frmNull.lstFile)
             'See if any aprovl logged, if NOT, add aprvl line for UNDO revision
             num = "*****"
             ' Only the tail of the file is searched, starting three lines before the end. The
             ' "*****" line is written to disk right away, so the later reload of the same file
-            ' includes it.
-            If StringInList(frmNull.lstFile, num, True, frmNull.lstFile.Items.Count - 3) = -1 Then
+            ' includes it. A file that could not be read is reported and not written over.
+            If Err.Number <> 0 Then
+                MsgBox("Could not read '" & aprvlfilename & "': " & Err.Description)
+            ElseIf StringInList(frmNull.lstFile, num, True, frmNull.lstFile.Items.Count - 3) = -1 Then
                 frmNull.lstFile.Items.Add("*****")
                 WriteFileList(NetworkDrive & "ECO\" & ConverRootToDocPN(GetPNRoot(currevpn)) & ".ECO", frmNull.lstFile, False)
             End If
@@ -168,7 +172,7 @@ Partial Friend Class frmECO
                 frmNull.lstFile.Items.Clear()
                 ' All revisions of the part prefix are loaded so that the file can be rewritten
                 ' without the undone revision.
-                LoadPartfileAppendAllRevs(devPN, frmNull.lstFile, False)
+                partfileread = LoadPartfileAppendAllRevs(devPN, frmNull.lstFile, False)
 FindIt:
                 frmNull.lstFile.Refresh()
                 ' After each removal the scan restarts from the top, because RemoveAt shifts later
@@ -181,7 +185,9 @@ FindIt:
                     End If
                 Next
                 frmNull.lstFile.Refresh()
-                WritePartFileList(devPN, frmNull.lstFile, False)
+                ' A parts file that could not be read whole is reported and not written back, so
+                ' its other parts are not lost.
+                If partfileread Then WritePartFileList(devPN, frmNull.lstFile, False) Else MsgBox("Could not read the parts file of '" & devPN & "'; '" & tmpPN & "' stays in it.")
             End If
             Application.DoEvents()
             Logevent("DELETE", "PART", tmpPN)
