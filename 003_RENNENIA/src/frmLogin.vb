@@ -269,8 +269,9 @@ Friend Class frmLogin
                 txtConfirm.Focus()
                 Exit Sub
             End If
-            If txtPass.Text <> txtConfirm.Text Then
-                MsgBox("New password and confirmation do not match.")
+            ' A password change is also refused for a name that isn't the signed-in account's.
+            If txtPass.Text <> txtConfirm.Text OrElse UCase(Trim(txtUser.Text)) <> UCase(Trim(GetLineArg(frmNull.lstPass.Items(PassIndex).ToString, 1))) Then
+                If txtPass.Text <> txtConfirm.Text Then MsgBox("New password and confirmation do not match.") Else MsgBox("Name/Password not recognized.")
 				
 				mnuChange.Checked = False
 				txtUser.Text = ""
@@ -284,19 +285,6 @@ Friend Class frmLogin
 				Exit Sub
 			End If
 			
-            If UCase(Trim(txtUser.Text)) <> UCase(Trim(GetLineArg(frmNull.lstPass.Items(PassIndex).ToString, 1))) Then
-                MsgBox("Name/Password not recognized.")
-                mnuChange.Checked = False
-                txtUser.Text = ""
-                txtUser.Focus()
-                txtPass.Text = ""
-                lblConfirm.Visible = False
-                txtConfirm.Text = ""
-                txtConfirm.Visible = False
-                Label2.Text = "Password"
-                Exit Sub
-            End If
-
 			Dim ID As Integer
 			For i = 0 To frmNull.lstPass.Items.Count - 1
 				If UCase(Trim(txtUser.Text)) = UCase(Microsoft.VisualBasic.Left(frmNull.lstPass.Items(i).ToString, InStr(frmNull.lstPass.Items(i).ToString, TB) - 1)) Then
