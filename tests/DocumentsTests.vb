@@ -221,11 +221,7 @@ Public Class DocumentsTests
     <Fact>
     Public Sub MovesAPartToAnotherCategoryFromItsRightClick()
         Dim f As frmDocs = Docs()
-        dialogs("frmCats") = Sub(c)
-                                 Dim cats As ListBox = DirectCast(c, frmCats).lstCats
-                                 cats.SelectedIndex = cats.Items.IndexOf("WIDGETS")
-                                 Handle(c, "lstCats_DoubleClick", EventArgs.Empty)
-                             End Sub
+        dialogs("frmCats") = Sub(c) DoubleClickCategory(c, "WIDGETS")
         Click(f, Expand(f.TreeView1.Nodes(0).Nodes("GADGETS")).Nodes("WID-0002"), MouseButtons.Right)
         Assert.Equal({"WID_0001"}, Lines("CONFIG/Categories/GADGETS.TXT"))
         Assert.Contains("WID_0002", Lines("CONFIG/Categories/WIDGETS.TXT"))
@@ -237,12 +233,7 @@ Public Class DocumentsTests
     <Fact>
     Public Sub DoubleClickingThePartsOwnCategoryLeavesItThere()
         Dim f As frmDocs = Docs()
-        dialogs("frmCats") = Sub(c)
-                                 Dim cats As ListBox = DirectCast(c, frmCats).lstCats
-                                 cats.SelectedIndex = cats.Items.IndexOf("GADGETS")
-                                 Handle(c, "lstCats_DoubleClick", EventArgs.Empty)
-                                 If c.Visible Then c.Close()
-                             End Sub
+        dialogs("frmCats") = Sub(c) DoubleClickCategory(c, "GADGETS")
         Click(f, Expand(f.TreeView1.Nodes(0).Nodes("GADGETS")).Nodes("WID-0002"), MouseButtons.Right)
         Assert.Contains("WID_0002", Lines("CONFIG/Categories/GADGETS.TXT"))
     End Sub
@@ -325,6 +316,14 @@ Public Class DocumentsTests
             Handle(nc, opt & "_Click", EventArgs.Empty)
         Next
         If proceed Then Handle(nc, "cmdProceed_Click", EventArgs.Empty) Else nc.Close()
+    End Sub
+
+    ''' <summary>Double-clicks a category in frmCats, then closes the window if that left it open.</summary>
+    Private Shared Sub DoubleClickCategory(ByVal c As Form, ByVal category As String)
+        Dim cats As ListBox = DirectCast(c, frmCats).lstCats
+        cats.SelectedIndex = cats.Items.IndexOf(category)
+        Handle(c, "lstCats_DoubleClick", EventArgs.Empty)
+        If c.Visible Then c.Close()
     End Sub
 
     ''' <summary>Runs a form's event handler, as its control's event would.</summary>
