@@ -89,8 +89,8 @@ Module CustCfg
 
         ' filecvt1.dat is a log of finished one-time conversions. Each block below runs only while
         ' its phrase is missing from the loaded list, and appends a dated line when done. A
-        ' changed phrase on either side makes that conversion run on every startup. The blocks use
-        ' the same list as a buffer, so the log is loaded again before each check.
+        ' changed phrase on either side makes that conversion run on every startup. A block that
+        ' uses the same list as a buffer loads the log again when it is done.
         actualfileversion = NetworkDrive & "CONFIG\filecvt1.dat"
         Call LoadfiletoList(actualfileversion, frmNull.lstFile)
         If StringInList(frmNull.lstFile, "PASSWORD FILES CONVERTED TO UNICODE", True, 0) = -1 Then
@@ -118,9 +118,9 @@ Module CustCfg
             ' The marker is written even when none of the files existed, so this step never runs
             ' again.
             Call WriteFileLine(NetworkDrive & "CONFIG\filecvt1.dat", Today & ", Password files converted to unicode", True)
+            Call LoadfiletoList(actualfileversion, frmNull.lstFile)
         End If
 
-        Call LoadfiletoList(actualfileversion, frmNull.lstFile)
         If StringInList(frmNull.lstFile, "'INACTIVE' ADDED TO STATUS LIST", True, 0) = -1 Then
 
             Call AlertMode("Updating", 49152)
@@ -187,10 +187,10 @@ Module CustCfg
 
                 Call WriteFileList(NetworkDrive & "CONFIG\STAT2.CFG", frmNull.lstTemp4, False)
                 Call WriteFileLine(NetworkDrive & "CONFIG\filecvt1.dat", Today & ", 'INACTIVE' added to status list", True)
+                Call LoadfiletoList(actualfileversion, frmNull.lstFile)
             End If
         End If
 
-        Call LoadfiletoList(actualfileversion, frmNull.lstFile)
         If StringInList(frmNull.lstFile, "CATEGORY FILES UPDATED", True, 0) = -1 Then
 
             Call AlertMode("Updating", 49152)
@@ -228,9 +228,9 @@ Module CustCfg
                 Call WriteFileList(categoryfile & ".TXT", frmNull.lstTemp4, False)
             Next
             Call WriteFileLine(NetworkDrive & "CONFIG\filecvt1.dat", Today & ", Category files updated", True)
+            Call LoadfiletoList(actualfileversion, frmNull.lstFile)
         End If
 
-        Call LoadfiletoList(actualfileversion, frmNull.lstFile)
         If StringInList(frmNull.lstFile, "NOTIFICATION FILES UPDATED", True, 0) = -1 Then
             Call AlertMode("Updating", 49152)
             Windows.Forms.Application.DoEvents()
